@@ -1,0 +1,33 @@
+Module MdClipboard
+    ''' <summary>
+    ''' Only plain text counts as present. If the clipboard cannot be read, an error box is shown
+    ''' and False is returned.
+    ''' </summary>
+    Public Function ClipboardPresentCheck() As Boolean
+        Try
+            Return Clipboard.GetDataObject.GetDataPresent(DataFormats.Text)
+        Catch ex As Exception
+            ClipboardPresentCheck = False
+            MsgBox("クリップボードの内容チェックが異常終了しました", MsgBoxStyle.Critical Or MsgBoxStyle.MsgBoxSetForeground, "徒然MyPlan.NX")
+        End Try
+    End Function
+
+    ''' <summary>
+    ''' Returns "" both when there is no text and when reading fails, so callers treat "" as nothing
+    ''' to paste.
+    ''' </summary>
+    Public Function ClipboardGetText() As String
+        Try
+            Dim iData As IDataObject = Clipboard.GetDataObject()
+            If iData.GetDataPresent(DataFormats.Text) Then
+                Return CStr(iData.GetData(DataFormats.Text))
+            Else
+                Return ""
+            End If
+        Catch ex As Exception
+            ClipboardGetText = ""
+            MsgBox("クリップボードからのテキスト取り出しが異常終了しました", MsgBoxStyle.Critical Or MsgBoxStyle.MsgBoxSetForeground, "徒然MyPlan.NX")
+        End Try
+    End Function
+
+End Module

@@ -1,3 +1,4 @@
+Namespace WelroZo.NX
 Partial Class Form1
     Inherits System.Windows.Forms.Form
 
@@ -57,3 +58,4 @@ Partial Class Form1
 
 
 End Class
+End Namespace

@@ -1,5 +1,6 @@
 Imports System.Drawing.Printing
 Imports LorraRia
+Namespace WelroZo.NX
 Partial Public Class Form1
     Inherits System.Windows.Forms.Form
 
@@ -565,3 +566,4 @@ Partial Public Class Form1
         nd.BeginEdit()
     End Sub
 End Class
+End Namespace

@@ -3,6 +3,7 @@ Imports System.ComponentModel
 Imports System.IO
 Imports LorraRia
 Imports VelbeVan.NX
+Namespace WelroZo.NX
 
 Partial Public Class Form1
     Inherits Form
@@ -781,3 +782,4 @@ Partial Public Class Form1
 
 
 End Class
+End Namespace

@@ -1,6 +1,7 @@
 Imports System.IO
 Imports System.Drawing.Printing
 Imports System.Text
+Namespace WelroZo.NX
 
 Partial Public Class Form1
     Inherits System.Windows.Forms.Form
@@ -699,3 +700,4 @@ Partial Public Class Form1
     End Sub
 
 End Class
+End Namespace

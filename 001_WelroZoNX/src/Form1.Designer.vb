@@ -1,3 +1,4 @@
+Namespace WelroZo.NX
 Partial Class Form1
     Inherits System.Windows.Forms.Form
 
@@ -1028,3 +1029,4 @@ Partial Class Form1
     End Sub
 
 End Class
+End Namespace

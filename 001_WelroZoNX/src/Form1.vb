@@ -1,3 +1,4 @@
+Namespace WelroZo.NX
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Class Form1
     Inherits System.Windows.Forms.Form
@@ -108,3 +109,4 @@ Partial Class Form1
     End Sub
 
 End Class
+End Namespace

@@ -1,3 +1,4 @@
+Namespace WelroZo.NX
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Class frmList
     Inherits System.Windows.Forms.Form
@@ -155,3 +156,4 @@ Partial Class frmList
     Friend WithEvents ToolStripStatusLabel1 As System.Windows.Forms.ToolStripStatusLabel
     Friend WithEvents ToolTip1 As System.Windows.Forms.ToolTip
 End Class
+End Namespace

@@ -1,5 +1,6 @@
 Imports System.Drawing.Printing
 Imports System.IO
+Namespace WelroZo.NX
 
 Public Class frmList
 
@@ -243,3 +244,4 @@ Public Class frmList
         e.ToolTipSize = New Size(500, 50)
     End Sub
 End Class
+End Namespace

@@ -1,3 +1,4 @@
+Namespace WelroZo.NX
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Class frmSearch
     Inherits System.Windows.Forms.Form
@@ -341,3 +342,4 @@ Partial Class frmSearch
     Friend WithEvents ComboBox1 As System.Windows.Forms.ComboBox
     Friend WithEvents ToolStripStatusLabel1 As ToolStripStatusLabel
 End Class
+End Namespace

@@ -2,6 +2,7 @@ Imports LorraRia.DarkMode
 Imports System.Windows.Forms.PaintEventArgs
 Imports LorraRia.Gradation
 Imports System.IO
+Namespace WelroZo.NX
 
 Public Class frmSearch
     Dim dataTbl() As String
@@ -479,3 +480,4 @@ Public Class frmSearch
         e.ToolTipSize = New Size(500, 50)
     End Sub
 End Class
+End Namespace

@@ -1,3 +1,4 @@
+Namespace WelroZo.NX
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Class frmTool
     Inherits System.Windows.Forms.Form
@@ -363,3 +364,4 @@ Partial Class frmTool
     Friend WithEvents tsSave As System.Windows.Forms.ToolStripButton
     Friend WithEvents ToolStripLabel1 As System.Windows.Forms.ToolStripLabel
 End Class
+End Namespace

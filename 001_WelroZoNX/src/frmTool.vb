@@ -1,3 +1,4 @@
+Namespace WelroZo.NX
 Public Class frmTool
 	Private loadSw          As Boolean = False
 	Dim Radio2(1)          As RadioButton
@@ -304,3 +305,4 @@ Public Class frmTool
 		e.ToolTipSize = New Size(500, 50)
 	End Sub
 End Class
+End Namespace

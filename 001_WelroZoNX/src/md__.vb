@@ -1,5 +1,6 @@
 Option Strict Off
 Option Explicit On
+Namespace WelroZo.NX
 
 
 Module md印刷
@@ -83,3 +84,4 @@ Module md印刷
     End Sub
 
 End Module
+End Namespace

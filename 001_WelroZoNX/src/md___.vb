@@ -2,6 +2,7 @@ Option Strict Off
 Option Explicit On
 
 Imports System
+Namespace WelroZo.NX
 
 Module mdメイン
     Public Frm1 As Form1
@@ -78,3 +79,4 @@ Module mdメイン
 
 
 End Module
+End Namespace

@@ -5,6 +5,7 @@ Imports System.Drawing.Image
 Imports System.Drawing.Imaging
 Imports System.Runtime.InteropServices.Marshal
 Imports LorraRia
+Namespace SyvaVo.NX
 
 Module Module1
     Public cmdToday As String
@@ -144,3 +145,4 @@ Module Module1
         lgbr.Dispose()
     End Sub
 End Module
+End Namespace

@@ -1,3 +1,4 @@
+Namespace SyvaVo.NX
 Module Module3
 
     ''' <summary>
@@ -49,3 +50,4 @@ Lp:
     End Sub
 
 End Module
+End Namespace

@@ -2,6 +2,7 @@ Option Strict On
 Option Explicit On
 
 Imports VB = Microsoft.VisualBasic
+Namespace SyvaVo.NX
 
 Module Module4
 
@@ -62,3 +63,4 @@ Module Module4
 
 
 End Module
+End Namespace

@@ -1,3 +1,4 @@
+Namespace SyvaVo.NX
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Class frmPrint
     Inherits System.Windows.Forms.Form
@@ -923,3 +924,4 @@ Partial Class frmPrint
     Friend WithEvents ToolStripSeparator2 As System.Windows.Forms.ToolStripSeparator
     Friend WithEvents tsHelp As System.Windows.Forms.ToolStripButton
 End Class
+End Namespace

@@ -5,6 +5,7 @@ Imports System.Globalization
 Imports System.Users
 Imports LorraRia
 Imports TRZR_Help.NX
+Namespace SyvaVo.NX
 
 Public Class frmPrint
 
@@ -63,7 +64,7 @@ Public Class frmPrint
 
     Private Sub frmPrint_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
-        DarkMode = CBool(GetSetting("TRZR_Diary.NP", "StartUp", "DarkMode", "False"))
+        DarkMode = CBool(GetSetting("TALNOREL_Diary.NP", "StartUp", "DarkMode", "False"))
         Dim TempDM = New LorraRia.DarkMode              '---DarkMode
         TempDM.ControlDarkMode(DarkMode, Me, BaseMiddleColor, BaseMiddleColor2, BaseLightColor)
 
@@ -926,24 +927,24 @@ tsPageSet.MouseLeave, tsExit.MouseLeave, tsHelp.MouseLeave
     ''' The paper name defaults to PrintDocument1's current paper.
     ''' </summary>
     Private Sub RegistryGetSub()
-        fontName2 = GetSetting("TRZR_Diary.NP", "print", "fontName2", "ＭＳ Ｐゴシック")  'フォント名
-        fontSize2 = GetSetting("TRZR_Diary.NP", "print", "fontSize2", "10")  'リストの何行目のインデックスか
+        fontName2 = GetSetting("TALNOREL_Diary.NP", "print", "fontName2", "ＭＳ Ｐゴシック")  'フォント名
+        fontSize2 = GetSetting("TALNOREL_Diary.NP", "print", "fontSize2", "10")  'リストの何行目のインデックスか
 
-        imgPrintSw = CShort(GetSetting("TRZR_Diary.NP", "print", "imgPrintSw", "0"))  '記念写真印刷スイッチ
-        imgPrintFlag = CShort(GetSetting("TRZR_Diary.NP", "print", "imgPrintFlag", "1"))
-        crlfFlag2 = CShort(GetSetting("TRZR_Diary.NP", "print", "crlfFlag2", "0"))  '余分な改行コード有り無しのフラグ
+        imgPrintSw = CShort(GetSetting("TALNOREL_Diary.NP", "print", "imgPrintSw", "0"))  '記念写真印刷スイッチ
+        imgPrintFlag = CShort(GetSetting("TALNOREL_Diary.NP", "print", "imgPrintFlag", "1"))
+        crlfFlag2 = CShort(GetSetting("TALNOREL_Diary.NP", "print", "crlfFlag2", "0"))  '余分な改行コード有り無しのフラグ
 
-        pagePrintSw = CShort(GetSetting("TRZR_Diary.NP", "print", "pagePrintSw", "0"))  'ページ印刷スイッチ　0:ページ番号を印刷しない　1:印刷する
-        borderSw = CShort(GetSetting("TRZR_Diary.NP", "print", "borderSw", "0"))  '枠線の種類
-        fontSizeSw = CInt(GetSetting("TRZR_Diary.NP", "print", "fontSizeSw", "0"))  'フォントサイズを合わせる
+        pagePrintSw = CShort(GetSetting("TALNOREL_Diary.NP", "print", "pagePrintSw", "0"))  'ページ印刷スイッチ　0:ページ番号を印刷しない　1:印刷する
+        borderSw = CShort(GetSetting("TALNOREL_Diary.NP", "print", "borderSw", "0"))  '枠線の種類
+        fontSizeSw = CInt(GetSetting("TALNOREL_Diary.NP", "print", "fontSizeSw", "0"))  'フォントサイズを合わせる
 
         'プリンタ関連
-        marginTop = CShort(GetSetting("TRZR_Diary.NP", "print", "marginTop", "100"))  '上
-        marginBottom = CShort(GetSetting("TRZR_Diary.NP", "print", "marginBottom", "100"))  '下
-        marginLeft = CShort(GetSetting("TRZR_Diary.NP", "print", "marginLeft", "100"))  '左
-        marginRight = CShort(GetSetting("TRZR_Diary.NP", "print", "marginRight", "100"))  '右
-        LandScape = CBool(GetSetting("TRZR_Diary.NP", "print", "LandScape", "True"))  '縦横
-        PaperName = GetSetting("TRZR_Diary.NP", "print", "PaperName", PrintDocument1.DefaultPageSettings.PaperSize.PaperName)  '紙名称
+        marginTop = CShort(GetSetting("TALNOREL_Diary.NP", "print", "marginTop", "100"))  '上
+        marginBottom = CShort(GetSetting("TALNOREL_Diary.NP", "print", "marginBottom", "100"))  '下
+        marginLeft = CShort(GetSetting("TALNOREL_Diary.NP", "print", "marginLeft", "100"))  '左
+        marginRight = CShort(GetSetting("TALNOREL_Diary.NP", "print", "marginRight", "100"))  '右
+        LandScape = CBool(GetSetting("TALNOREL_Diary.NP", "print", "LandScape", "True"))  '縦横
+        PaperName = GetSetting("TALNOREL_Diary.NP", "print", "PaperName", PrintDocument1.DefaultPageSettings.PaperSize.PaperName)  '紙名称
 
     End Sub
 
@@ -954,46 +955,46 @@ tsPageSet.MouseLeave, tsExit.MouseLeave, tsHelp.MouseLeave
     ''' read these fields, not the controls.
     ''' </summary>
     Private Sub RegistryUpdateSub()
-        SaveSetting("TRZR_Diary.NP", "print", "fontName2", Text11.Text)  'フォント名
-        SaveSetting("TRZR_Diary.NP", "print", "fontSize2", Text12.Text)  'リストの何行目のインデックスか
+        SaveSetting("TALNOREL_Diary.NP", "print", "fontName2", Text11.Text)  'フォント名
+        SaveSetting("TALNOREL_Diary.NP", "print", "fontSize2", Text12.Text)  'リストの何行目のインデックスか
 
         ' A CheckState converted to String gives its number, such as "0" or "1". RegistryGetSub
         ' reads it back with CShort, and tests such as fontSizeSw = 1 or imgPrintSw <> 0 compare
         ' against that number.
-        SaveSetting("TRZR_Diary.NP", "print", "imgPrintSw", CType(Check2.CheckState, String))  '記念写真印刷スイッチ
+        SaveSetting("TALNOREL_Diary.NP", "print", "imgPrintSw", CType(Check2.CheckState, String))  '記念写真印刷スイッチ
 
         If RadioButton4.Checked = True Then
-            SaveSetting("TRZR_Diary.NP", "print", "imgPrintFlag", "1")
+            SaveSetting("TALNOREL_Diary.NP", "print", "imgPrintFlag", "1")
         ElseIf RadioButton5.Checked Then
-            SaveSetting("TRZR_Diary.NP", "print", "imgPrintFlag", "2")
+            SaveSetting("TALNOREL_Diary.NP", "print", "imgPrintFlag", "2")
         ElseIf RadioButton6.Checked Then
-            SaveSetting("TRZR_Diary.NP", "print", "imgPrintFlag", "3")
+            SaveSetting("TALNOREL_Diary.NP", "print", "imgPrintFlag", "3")
         End If
 
-        SaveSetting("TRZR_Diary.NP", "print", "marginTop", CType(marginTop, String))  '上
-        SaveSetting("TRZR_Diary.NP", "print", "marginBottom", CType(marginBottom, String))  '下
-        SaveSetting("TRZR_Diary.NP", "print", "marginLeft", CType(marginLeft, String))  '左
-        SaveSetting("TRZR_Diary.NP", "print", "marginRight", CType(marginRight, String))  '右
+        SaveSetting("TALNOREL_Diary.NP", "print", "marginTop", CType(marginTop, String))  '上
+        SaveSetting("TALNOREL_Diary.NP", "print", "marginBottom", CType(marginBottom, String))  '下
+        SaveSetting("TALNOREL_Diary.NP", "print", "marginLeft", CType(marginLeft, String))  '左
+        SaveSetting("TALNOREL_Diary.NP", "print", "marginRight", CType(marginRight, String))  '右
 
-        SaveSetting("TRZR_Diary.NP", "print", "LandScape", CType(LandScape, String))  '縦横
-        SaveSetting("TRZR_Diary.NP", "print", "PaperName", PaperName)  '紙名称
+        SaveSetting("TALNOREL_Diary.NP", "print", "LandScape", CType(LandScape, String))  '縦横
+        SaveSetting("TALNOREL_Diary.NP", "print", "PaperName", PaperName)  '紙名称
 
-        SaveSetting("TRZR_Diary.NP", "print", "crlfFlag2", CType(Check9.CheckState, String))  '余分な改行コード有り無しのフラグ
-        SaveSetting("TRZR_Diary.NP", "print", "pagePrintSw", CType(Check1.CheckState, String))  'ページ印刷スイッチ　0:ページ番号を印刷しない　1:印刷する
+        SaveSetting("TALNOREL_Diary.NP", "print", "crlfFlag2", CType(Check9.CheckState, String))  '余分な改行コード有り無しのフラグ
+        SaveSetting("TALNOREL_Diary.NP", "print", "pagePrintSw", CType(Check1.CheckState, String))  'ページ印刷スイッチ　0:ページ番号を印刷しない　1:印刷する
 
         If RadioButton1.Checked = True Then
-            SaveSetting("TRZR_Diary.NP", "print", "borderSw", "0")  '枠線の種類 無し
+            SaveSetting("TALNOREL_Diary.NP", "print", "borderSw", "0")  '枠線の種類 無し
         End If
         If RadioButton2.Checked = True Then
-            SaveSetting("TRZR_Diary.NP", "print", "borderSw", "1")  '枠線の種類 四角形
+            SaveSetting("TALNOREL_Diary.NP", "print", "borderSw", "1")  '枠線の種類 四角形
         End If
         If RadioButton3.Checked = True Then
-            SaveSetting("TRZR_Diary.NP", "print", "borderSw", "2")  '枠線の種類 丸め四角形
+            SaveSetting("TALNOREL_Diary.NP", "print", "borderSw", "2")  '枠線の種類 丸め四角形
         End If
         If RadioButton8.Checked = True Then
-            SaveSetting("TRZR_Diary.NP", "print", "borderSw", "3")  '枠線の種類 上下横線
+            SaveSetting("TALNOREL_Diary.NP", "print", "borderSw", "3")  '枠線の種類 上下横線
         End If
-        SaveSetting("TRZR_Diary.NP", "print", "fontSizeSw", CType(CheckBox1.CheckState, String)) 'フォントサイズを合わせる
+        SaveSetting("TALNOREL_Diary.NP", "print", "fontSizeSw", CType(CheckBox1.CheckState, String)) 'フォントサイズを合わせる
 
         RegistryGetSub()
 
@@ -1052,3 +1053,4 @@ tsPageSet.MouseLeave, tsExit.MouseLeave, tsHelp.MouseLeave
 #End Region
 
 End Class
+End Namespace

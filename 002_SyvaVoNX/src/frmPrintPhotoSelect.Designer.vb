@@ -1,3 +1,4 @@
+Namespace SyvaVo.NX
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Class frmPrintPhotoSelect
     Inherits System.Windows.Forms.Form
@@ -269,3 +270,4 @@ Partial Class frmPrintPhotoSelect
     Friend WithEvents PictureBox2 As System.Windows.Forms.PictureBox
     Friend WithEvents ssLabel2 As System.Windows.Forms.ToolStripStatusLabel
 End Class
+End Namespace

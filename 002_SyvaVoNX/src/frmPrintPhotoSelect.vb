@@ -1,5 +1,6 @@
 Imports System.IO
 Imports LorraRia
+Namespace SyvaVo.NX
 
 Public Class frmPrintPhotoSelect
     Dim LoadSw As Boolean = False
@@ -447,23 +448,24 @@ Public Class frmPrintPhotoSelect
 
                 ' 0 is FormWindowState.Normal; saved bounds apply only then, and missing settings
                 ' fall back to the current values.
-                wState = GetSetting("TRZR_Diary.NP", "PrintPhotoSelect", "wState", WindowState)
+                wState = GetSetting("TALNOREL_Diary.NP", "PrintPhotoSelect", "wState", WindowState)
                 If wState = 0 Then
-                    Me.Left = GetSetting("TRZR_Diary.NP", "PrintPhotoSelect", "LeftPos", Me.Left)
-                    Me.Top = GetSetting("TRZR_Diary.NP", "PrintPhotoSelect", "TopPos", Me.Top)
-                    Me.Width = GetSetting("TRZR_Diary.NP", "PrintPhotoSelect", "Width", Me.Width)
-                    Me.Height = GetSetting("TRZR_Diary.NP", "PrintPhotoSelect", "Height", Me.Height)
+                    Me.Left = GetSetting("TALNOREL_Diary.NP", "PrintPhotoSelect", "LeftPos", Me.Left)
+                    Me.Top = GetSetting("TALNOREL_Diary.NP", "PrintPhotoSelect", "TopPos", Me.Top)
+                    Me.Width = GetSetting("TALNOREL_Diary.NP", "PrintPhotoSelect", "Width", Me.Width)
+                    Me.Height = GetSetting("TALNOREL_Diary.NP", "PrintPhotoSelect", "Height", Me.Height)
                 End If
 
                 Me.WindowState = wState
 
             Case "Save"
-                SaveSetting("TRZR_Diary.NP", "PrintPhotoSelect", "wState", WindowState)
-                SaveSetting("TRZR_Diary.NP", "PrintPhotoSelect", "LeftPos", Me.Left)
-                SaveSetting("TRZR_Diary.NP", "PrintPhotoSelect", "TopPos", Me.Top)
-                SaveSetting("TRZR_Diary.NP", "PrintPhotoSelect", "Width", Me.Width)
-                SaveSetting("TRZR_Diary.NP", "PrintPhotoSelect", "Height", Me.Height)
+                SaveSetting("TALNOREL_Diary.NP", "PrintPhotoSelect", "wState", WindowState)
+                SaveSetting("TALNOREL_Diary.NP", "PrintPhotoSelect", "LeftPos", Me.Left)
+                SaveSetting("TALNOREL_Diary.NP", "PrintPhotoSelect", "TopPos", Me.Top)
+                SaveSetting("TALNOREL_Diary.NP", "PrintPhotoSelect", "Width", Me.Width)
+                SaveSetting("TALNOREL_Diary.NP", "PrintPhotoSelect", "Height", Me.Height)
         End Select
     End Sub
 
 End Class
+End Namespace

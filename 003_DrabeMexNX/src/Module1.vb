@@ -1,3 +1,4 @@
+Namespace DrabeMex.NX
 Module Module1
     Public picFolder As String
 
@@ -24,3 +25,4 @@ Module Module1
     End Function
 
 End Module
+End Namespace

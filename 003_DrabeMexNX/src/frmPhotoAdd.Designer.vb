@@ -1,4 +1,5 @@
 Imports System.ComponentModel
+Namespace DrabeMex.NX
 
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()>
 Partial Class frmPhotoAdd
@@ -579,3 +580,4 @@ Partial Class frmPhotoAdd
     Friend WithEvents ToolStripSeparator3 As ToolStripSeparator
     Friend WithEvents Label2 As Label
 End Class
+End Namespace

@@ -3,6 +3,7 @@ Imports System.IO
 Imports LorraRia
 Imports TRZR_Help.NX
 Imports Microsoft.Win32
+Namespace DrabeMex.NX
 
 Public Class frmPhotoAdd
     Private LoadSw As Boolean = False
@@ -92,7 +93,7 @@ Public Class frmPhotoAdd
         BaseLightColor = B1.BaseLightColorPro
 
 
-        DarkMode = CBool(GetSetting("TRZR_Diary.NP", "StartUp", "DarkMode", "False"))
+        DarkMode = CBool(GetSetting("TALNOREL_Diary.NP", "StartUp", "DarkMode", "False"))
         Dim dark As New DarkMode()
         dark.ControlDarkMode(DarkMode, Me, BaseMiddleColor, BaseMiddleColor2, BaseLightColor)
 
@@ -129,7 +130,7 @@ Public Class frmPhotoAdd
         ' picSize 0 to 3 imports without the size dialog, at the original size or with the long
         ' side capped at 1024, 1536 or 2048. Values 4 to 7 open the dialog with (value − 4) as its
         ' default.
-        opHW = CInt(GetSetting("TRZR_Diary.NP", "Photo", "picSize", "0"))
+        opHW = CInt(GetSetting("TALNOREL_Diary.NP", "Photo", "picSize", "0"))
         Select Case opHW
             Case 0
                 tsSizeOrg.Checked = True
@@ -236,7 +237,7 @@ Public Class frmPhotoAdd
         RegistrySub("Save")
         ' SaveSetting stores values under this key. These three values are removed on every close,
         ' and passing False means a missing value is not an error.
-        rkey = Registry.CurrentUser.OpenSubKey("Software\VB and VBA Program Settings\TRZR_Diary.NP\Photo", True)
+        rkey = Registry.CurrentUser.OpenSubKey("Software\VB and VBA Program Settings\TALNOREL_Diary.NP\Photo", True)
         If Not rkey Is Nothing Then
             rkey.DeleteValue("picSizeChange", False)
             rkey.DeleteValue("SmoothScroll", False)
@@ -365,29 +366,29 @@ Public Class frmPhotoAdd
         Select Case para
             Case 0
                 tsSizeOrg.Checked = True
-                SaveSetting("TRZR_Diary.NP", "Photo", "picSize", "0")
+                SaveSetting("TALNOREL_Diary.NP", "Photo", "picSize", "0")
             Case 1
                 tsSize1024.Checked = True
-                SaveSetting("TRZR_Diary.NP", "Photo", "picSize", "1")
+                SaveSetting("TALNOREL_Diary.NP", "Photo", "picSize", "1")
             Case 2
                 tsSize1536.Checked = True
-                SaveSetting("TRZR_Diary.NP", "Photo", "picSize", "2")
+                SaveSetting("TALNOREL_Diary.NP", "Photo", "picSize", "2")
             Case 3
                 tsSize2048.Checked = True
-                SaveSetting("TRZR_Diary.NP", "Photo", "picSize", "3")
+                SaveSetting("TALNOREL_Diary.NP", "Photo", "picSize", "3")
 
             Case 4
                 tsSizeDialog.Checked = True
-                SaveSetting("TRZR_Diary.NP", "Photo", "picSize", "4")
+                SaveSetting("TALNOREL_Diary.NP", "Photo", "picSize", "4")
             Case 5
                 tsSizeDialog1024.Checked = True
-                SaveSetting("TRZR_Diary.NP", "Photo", "picSize", "5")
+                SaveSetting("TALNOREL_Diary.NP", "Photo", "picSize", "5")
             Case 6
                 tsSizeDialog1536.Checked = True
-                SaveSetting("TRZR_Diary.NP", "Photo", "picSize", "6")
+                SaveSetting("TALNOREL_Diary.NP", "Photo", "picSize", "6")
             Case 7
                 tsSizeDialog2048.Checked = True
-                SaveSetting("TRZR_Diary.NP", "Photo", "picSize", "7")
+                SaveSetting("TALNOREL_Diary.NP", "Photo", "picSize", "7")
         End Select
         ssLabel3.Text = tsInputSize.DropDownItems.Item(IIf(para >= 4, para + 1, para)).Text
     End Sub
@@ -426,7 +427,7 @@ Public Class frmPhotoAdd
                 ToolTip1.SetToolTip(TextBox1, fbd.SelectedPath)
                 'フォルダの保存
                 picFolder = fbd.SelectedPath
-                SaveSetting("TRZR_Diary.NP", "Photo", "picFolder", picFolder)
+                SaveSetting("TALNOREL_Diary.NP", "Photo", "picFolder", picFolder)
 
                 Application.DoEvents()
                 Try
@@ -744,7 +745,7 @@ Public Class frmPhotoAdd
                 MsgBox("取り込み可能枚数に達しています。取り込みはできません。", MsgBoxStyle.Information, "徒然Diary.NX")
                 Exit Sub
             Else
-                Dim getDialog As Integer = CInt(GetSetting("TRZR_Diary.NP", "Photo", "picSize", "0"))
+                Dim getDialog As Integer = CInt(GetSetting("TALNOREL_Diary.NP", "Photo", "picSize", "0"))
                 Dim commentRef As String
 
                 ' Values 0 to 3 are used directly as the size code. For 4 to 7 the dialog returns
@@ -1185,37 +1186,37 @@ Public Class frmPhotoAdd
     Private Sub RegistrySub(ByRef Syori As String)
         Select Case Syori
             Case "Get"
-                MainBgColor = ColorTranslator.FromWin32(CInt(GetSetting("TRZR_Diary.NP",
+                MainBgColor = ColorTranslator.FromWin32(CInt(GetSetting("TALNOREL_Diary.NP",
                                                               "design", "MainBgColor", "&H888888")))
 
-                picFolder = GetSetting("TRZR_Diary.NP", "Photo", "picFolder", Application.StartupPath)
+                picFolder = GetSetting("TALNOREL_Diary.NP", "Photo", "picFolder", Application.StartupPath)
                 ' The position and size are restored only for a normal window.
-                Dim winState As Integer = CInt(GetSetting("TRZR_Diary.NP", "PhotoAdd", "wState", CStr(Me.WindowState)))
+                Dim winState As Integer = CInt(GetSetting("TALNOREL_Diary.NP", "PhotoAdd", "wState", CStr(Me.WindowState)))
                 Me.WindowState = winState
                 If winState = FormWindowState.Normal Then
-                    Me.Left = CInt(GetSetting("TRZR_Diary.NP", "PhotoAdd", "meLeft", CStr(Me.Left)))
-                    Me.Top = CInt(GetSetting("TRZR_Diary.NP", "PhotoAdd", "meTop", CStr(Me.Top)))
-                    Me.Width = CInt(GetSetting("TRZR_Diary.NP", "PhotoAdd", "meWidth", CStr(Me.Width)))
-                    Me.Height = CInt(GetSetting("TRZR_Diary.NP", "PhotoAdd", "meHeight", CStr(Me.Height)))
+                    Me.Left = CInt(GetSetting("TALNOREL_Diary.NP", "PhotoAdd", "meLeft", CStr(Me.Left)))
+                    Me.Top = CInt(GetSetting("TALNOREL_Diary.NP", "PhotoAdd", "meTop", CStr(Me.Top)))
+                    Me.Width = CInt(GetSetting("TALNOREL_Diary.NP", "PhotoAdd", "meWidth", CStr(Me.Width)))
+                    Me.Height = CInt(GetSetting("TALNOREL_Diary.NP", "PhotoAdd", "meHeight", CStr(Me.Height)))
                 End If
                 ' LoadSw is still False here, so setting the value does not trigger a relayout.
-                TrackBar1.Value = CInt(GetSetting("TRZR_Diary.NP", "PhotoAdd", "TrackBar", CStr(0)))
+                TrackBar1.Value = CInt(GetSetting("TALNOREL_Diary.NP", "PhotoAdd", "TrackBar", CStr(0)))
 
-                Dim getStr As String = GetSetting("TRZR_Diary.NP", "PhotoAdd", "MaxMaisu", "200")
+                Dim getStr As String = GetSetting("TALNOREL_Diary.NP", "PhotoAdd", "MaxMaisu", "200")
                 ' "0" is stored to mean no limit, and Save writes "0" for "上限なし".
                 tsComboBox.Text = IIf(getStr = "0", "上限なし", getStr)
 
             Case "Save"
-                SaveSetting("TRZR_Diary.NP", "PhotoAdd", "wState", CStr(Me.WindowState))
-                SaveSetting("TRZR_Diary.NP", "PhotoAdd", "meLeft", CStr(Me.Left))
-                SaveSetting("TRZR_Diary.NP", "PhotoAdd", "meTop", CStr(Me.Top))
-                SaveSetting("TRZR_Diary.NP", "PhotoAdd", "meWidth", CStr(Me.Width))
-                SaveSetting("TRZR_Diary.NP", "PhotoAdd", "meHeight", CStr(Me.Height))
-                SaveSetting("TRZR_Diary.NP", "PhotoAdd", "TrackBar", CStr(TrackBar1.Value))
+                SaveSetting("TALNOREL_Diary.NP", "PhotoAdd", "wState", CStr(Me.WindowState))
+                SaveSetting("TALNOREL_Diary.NP", "PhotoAdd", "meLeft", CStr(Me.Left))
+                SaveSetting("TALNOREL_Diary.NP", "PhotoAdd", "meTop", CStr(Me.Top))
+                SaveSetting("TALNOREL_Diary.NP", "PhotoAdd", "meWidth", CStr(Me.Width))
+                SaveSetting("TALNOREL_Diary.NP", "PhotoAdd", "meHeight", CStr(Me.Height))
+                SaveSetting("TALNOREL_Diary.NP", "PhotoAdd", "TrackBar", CStr(TrackBar1.Value))
                 If tsComboBox.Text = "上限なし" Then
-                    SaveSetting("TRZR_Diary.NP", "PhotoAdd", "MaxMaisu", "0")
+                    SaveSetting("TALNOREL_Diary.NP", "PhotoAdd", "MaxMaisu", "0")
                 Else
-                    SaveSetting("TRZR_Diary.NP", "PhotoAdd", "MaxMaisu", tsComboBox.Text)
+                    SaveSetting("TALNOREL_Diary.NP", "PhotoAdd", "MaxMaisu", tsComboBox.Text)
                 End If
 
         End Select
@@ -1247,3 +1248,4 @@ Public Class frmPhotoAdd
     End Sub
 
 End Class
+End Namespace

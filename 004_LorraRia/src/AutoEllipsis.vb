@@ -1,3 +1,4 @@
+Namespace LorraRia
 Public Class AutoEllipsis
     Private orgText As String            '元の表示文字列
     Private orgFont As Drawing.Font     '元のフォント
@@ -49,3 +50,4 @@ Public Class AutoEllipsis
         End If
     End Function
 End Class
+End Namespace

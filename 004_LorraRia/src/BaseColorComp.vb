@@ -1,5 +1,6 @@
 Imports System.Drawing
 Imports System.Windows.Forms
+Namespace LorraRia
 ''' <summary>
 ''' Derives four theme shades from a background colour and can install them as the app-wide menu
 ''' renderer.
@@ -105,3 +106,4 @@ Public Class BaseColorComp
     End Sub
 
 End Class
+End Namespace

@@ -2,6 +2,7 @@ Imports System.ComponentModel
 Imports System.Drawing
 Imports System.Windows.Forms
 Imports Microsoft.VisualBasic
+Namespace LorraRia
 ''' <summary>
 ''' Shows the colour picker and saves its 16 custom colours as one comma-separated setting.
 ''' </summary>
@@ -86,3 +87,4 @@ Public Class ColorDialogClass
     End Sub
 
 End Class
+End Namespace

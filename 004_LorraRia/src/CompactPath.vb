@@ -4,6 +4,7 @@ Option Explicit On
 Imports System.Windows.Forms
 Imports System.Runtime.InteropServices
 Imports Microsoft.VisualBasic.Strings
+Namespace LorraRia
 Public Class CompactPath
     Private pathString As String
     Private outArea As TextBox
@@ -54,3 +55,4 @@ Public Class CompactPath
     End Sub
 
 End Class
+End Namespace

@@ -1,5 +1,6 @@
 Option Strict Off
 Option Explicit On
+Namespace LorraRia
 
 Public Class DiaryReadWrite
 
@@ -19,7 +20,7 @@ Public Class DiaryReadWrite
         Dim fNo, fNo2, i As Integer
         Dim cryptWorkFile, appPath As String        '暗号化、複合化の作業ファイル
 
-        appPath = GetSetting("TRZR_Diary.NP", "Startup", "PATH")
+        appPath = GetSetting("TALNOREL_Diary.NP", "Startup", "PATH")
         cryptWorkFile = appPath & "cryptWorkfile.rtf"
         System.IO.File.Delete(cryptWorkFile)    ' すでに存在していれば削除する
         RTB1.SaveFile(cryptWorkFile)
@@ -58,7 +59,7 @@ Public Class DiaryReadWrite
     Public Sub diaryLoad(ByRef RTB1 As System.Windows.Forms.RichTextBox, ByVal rtfFile As String, ByVal datFile As String)
         Dim cryptWorkFile, appPath As String        '暗号化、複合化の作業ファイル
 
-        appPath = GetSetting("TRZR_Diary.NP", "Startup", "PATH")
+        appPath = GetSetting("TALNOREL_Diary.NP", "Startup", "PATH")
         cryptWorkFile = appPath & "cryptWorkfile.rtf"        '-- 暗号化、複合化の作業ファイル
 
         If System.IO.File.Exists(rtfFile) Then
@@ -209,3 +210,4 @@ Public Class DiaryReadWrite
         End If
     End Sub
 End Class
+End Namespace

@@ -3,6 +3,7 @@ Imports System.Text
 Imports System.Drawing
 Imports System.Drawing.Imaging
 Imports System.IO
+Namespace LorraRia
 
 ''' <summary>
 ''' Reads selected EXIF tags from an image into display strings, and copies or overwrites tags
@@ -303,3 +304,4 @@ Public Class ExifInfo
     End Property
 
 End Class
+End Namespace

@@ -1,8 +1,9 @@
 Option Strict Off
 Option Explicit On
+Namespace LorraRia
 
 Public Class HtmlLinkClicked
-    Public Sub i(ByVal linkText As String)
+    Public Sub HtmlLinkClicked(ByVal linkText As String)
         Dim orgCursor As System.Windows.Forms.Cursor
         orgCursor = System.Windows.Forms.Cursor.Current
         System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.WaitCursor
@@ -19,3 +20,4 @@ Public Class HtmlLinkClicked
 
     End Sub
 End Class
+End Namespace

@@ -2,6 +2,7 @@ Option Strict Off
 Option Explicit On
 
 Imports System.IO
+Namespace LorraRia
 
 Public Class KionInfo
     Private KionLStr As String
@@ -114,3 +115,4 @@ Public Class KionInfo
     End Sub
 
 End Class
+End Namespace

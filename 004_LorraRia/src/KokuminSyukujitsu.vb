@@ -1,4 +1,5 @@
 Option Strict On
+Namespace LorraRia
 
 ''' <summary>
 ''' Answers for one date given as text when the object is created, and the result is read through
@@ -80,7 +81,7 @@ Public Class KokuminSyukujitsu
         ' Zero-padded month/day text, so 3 February gives "02/03". Every date comparison below
         ' uses this exact "MM/dd" form.
         Syukujitsu_MonthDayChar = "" & Right("0" & CStr(Month(yyyymmdd)), 2) & "/" &
-                                       Right("0" & CStr(Day(yyyymmdd)), 2)
+                                       Right("0" & CStr(DateAndTime.Day(yyyymmdd)), 2)
 
         '成人の日
         If Syukujitsu_Month = 1 Then
@@ -641,3 +642,4 @@ Public Class KokuminSyukujitsu
     End Sub
 
 End Class
+End Namespace

@@ -1,9 +1,10 @@
 Imports System.Drawing
 Imports System.Windows.Forms
+Namespace LorraRia
 
 Public Class PasteImageIntoRtb
 
-    Public Sub subDoPaste(ByVal RTB As RichTextBox, ByVal sourceImg As Image)
+    Public Sub PasteImageIntoRtb(ByVal RTB As RichTextBox, ByVal sourceImg As Image)
 
         'RTBの背景色と同じ色のイメージを作成する
         Dim img As Bitmap = New Bitmap(sourceImg)
@@ -40,3 +41,4 @@ Public Class PasteImageIntoRtb
     End Sub
 
 End Class
+End Namespace

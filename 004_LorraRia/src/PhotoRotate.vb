@@ -1,8 +1,9 @@
 Imports System.Drawing
 Imports System.Drawing.Imaging
+Namespace LorraRia
 Public Class PhotoRotate
 
-    Public Sub RotateImg(ByRef Img As Image)
+    Public Sub PhotoRotate(ByRef Img As Image)
 
         For Each pt As PropertyItem In Img.PropertyItems
 
@@ -27,3 +28,4 @@ Public Class PhotoRotate
     End Sub
 
 End Class
+End Namespace

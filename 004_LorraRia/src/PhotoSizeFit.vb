@@ -1,5 +1,6 @@
 Imports System.Drawing
 Imports System.Windows.Forms
+Namespace LorraRia
 
 ''' <summary>
 ''' Sizing helpers that keep the image's aspect ratio; they set sizes only and never touch the
@@ -96,3 +97,4 @@ Public Class PhotoSizeFit
 
 
 End Class
+End Namespace

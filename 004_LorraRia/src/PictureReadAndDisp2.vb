@@ -2,10 +2,11 @@ Option Strict Off
 Option Explicit On
 
 Imports System.IO
+Namespace LorraRia
 Public Class PictureReadAndDisp2
     Private picPath() As String
 
-    Public Sub j(ByRef picKensu As Integer, ByRef picFileName() As String, ByRef picImage() As System.Drawing.Image, ByRef picThumbs() As System.Drawing.Image, _
+    Public Sub PictureReadAndDisp2(ByRef picKensu As Integer, ByRef picFileName() As String, ByRef picImage() As System.Drawing.Image, ByRef picThumbs() As System.Drawing.Image, _
                      ByRef picComment() As String, ByRef Hizuke As String, ByVal ImageFolder As String, ByVal ThumbsFolder As String)
 
         '１）.指定された日付に含まれる記念写真を、指定されたフォルダーから画像データとして配列へ読み込む。
@@ -42,7 +43,7 @@ Public Class PictureReadAndDisp2
         '                             そこで、後でタグ情報（なんでもいいの？）をつけて呼び出せるようにする）
         '------------------------
         Dim picMaxKensu As Integer
-        picMaxKensu = GetSetting("TRZR_Diary.NP", "Photo", "PicMaxKensu", 99)
+        picMaxKensu = GetSetting("TALNOREL_Diary.NP", "Photo", "PicMaxKensu", 99)
         Hizuke = Hizuke.Replace("/", "").Replace("-", "")
 
         pCt1 = 0
@@ -141,3 +142,4 @@ Public Class PictureReadAndDisp2
 #End Region
 
 End Class
+End Namespace

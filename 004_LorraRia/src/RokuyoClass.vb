@@ -1,4 +1,5 @@
 Imports System.Globalization
+Namespace LorraRia
 
 ''' <summary>
 ''' Works out the six-day label from the lunisolar month and day of the date given to the
@@ -97,3 +98,4 @@ Public Class RokuyoClass
 #End Region
 
 End Class
+End Namespace

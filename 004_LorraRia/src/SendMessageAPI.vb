@@ -1,4 +1,5 @@
 Imports System.Runtime.InteropServices
+Namespace LorraRia
 ''' <summary>
 ''' Thin wrapper over SendMessageA. The result of the last call is kept and exposed as a string.
 ''' </summary>
@@ -34,7 +35,7 @@ Public Class SendMessageAPI
     End Function
 
     ''' <summary>
-    ''' This is the buffer for the three-argument SendMessageAPI1. Set cbSize to
+    ''' This is the buffer for the three-argument SendMessageAPI. Set cbSize to
     ''' Marshal.SizeOf(ParaFormat) and set dwMask before sending, or the rich edit control ignores
     ''' the request.
     ''' </summary>
@@ -59,6 +60,15 @@ Public Class SendMessageAPI
     Public Const PFM_NUMBERINGSTART As Integer = &H8000
     Public Const PFM_NUMBERINGSTYLE As Integer = &H2000
     Public Const PFM_OFFSET As Integer = &H4
+
+    ''' <summary>The rich edit messages and PARAFORMAT2 masks under one name, as the memo uses them.</summary>
+    Public Enum RichTextBoxConst As Integer
+        EM_SETPARAFORMAT = &H447
+        EM_GETPARAFORMAT = &H43D
+        PFM_NUMBERING = &H20
+        PFM_NUMBERINGSTART = &H8000
+        PFM_NUMBERINGSTYLE = &H2000
+    End Enum
 
     ''' <summary>
     ''' Field order and sizes follow the Win32 PARAFORMAT2 layout. The 32 tab stops are written out
@@ -123,10 +133,10 @@ Public Class SendMessageAPI
         Public wBorders As Short
     End Structure
 
-    Public Sub SendMessageAPI1(ByRef hwnd As Integer, ByVal msg As Integer, ByVal wParam As Integer, ByRef lParam As Integer)
+    Public Sub SendMessageAPI(ByRef hwnd As Integer, ByVal msg As Integer, ByVal wParam As Integer, ByRef lParam As Integer)
         ReturnValue = SendMessage(hwnd, msg, wParam, lParam)
     End Sub
-    Public Sub SendMessageAPI1(ByRef hwnd As Integer, ByVal msg As Integer, ByVal wParam As Integer)
+    Public Sub SendMessageAPI(ByRef hwnd As Integer, ByVal msg As Integer, ByVal wParam As Integer)
         ' ParaFormat is passed by reference, so after EM_GETPARAFORMAT its fields hold the
         ' control's values.
         ReturnValue = SendMessage(hwnd, msg, wParam, ParaFormat)
@@ -139,3 +149,4 @@ Public Class SendMessageAPI
     End Property
 
 End Class
+End Namespace

@@ -1,5 +1,6 @@
 Imports System.Drawing
 Imports System.IO
+Namespace LorraRia
 
 ''' <summary>
 ''' Stores one Short weather value per day in a random-access file. Record N is the day N days after
@@ -51,7 +52,7 @@ Public Class Weather
         weatherFileOpenSub()
         ' The string is parsed as a date. 1/1/2001 itself gives 0 and is skipped. For example,
         ' 2001/01/31 gives record 30.
-        weatherFileRecNo = DateDiff(DateInterval.Day, #1/1/2001#, yyyymmdd)
+        weatherFileRecNo = DateDiff(DateInterval.Day, #1/1/2001#, CDate(yyyymmdd))
 
         ' LOF \ 2 is the record count. Days past the end of the file read as 0.
         If (LOF(weatherFileNo) \ Len(weatherFileRec) >= weatherFileRecNo) And (weatherFileRecNo > 0) Then
@@ -86,7 +87,7 @@ Public Class Weather
 
         ' "yyyymmdd" becomes "yyyy/mm/dd" before DateDiff. For example, "20010131" gives record
         ' 30.
-        weatherFileRecNo = DateDiff(DateInterval.Day, #1/1/2001#, Left(yyyymmdd, 4) & "/" & Mid(yyyymmdd, 5, 2) & "/" & Right(yyyymmdd, 2))
+        weatherFileRecNo = DateDiff(DateInterval.Day, #1/1/2001#, CDate(Left(yyyymmdd, 4) & "/" & Mid(yyyymmdd, 5, 2) & "/" & Right(yyyymmdd, 2)))
 
         If weatherFileRecNo > 0 Then
 
@@ -130,3 +131,4 @@ Public Class Weather
     End Sub
 
 End Class
+End Namespace

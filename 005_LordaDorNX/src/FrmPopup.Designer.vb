@@ -1,3 +1,4 @@
+Namespace LordaDor.NX
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Class FrmPopup
     Inherits System.Windows.Forms.Form
@@ -784,3 +785,4 @@ Partial Class FrmPopup
     Friend WithEvents TsHelp As ToolStripButton
     Friend WithEvents Timer1 As Timer
 End Class
+End Namespace

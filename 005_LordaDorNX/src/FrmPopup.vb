@@ -3,6 +3,7 @@ Option Explicit On
 Imports System.Drawing.Imaging
 Imports System.Globalization
 Imports System.Text.RegularExpressions
+Namespace LordaDor.NX
 
 Partial Public Class FrmPopup
     Inherits System.Windows.Forms.Form
@@ -135,25 +136,25 @@ Partial Public Class FrmPopup
             BaseLightColor = .BaseLightColorPro
         End With
 
-        DarkMode = CType(GetSetting("TRZR_Diary.NP", "StartUp", "DarkMode", "False"), Boolean)
+        DarkMode = CType(GetSetting("TALNOREL_Diary.NP", "StartUp", "DarkMode", "False"), Boolean)
         Call New LorraRia.DarkMode().ControlDarkMode(DarkMode, Me, BaseMiddleColor, BaseMiddleColor2, BaseLightColor)
 
         ' With the designer PhotoPanel height of 62, the initial thumbnail height is 45.
         Module1.PicBox2InitWidth = 52
         Module1.PicBox2InitHeight = Me.PhotoPanel.Height - 17
         ' Zoom in tenths. The default 10 means a factor of 1.0 wherever it is multiplied by 0.1.
-        PopZoomHi = CInt(GetSetting("TRZR_Diary.NP", "Popup", "PopZoomHi", "10"))
-        PicMaxKensu = CInt(GetSetting("TRZR_Diary.NP", "Photo", "PicMaxKensu", CStr(99)))
+        PopZoomHi = CInt(GetSetting("TALNOREL_Diary.NP", "Popup", "PopZoomHi", "10"))
+        PicMaxKensu = CInt(GetSetting("TALNOREL_Diary.NP", "Photo", "PicMaxKensu", CStr(99)))
         ' Zero-based, so the default 99 gives slots 0 to 98.
         ReDim picPath(PicMaxKensu - 1)
 
         'v1.03での書き替えによるレジストリの移動(Printを作っていたら要追加)
-        pri = Split(GetSetting("TRZR_Diary.NP", "Popup", "meBound1", "0,0"), ",")
+        pri = Split(GetSetting("TALNOREL_Diary.NP", "Popup", "meBound1", "0,0"), ",")
         ' Runs only when meBound1 holds four comma-separated parts. The per-caller values are then
         ' deleted, so the Select below falls back to the current size and location.
         If pri.GetUpperBound(0) = 3 Then
             rKey = Microsoft.Win32.Registry.CurrentUser.OpenSubKey(
-                            "Software\VB and VBA Program Settings\TRZR_Diary.NP\Popup", True)
+                            "Software\VB and VBA Program Settings\TALNOREL_Diary.NP\Popup", True)
             If Not rKey Is Nothing Then
                 rKey.DeleteValue("meBound1", False)
                 rKey.DeleteValue("meBound2", False)
@@ -165,7 +166,7 @@ Partial Public Class FrmPopup
             End If
         End If
         rKey = Microsoft.Win32.Registry.CurrentUser.OpenSubKey(
-                        "Software\VB and VBA Program Settings\TRZR_Diary.NP\Popup", True)
+                        "Software\VB and VBA Program Settings\TALNOREL_Diary.NP\Popup", True)
         If Not rKey Is Nothing Then
             rKey.DeleteValue("FontName", False)
             rKey.DeleteValue("FontSize", False)
@@ -177,59 +178,59 @@ Partial Public Class FrmPopup
         Select Case DataType
             Case 1
                 Me.FmHealth = CType(Me.Owner, TormeVex.NX.frmMain)
-                pri = Split(GetSetting("TRZR_Diary.NP", "Popup", "meBound1", CStr(Me.Width & "," & Me.Height)), ",")
+                pri = Split(GetSetting("TALNOREL_Diary.NP", "Popup", "meBound1", CStr(Me.Width & "," & Me.Height)), ",")
                 Me.Size = New Point(pri(0), pri(1))
-                pri = Split(GetSetting("TRZR_Diary.NP", "Popup", "meLocation1", CStr(Me.Left & "," & Me.Top)), ",")
+                pri = Split(GetSetting("TALNOREL_Diary.NP", "Popup", "meLocation1", CStr(Me.Left & "," & Me.Top)), ",")
                 Me.Location = New Point(pri(0), pri(1))
             Case 2
-                pri = Split(GetSetting("TRZR_Diary.NP", "Popup", "meBound2", CStr(Me.Width & "," & Me.Height)), ",")
+                pri = Split(GetSetting("TALNOREL_Diary.NP", "Popup", "meBound2", CStr(Me.Width & "," & Me.Height)), ",")
                 Me.Size = New Point(pri(0), pri(1))
-                pri = Split(GetSetting("TRZR_Diary.NP", "Popup", "meLocation2", CStr(Me.Left & "," & Me.Top)), ",")
+                pri = Split(GetSetting("TALNOREL_Diary.NP", "Popup", "meLocation2", CStr(Me.Left & "," & Me.Top)), ",")
                 Me.Location = New Point(pri(0), pri(1))
             Case 3
-                pri = Split(GetSetting("TRZR_Diary.NP", "Popup", "meBound3", CStr(Me.Width & "," & Me.Height)), ",")
+                pri = Split(GetSetting("TALNOREL_Diary.NP", "Popup", "meBound3", CStr(Me.Width & "," & Me.Height)), ",")
                 Me.Size = New Point(pri(0), pri(1))
-                pri = Split(GetSetting("TRZR_Diary.NP", "Popup", "meLocation3", CStr(Me.Left & "," & Me.Top)), ",")
+                pri = Split(GetSetting("TALNOREL_Diary.NP", "Popup", "meLocation3", CStr(Me.Left & "," & Me.Top)), ",")
                 Me.Location = New Point(pri(0), pri(1))
             Case 4
                 Me.FmTableView = CType(Me.Owner, JaldaZa.NX.frmTableView)
-                pri = Split(GetSetting("TRZR_Diary.NP", "Popup", "meBound4", CStr(Me.Width & "," & Me.Height)), ",")
+                pri = Split(GetSetting("TALNOREL_Diary.NP", "Popup", "meBound4", CStr(Me.Width & "," & Me.Height)), ",")
                 Me.Size = New Point(pri(0), pri(1))
-                pri = Split(GetSetting("TRZR_Diary.NP", "Popup", "meLocation4", CStr(Me.Left & "," & Me.Top)), ",")
+                pri = Split(GetSetting("TALNOREL_Diary.NP", "Popup", "meLocation4", CStr(Me.Left & "," & Me.Top)), ",")
                 Me.Location = New Point(pri(0), pri(1))
             Case 5
                 Me.FmBatchView = CType(Me.Owner, JaldaZa.NX.frmBatchView)
-                pri = Split(GetSetting("TRZR_Diary.NP", "Popup", "meBound5", CStr(Me.Width & "," & Me.Height)), ",")
+                pri = Split(GetSetting("TALNOREL_Diary.NP", "Popup", "meBound5", CStr(Me.Width & "," & Me.Height)), ",")
                 Me.Size = New Point(pri(0), pri(1))
-                pri = Split(GetSetting("TRZR_Diary.NP", "Popup", "meLocation5", CStr(Me.Left & "," & Me.Top)), ",")
+                pri = Split(GetSetting("TALNOREL_Diary.NP", "Popup", "meLocation5", CStr(Me.Left & "," & Me.Top)), ",")
                 Me.Location = New Point(pri(0), pri(1))
             Case 6
                 Me.FmWeatherView = CType(Me.Owner, JaldaZa.NX.frmWeatherView)
-                pri = Split(GetSetting("TRZR_Diary.NP", "Popup", "meBound6", CStr(Me.Width & "," & Me.Height)), ",")
+                pri = Split(GetSetting("TALNOREL_Diary.NP", "Popup", "meBound6", CStr(Me.Width & "," & Me.Height)), ",")
                 Me.Size = New Point(pri(0), pri(1))
-                pri = Split(GetSetting("TRZR_Diary.NP", "Popup", "meLocation6", CStr(Me.Left & "," & Me.Top)), ",")
+                pri = Split(GetSetting("TALNOREL_Diary.NP", "Popup", "meLocation6", CStr(Me.Left & "," & Me.Top)), ",")
                 Me.Location = New Point(pri(0), pri(1))
             Case 7
                 Me.FmMain = Me.Owner
-                pri = Split(GetSetting("TRZR_Diary.NP", "Popup", "meBound7", CStr(Me.Width & "," & Me.Height)), ",")
+                pri = Split(GetSetting("TALNOREL_Diary.NP", "Popup", "meBound7", CStr(Me.Width & "," & Me.Height)), ",")
                 Me.Size = New Point(pri(0), pri(1))
-                pri = Split(GetSetting("TRZR_Diary.NP", "Popup", "meLocation7", CStr(Me.Left & "," & Me.Top)), ",")
+                pri = Split(GetSetting("TALNOREL_Diary.NP", "Popup", "meLocation7", CStr(Me.Left & "," & Me.Top)), ",")
                 Me.Location = New Point(pri(0), pri(1))
             Case 8
                 Me.FmSearch = CType(Me.Owner, JaldaZa.NX.frmSearch)
-                pri = Split(GetSetting("TRZR_Diary.NP", "Popup", "meBound8", CStr(Me.Width & "," & Me.Height)), ",")
+                pri = Split(GetSetting("TALNOREL_Diary.NP", "Popup", "meBound8", CStr(Me.Width & "," & Me.Height)), ",")
                 Me.Size = New Point(pri(0), pri(1))
-                pri = Split(GetSetting("TRZR_Diary.NP", "Popup", "meLocation8", CStr(Me.Left & "," & Me.Top)), ",")
+                pri = Split(GetSetting("TALNOREL_Diary.NP", "Popup", "meLocation8", CStr(Me.Left & "," & Me.Top)), ",")
                 Me.Location = New Point(pri(0), pri(1))
             Case 9
-                pri = Split(GetSetting("TRZR_Diary.NP", "Popup", "meBound9", CStr(Me.Width & "," & Me.Height)), ",")
+                pri = Split(GetSetting("TALNOREL_Diary.NP", "Popup", "meBound9", CStr(Me.Width & "," & Me.Height)), ",")
                 Me.Size = New Point(pri(0), pri(1))
-                pri = Split(GetSetting("TRZR_Diary.NP", "Popup", "meLocation9", CStr(Me.Left & "," & Me.Top)), ",")
+                pri = Split(GetSetting("TALNOREL_Diary.NP", "Popup", "meLocation9", CStr(Me.Left & "," & Me.Top)), ",")
                 Me.Location = New Point(pri(0), pri(1))
             Case 10
-                pri = Split(GetSetting("TRZR_Diary.NP", "Popup", "meBound10", CStr(Me.Width & "," & Me.Height)), ",")
+                pri = Split(GetSetting("TALNOREL_Diary.NP", "Popup", "meBound10", CStr(Me.Width & "," & Me.Height)), ",")
                 Me.Size = New Point(pri(0), pri(1))
-                pri = Split(GetSetting("TRZR_Diary.NP", "Popup", "meLocation10", CStr(Me.Left & "," & Me.Top)), ",")
+                pri = Split(GetSetting("TALNOREL_Diary.NP", "Popup", "meLocation10", CStr(Me.Left & "," & Me.Top)), ",")
                 Me.Location = New Point(pri(0), pri(1))
         End Select
 
@@ -419,40 +420,40 @@ Partial Public Class FrmPopup
         '位置とサイズ
         Select Case DataType
             Case 1
-                Call SaveSetting("TRZR_Diary.NP", "Popup", "meBound1", CStr(Me.Width & "," & Me.Height))
-                Call SaveSetting("TRZR_Diary.NP", "Popup", "meLocation1", CStr(Me.Left & "," & Me.Top))
+                Call SaveSetting("TALNOREL_Diary.NP", "Popup", "meBound1", CStr(Me.Width & "," & Me.Height))
+                Call SaveSetting("TALNOREL_Diary.NP", "Popup", "meLocation1", CStr(Me.Left & "," & Me.Top))
             Case 2
-                Call SaveSetting("TRZR_Diary.NP", "Popup", "meBound2", CStr(Me.Width & "," & Me.Height))
-                Call SaveSetting("TRZR_Diary.NP", "Popup", "meLocation2", CStr(Me.Left & "," & Me.Top))
+                Call SaveSetting("TALNOREL_Diary.NP", "Popup", "meBound2", CStr(Me.Width & "," & Me.Height))
+                Call SaveSetting("TALNOREL_Diary.NP", "Popup", "meLocation2", CStr(Me.Left & "," & Me.Top))
             Case 3
-                Call SaveSetting("TRZR_Diary.NP", "Popup", "meBound3", CStr(Me.Width & "," & Me.Height))
-                Call SaveSetting("TRZR_Diary.NP", "Popup", "meLocation3", CStr(Me.Left & "," & Me.Top))
+                Call SaveSetting("TALNOREL_Diary.NP", "Popup", "meBound3", CStr(Me.Width & "," & Me.Height))
+                Call SaveSetting("TALNOREL_Diary.NP", "Popup", "meLocation3", CStr(Me.Left & "," & Me.Top))
             Case 4
-                Call SaveSetting("TRZR_Diary.NP", "Popup", "meBound4", CStr(Me.Width & "," & Me.Height))
-                Call SaveSetting("TRZR_Diary.NP", "Popup", "meLocation4", CStr(Me.Left & "," & Me.Top))
+                Call SaveSetting("TALNOREL_Diary.NP", "Popup", "meBound4", CStr(Me.Width & "," & Me.Height))
+                Call SaveSetting("TALNOREL_Diary.NP", "Popup", "meLocation4", CStr(Me.Left & "," & Me.Top))
             Case 5
-                Call SaveSetting("TRZR_Diary.NP", "Popup", "meBound5", CStr(Me.Width & "," & Me.Height))
-                Call SaveSetting("TRZR_Diary.NP", "Popup", "meLocation5", CStr(Me.Left & "," & Me.Top))
+                Call SaveSetting("TALNOREL_Diary.NP", "Popup", "meBound5", CStr(Me.Width & "," & Me.Height))
+                Call SaveSetting("TALNOREL_Diary.NP", "Popup", "meLocation5", CStr(Me.Left & "," & Me.Top))
             Case 6
-                Call SaveSetting("TRZR_Diary.NP", "Popup", "meBound6", CStr(Me.Width & "," & Me.Height))
-                Call SaveSetting("TRZR_Diary.NP", "Popup", "meLocation6", CStr(Me.Left & "," & Me.Top))
+                Call SaveSetting("TALNOREL_Diary.NP", "Popup", "meBound6", CStr(Me.Width & "," & Me.Height))
+                Call SaveSetting("TALNOREL_Diary.NP", "Popup", "meLocation6", CStr(Me.Left & "," & Me.Top))
             Case 7
-                Call SaveSetting("TRZR_Diary.NP", "Popup", "meBound7", CStr(Me.Width & "," & Me.Height))
-                Call SaveSetting("TRZR_Diary.NP", "Popup", "meLocation7", CStr(Me.Left & "," & Me.Top))
+                Call SaveSetting("TALNOREL_Diary.NP", "Popup", "meBound7", CStr(Me.Width & "," & Me.Height))
+                Call SaveSetting("TALNOREL_Diary.NP", "Popup", "meLocation7", CStr(Me.Left & "," & Me.Top))
             Case 8
-                Call SaveSetting("TRZR_Diary.NP", "Popup", "meBound8", CStr(Me.Width & "," & Me.Height))
-                Call SaveSetting("TRZR_Diary.NP", "Popup", "meLocation8", CStr(Me.Left & "," & Me.Top))
+                Call SaveSetting("TALNOREL_Diary.NP", "Popup", "meBound8", CStr(Me.Width & "," & Me.Height))
+                Call SaveSetting("TALNOREL_Diary.NP", "Popup", "meLocation8", CStr(Me.Left & "," & Me.Top))
             Case 9
-                Call SaveSetting("TRZR_Diary.NP", "Popup", "meBound9", CStr(Me.Width & "," & Me.Height))
-                Call SaveSetting("TRZR_Diary.NP", "Popup", "meLocation9", CStr(Me.Left & "," & Me.Top))
+                Call SaveSetting("TALNOREL_Diary.NP", "Popup", "meBound9", CStr(Me.Width & "," & Me.Height))
+                Call SaveSetting("TALNOREL_Diary.NP", "Popup", "meLocation9", CStr(Me.Left & "," & Me.Top))
             Case 10
-                Call SaveSetting("TRZR_Diary.NP", "Popup", "meBound10", CStr(Me.Width & "," & Me.Height))
-                Call SaveSetting("TRZR_Diary.NP", "Popup", "meLocation10", CStr(Me.Left & "," & Me.Top))
+                Call SaveSetting("TALNOREL_Diary.NP", "Popup", "meBound10", CStr(Me.Width & "," & Me.Height))
+                Call SaveSetting("TALNOREL_Diary.NP", "Popup", "meLocation10", CStr(Me.Left & "," & Me.Top))
         End Select
 
         'v1.06 Args Popup delete
         rkey1 = Microsoft.Win32.Registry.CurrentUser.OpenSubKey(
-                        "Software\VB and VBA Program Settings\TRZR_Diary.NP\StartUp", True)
+                        "Software\VB and VBA Program Settings\TALNOREL_Diary.NP\StartUp", True)
         If Not rkey1 Is Nothing Then
             rkey1.DeleteValue("PopupPanelWidth", False)
             rkey1.DeleteValue("PopupPanelHeight", False)
@@ -461,7 +462,7 @@ Partial Public Class FrmPopup
             rkey1.Close()
         End If
         rkey2 = Microsoft.Win32.Registry.CurrentUser.OpenSubKey(
-                                   "Software\VB and VBA Program Settings\TRZR_Diary.NP\Popup", True)
+                                   "Software\VB and VBA Program Settings\TALNOREL_Diary.NP\Popup", True)
         If Not rkey2 Is Nothing Then
             rkey2.DeleteValue("PanelDistance", False)
             rkey2.DeleteValue("LayoutFlag", False)
@@ -1136,3 +1137,4 @@ Partial Public Class FrmPopup
         e.ToolTipSize = New Size(500, 50)
     End Sub
 End Class
+End Namespace

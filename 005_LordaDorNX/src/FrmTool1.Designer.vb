@@ -1,3 +1,4 @@
+Namespace LordaDor.NX
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Class FrmTool1
     Inherits System.Windows.Forms.Form
@@ -119,3 +120,4 @@ Partial Class FrmTool1
     Friend WithEvents Label4 As Label
     Friend WithEvents Label5 As Label
 End Class
+End Namespace

@@ -1,6 +1,7 @@
 Imports System.ComponentModel
 Imports System.Drawing.Drawing2D
 Imports LorraRia
+Namespace LordaDor.NX
 
 Public Class FrmTool1
     Private LoadSw As Boolean = False
@@ -118,11 +119,11 @@ Public Class FrmTool1
             Case "Popup"
                 ' The global value was already updated by the slider, so this only makes it
                 ' persistent.
-                SaveSetting("TRZR_Diary.NP", "Popup", "PopZoomHi", PopZoomHi.ToString)
+                SaveSetting("TALNOREL_Diary.NP", "Popup", "PopZoomHi", PopZoomHi.ToString)
                 SaveBtn.Enabled = False
                 Me.Close()
             Case "Favorite"
-                SaveSetting("TRZR_Diary.NP", "Favorite", "FavZoomHi", FavZoomHi.ToString)
+                SaveSetting("TALNOREL_Diary.NP", "Favorite", "FavZoomHi", FavZoomHi.ToString)
                 SaveBtn.Enabled = False
                 Me.Close()
         End Select
@@ -161,3 +162,4 @@ Public Class FrmTool1
 
 
 End Class
+End Namespace

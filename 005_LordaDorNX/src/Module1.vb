@@ -1,6 +1,7 @@
 Imports LorraRia
 Imports System.IO
 Imports System.Text
+Namespace LordaDor.NX
 Module Module1
 
     '■ペインに表示
@@ -397,3 +398,4 @@ Module Module1
         End Using
     End Function
 End Module
+End Namespace

@@ -4,6 +4,7 @@ Imports LorraRia
 Imports TRZR_LinkFile.NX
 Imports System.Drawing.Drawing2D
 Imports System.Xml
+Namespace LordaDor.NX
 
 
 Module Module2
@@ -645,3 +646,4 @@ Module Module2
 
 
 End Module
+End Namespace

@@ -1,3 +1,4 @@
+Namespace LordaDor.NX
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Class frmFavorite
     Inherits System.Windows.Forms.Form
@@ -921,3 +922,4 @@ Partial Class frmFavorite
     Friend WithEvents ToolTip2 As System.Windows.Forms.ToolTip
 
 End Class
+End Namespace

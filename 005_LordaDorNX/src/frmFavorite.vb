@@ -6,6 +6,7 @@ Imports LorraRia
 Imports TRZR_Help.NX
 Imports TRZR_LinkFile.NX
 Imports BelraRa.NX
+Namespace LordaDor.NX
 
 ''' <summary>
 ''' Favourites window. A folder is a "Title" element whose ID attribute is the folder name. An entry
@@ -99,7 +100,7 @@ Public Class frmFavorite
         BaseMiddleColor2 = colorComp.BaseMiddleColor2Pro
         BaseLightColor = colorComp.BaseLightColorPro
 
-        DarkMode = GetSetting("TRZR_Diary.NP", "StartUp", "DarkMode", CStr(False))
+        DarkMode = GetSetting("TALNOREL_Diary.NP", "StartUp", "DarkMode", CStr(False))
         ' ===== ダークモード対応 =====
         Dim dark As New LorraRia.DarkMode
         dark.ControlDarkMode(DarkMode, Me, BaseMiddleColor, BaseMiddleColor2, BaseLightColor)
@@ -132,7 +133,7 @@ Public Class frmFavorite
         Splitter1.BackColor = BaseMiddleColor2
         CheckBox1.BackColor = Color.Transparent
 
-        PicMaxKensu = GetSetting("TRZR_Diary.NP", "Photo", "PicMaxKensu", CStr(99))
+        PicMaxKensu = GetSetting("TALNOREL_Diary.NP", "Photo", "PicMaxKensu", CStr(99))
         ' PicMaxKensu defaults to 99, so PicPath runs 0 to 98.
         ReDim PicPath(0 To PicMaxKensu - 1)
 
@@ -166,8 +167,8 @@ Public Class frmFavorite
         Else
             Location = New Point(meLeft, meTop)
         End If
-        favoriteXmlFile = TRZR_Path + "favoriteXmlFile.xml"
-        favoriteXmlBackupFile = TRZR_Path + "favoriteXmlBackupFile.txt"
+        favoriteXmlFile = TALNOREL_Path + "favoriteXmlFile.xml"
+        favoriteXmlBackupFile = TALNOREL_Path + "favoriteXmlBackupFile.txt"
         favoriteXmlInitializeSub()
         ' Nodes sort by text within each parent, so "yyyy/MM/dd" entries sort by date. Back/next
         ' stepping follows this order, not the XML order.
@@ -266,7 +267,7 @@ Public Class frmFavorite
         ' SaveSetting stores its values under this registry path. These names are removed on every
         ' close. SelectNodePath, OpenSw, TreeviewWidth, FavZoomHi and the me* values used by this
         ' form are not among them.
-        Dim reg As Microsoft.Win32.RegistryKey = Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\VB And VBA Program Settings\TRZR_Diary.NP\Favorite", True)
+        Dim reg As Microsoft.Win32.RegistryKey = Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\VB And VBA Program Settings\TALNOREL_Diary.NP\Favorite", True)
         If reg IsNot Nothing Then
             '---削除
             reg.DeleteValue("Handle", False)
@@ -283,11 +284,11 @@ Public Class frmFavorite
         ' The backup only covers this session.
         If IO.File.Exists(favoriteXmlBackupFile) Then IO.File.Delete(favoriteXmlBackupFile)
         If TreeView1.SelectedNode Is Nothing Then
-            SaveSetting("TRZR_Diary.NP", "Favorite", "SelectNodePath", "")
+            SaveSetting("TALNOREL_Diary.NP", "Favorite", "SelectNodePath", "")
         Else
             ' NodeSelectSub needs an exact FullPath match next time. A node renamed or moved
             ' elsewhere is not found, and then nothing is selected.
-            SaveSetting("TRZR_Diary.NP", "Favorite", "SelectNodePath", TreeView1.SelectedNode.FullPath)
+            SaveSetting("TALNOREL_Diary.NP", "Favorite", "SelectNodePath", TreeView1.SelectedNode.FullPath)
         End If
 
         '開いているヘルプフォームがあれば閉じる
@@ -303,7 +304,7 @@ Public Class frmFavorite
         '---ツリービューの横幅を記録
         If LoadSw Then
             TreeviewWidth = Panel5.Width
-            SaveSetting("TRZR_Diary.NP", "Favorite", "TreeviewWidth", CStr(TreeviewWidth))
+            SaveSetting("TALNOREL_Diary.NP", "Favorite", "TreeviewWidth", CStr(TreeviewWidth))
         End If
     End Sub
 
@@ -368,7 +369,7 @@ Public Class frmFavorite
 
     Private Sub CheckBox1_MouseClick(sender As Object, e As MouseEventArgs) Handles CheckBox1.MouseClick
         TreeOpenSw = CheckBox1.Checked
-        SaveSetting("TRZR_Diary.NP", "Favorite", "OpenSw", CStr(CheckBox1.Checked))
+        SaveSetting("TALNOREL_Diary.NP", "Favorite", "OpenSw", CStr(CheckBox1.Checked))
     End Sub
 
     Private Sub TreeView1_BeforeExpand(sender As Object, e As TreeViewCancelEventArgs) Handles TreeView1.BeforeExpand
@@ -867,28 +868,28 @@ Public Class frmFavorite
     End Sub
 
     Private Sub FavregistrySub()
-        SelectNodePath = GetSetting("TRZR_Diary.NP", "Favorite", "SelectNodePath", "")
+        SelectNodePath = GetSetting("TALNOREL_Diary.NP", "Favorite", "SelectNodePath", "")
         ' The setting strings are converted implicitly to Boolean and Integer.
-        TreeOpenSw = GetSetting("TRZR_Diary.NP", "Favorite", "OpenSw", CStr(False))
+        TreeOpenSw = GetSetting("TALNOREL_Diary.NP", "Favorite", "OpenSw", CStr(False))
         ' The default is the designer splitter position, 250.
-        TreeviewWidth = GetSetting("TRZR_Diary.NP", "Favorite", "TreeviewWidth", CStr(Splitter1.Left))
-        FavZoomHi = CInt(GetSetting("TRZR_Diary.NP", "Favorite", "FavZoomHi", "10"))
+        TreeviewWidth = GetSetting("TALNOREL_Diary.NP", "Favorite", "TreeviewWidth", CStr(Splitter1.Left))
+        FavZoomHi = CInt(GetSetting("TALNOREL_Diary.NP", "Favorite", "FavZoomHi", "10"))
     End Sub
 
     Private Sub FavFormSizeLocationSub(para As String)
 
         Select Case para.ToLower
             Case "get"
-                Width = GetSetting("TRZR_Diary.NP", "Favorite", "meWidth", CStr(Width))
-                Height = GetSetting("TRZR_Diary.NP", "Favorite", "meHeight", CStr(Height))
-                meTop = GetSetting("TRZR_Diary.NP", "Favorite", "meTop", CStr(-1))
-                meLeft = GetSetting("TRZR_Diary.NP", "Favorite", "meLeft", CStr(-1))
+                Width = GetSetting("TALNOREL_Diary.NP", "Favorite", "meWidth", CStr(Width))
+                Height = GetSetting("TALNOREL_Diary.NP", "Favorite", "meHeight", CStr(Height))
+                meTop = GetSetting("TALNOREL_Diary.NP", "Favorite", "meTop", CStr(-1))
+                meLeft = GetSetting("TALNOREL_Diary.NP", "Favorite", "meLeft", CStr(-1))
             Case "set"
 
-                SaveSetting("TRZR_Diary.NP", "Favorite", "meWidth", CStr(Width))
-                SaveSetting("TRZR_Diary.NP", "Favorite", "meHeight", CStr(Height))
-                SaveSetting("TRZR_Diary.NP", "Favorite", "meTop", CStr(Top))
-                SaveSetting("TRZR_Diary.NP", "Favorite", "meLeft", CStr(Left))
+                SaveSetting("TALNOREL_Diary.NP", "Favorite", "meWidth", CStr(Width))
+                SaveSetting("TALNOREL_Diary.NP", "Favorite", "meHeight", CStr(Height))
+                SaveSetting("TALNOREL_Diary.NP", "Favorite", "meTop", CStr(Top))
+                SaveSetting("TALNOREL_Diary.NP", "Favorite", "meLeft", CStr(Left))
         End Select
     End Sub
 
@@ -1449,3 +1450,4 @@ Public Class frmFavorite
     End Sub
 
 End Class
+End Namespace

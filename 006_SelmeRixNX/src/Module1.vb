@@ -1,3 +1,4 @@
+Namespace SelmeRix.NX
 Module Module1
     Public fmSBackup As frmSBackup
     Public fmSRestore As frmSRestore
@@ -185,3 +186,4 @@ Module Module1
     End Sub
 
 End Module
+End Namespace

@@ -1,3 +1,4 @@
+Namespace SelmeRix.NX
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Class frmRegBackup
     Inherits System.Windows.Forms.Form
@@ -167,3 +168,4 @@ Partial Class frmRegBackup
     Friend WithEvents tsHelp As System.Windows.Forms.ToolStripButton
     Friend WithEvents ToolStripLabel1 As System.Windows.Forms.ToolStripLabel
 End Class
+End Namespace

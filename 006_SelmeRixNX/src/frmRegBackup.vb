@@ -3,6 +3,7 @@ Imports System.Text
 Imports Microsoft.Win32
 Imports LorraRia
 Imports TRZR_Help.NX
+Namespace SelmeRix.NX
 
 Public Class frmRegBackup
     Dim fmRegBackup As frmRegBackup
@@ -30,7 +31,7 @@ Public Class frmRegBackup
         Call CommonInitializeSub(cwi)
 
         ' Falls back to "False" when the setting has never been saved.
-        DarkMode = GetSetting(appName:="TRZR_Diary.NP",
+        DarkMode = GetSetting(appName:="TALNOREL_Diary.NP",
                                                 section:="StartUp",
                                                 key:="DarkMode", defaultValue:="False")
         Dim pDarkMode As New LorraRia.DarkMode
@@ -127,13 +128,13 @@ Public Class frmRegBackup
             Dim wFile As StreamWriter = New StreamWriter(FileName, False, System.Text.Encoding.GetEncoding("Shift_JIS"))
 
             'キー一覧を取得
-            Dim regKey As RegistryKey = Registry.CurrentUser.OpenSubKey("Software\VB and VBA Program Settings\" & "TRZR_Diary.NP", False)
+            Dim regKey As RegistryKey = Registry.CurrentUser.OpenSubKey("Software\VB and VBA Program Settings\" & "TALNOREL_Diary.NP", False)
 
             If Not regKey Is Nothing Then
                 Dim oKeys() As String = regKey.GetSubKeyNames          'レジストリキー名の配列を取得
                 Dim oKey As String
                 For Each oKey In oKeys
-                    Dim FullPath As String = "Software\VB and VBA Program Settings\TRZR_Diary.NP\" & oKey
+                    Dim FullPath As String = "Software\VB and VBA Program Settings\TALNOREL_Diary.NP\" & oKey
                     Dim regKey2 As RegistryKey = Registry.CurrentUser.OpenSubKey(FullPath, False)
                     If Not regKey2 Is Nothing Then
                         Dim oValues() As String = regKey2.GetValueNames         'フルパスを指定してレジストリ値名の配列を取得
@@ -186,3 +187,4 @@ Public Class frmRegBackup
         e.ToolTipSize = New Size(Width, Height)
     End Sub
 End Class
+End Namespace

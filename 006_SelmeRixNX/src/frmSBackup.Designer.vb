@@ -1,3 +1,4 @@
+Namespace SelmeRix.NX
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Class frmSBackup
     Inherits System.Windows.Forms.Form
@@ -504,3 +505,4 @@ Partial Class frmSBackup
     Friend WithEvents ToolStripLabel1 As ToolStripLabel
     Friend WithEvents tsLabel1 As ToolStripLabel
 End Class
+End Namespace

@@ -2,9 +2,10 @@ Option Strict Off
 Option Explicit On
 Imports LorraRia
 Imports TRZR_Help.NX
+Namespace SelmeRix.NX
 
 ''' <summary>
-''' Modal dialog that copies everything under TRZR_Path into a new time-stamped subfolder of
+''' Modal dialog that copies everything under TALNOREL_Path into a new time-stamped subfolder of
 ''' BkupFolder, then deletes the oldest subfolders beyond BkupLoop.
 ''' </summary>
 Public Class frmSBackup
@@ -42,7 +43,7 @@ Public Class frmSBackup
         registrySub()
 
         'ルートフォルダーが存在するか確認
-        If Not System.IO.Directory.Exists(TRZR_Path) Then
+        If Not System.IO.Directory.Exists(TALNOREL_Path) Then
             MsgBox("徒然Diary.NXのルートフォルダが存在しないため処理を継続できません", MsgBoxStyle.Information, "徒然Diary.NX")
 
             Me.Close()
@@ -54,7 +55,7 @@ Public Class frmSBackup
 
         ' The setting is stored as the text "True" or "False"; with nothing stored it defaults to
         ' "False".
-        DarkMode = CBool(GetSetting("TRZR_Diary.NP", "StartUp", "DarkMode", "False"))
+        DarkMode = CBool(GetSetting("TALNOREL_Diary.NP", "StartUp", "DarkMode", "False"))
         Dim DarkmodeClass As New LorraRia.DarkMode
         DarkmodeClass.ControlDarkMode(DarkMode, Me, BaseMiddleColor, BaseMiddleColor2, BaseLightColor)
         DarkmodeClass.DarkMode_DataGridView_Sub(DarkMode, DataGridView1, BaseMiddleColor, BaseMiddleColor2)
@@ -62,8 +63,8 @@ Public Class frmSBackup
         '初期値を設定
         TextBox1.BackColor = IIf(DarkMode, BaseLightColor, Color.White)
         ' Defaults to keeping 5 backups when nothing is stored.
-        BkupLoop = CInt(GetSetting("TRZR_Diary.NP", "Backup", "BkupLoop", 5))
-        BkupFolder = GetSetting("TRZR_Diary.NP", "Backup", "BkupFolder", "")
+        BkupLoop = CInt(GetSetting("TALNOREL_Diary.NP", "Backup", "BkupLoop", 5))
+        BkupFolder = GetSetting("TALNOREL_Diary.NP", "Backup", "BkupFolder", "")
         obj = New CompactPath(BkupFolder, TextBox1, Me)
         TextBox1.Text = obj.CompactPathStringPro
         obj = Nothing
@@ -108,7 +109,7 @@ Public Class frmSBackup
     '------------------------------
     Private Sub frmSBackup_Closing(ByVal sender As System.Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles Me.Closing
         ' The generation count is saved only when the form closes.
-        SaveSetting("TRZR_Diary.NP", "Backup", "BkupLoop", CStr(NumericUpDown1.Value))
+        SaveSetting("TALNOREL_Diary.NP", "Backup", "BkupLoop", CStr(NumericUpDown1.Value))
 
         fmSBackup.Dispose()
         fmSBackup = Nothing
@@ -171,7 +172,7 @@ Public Class frmSBackup
                 TextBox1.Text = obj.CompactPathStringPro
                 obj = Nothing
                 ToolTip1.SetToolTip(TextBox1, BkupFolder)
-                SaveSetting("TRZR_Diary.NP", "Backup", "BkupFolder", BkupFolder)
+                SaveSetting("TALNOREL_Diary.NP", "Backup", "BkupFolder", BkupFolder)
 
                 '履歴を読込
                 BkupHistoryReadAndDispSub("")
@@ -313,7 +314,7 @@ Public Class frmSBackup
         Application.DoEvents()
 
         'バックアップに必要な容量を計測
-        Dim backupSize As Long = Int(getFolderSize(TRZR_Path) / 1024)
+        Dim backupSize As Long = Int(getFolderSize(TALNOREL_Path) / 1024)
 
         'バックアップ先の空き容量
         Dim di As New System.IO.DriveInfo(BkupFolder)
@@ -338,13 +339,13 @@ Public Class frmSBackup
             tsLabel1.Text = "ファイル件数をカウントしています"
             Application.DoEvents()
             'ファイル数をカウント
-            fCtr2 = FileCount(TRZR_Path)
+            fCtr2 = FileCount(TALNOREL_Path)
 
             tsLabel1.Text = "バックアップ中です"
             Application.DoEvents()
             fCtr1 = 0
             'フォルダ内ファイル書き込み
-            FolderFileCopySub(TRZR_Path)
+            FolderFileCopySub(TALNOREL_Path)
         Catch ex As Exception
             ' Copy errors are shown and absorbed here, so BackupGoSub still trims old generations
             ' and shows its completion message.
@@ -365,17 +366,17 @@ Public Class frmSBackup
         Next
 
         For Each stFilePath As String In System.IO.Directory.GetFiles(fo)
-            ' Mid removes the TRZR_Path prefix, so TRZR_Path\Data becomes \Data under subFolder. A
+            ' Mid removes the TALNOREL_Path prefix, so TALNOREL_Path\Data becomes \Data under subFolder. A
             ' target folder is created only when it holds a file, so empty source folders are not
             ' copied.
-            If Not System.IO.Directory.Exists(subFolder & "\" & Mid(fo, Len(TRZR_Path) + 1)) Then
-                System.IO.Directory.CreateDirectory(subFolder & "\" & Mid(fo, Len(TRZR_Path) + 1))
+            If Not System.IO.Directory.Exists(subFolder & "\" & Mid(fo, Len(TALNOREL_Path) + 1)) Then
+                System.IO.Directory.CreateDirectory(subFolder & "\" & Mid(fo, Len(TALNOREL_Path) + 1))
             End If
 
             'ファイルをコピーする
             fCtr1 += 1
             ' File.Copy does not overwrite, so a file already in subFolder makes it throw.
-            System.IO.File.Copy(stFilePath, subFolder & "\" & Mid(stFilePath, Len(TRZR_Path) + 1))
+            System.IO.File.Copy(stFilePath, subFolder & "\" & Mid(stFilePath, Len(TALNOREL_Path) + 1))
             ' With 37 of 200 copied, 18.5 rounds to even and gives 18. fCtr2 is never zero here
             ' because this line runs only when a file exists.
             ProgressBar1.Value = CInt(fCtr1 * 100 / fCtr2)
@@ -459,3 +460,4 @@ Public Class frmSBackup
         e.ToolTipSize = New Size(500, 50)
     End Sub
 End Class
+End Namespace

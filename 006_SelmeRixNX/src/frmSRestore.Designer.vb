@@ -1,3 +1,4 @@
+Namespace SelmeRix.NX
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()>
 Partial Class frmSRestore
     Inherits System.Windows.Forms.Form
@@ -509,3 +510,4 @@ Partial Class frmSRestore
     Friend WithEvents ToolStripLabel1 As ToolStripLabel
     Friend WithEvents tsLabel1 As ToolStripLabel
 End Class
+End Namespace

@@ -2,6 +2,7 @@ Imports System.ComponentModel
 Imports System.IO
 Imports LorraRia
 Imports TALNOREL_Help.NX
+Namespace SelmeRix.NX
 
 Public Class frmSRestore
     Private TALNORELFolder As String
@@ -285,3 +286,4 @@ Public Class frmSRestore
         e.ToolTipSize = New Size(500, 50)
     End Sub
 End Class
+End Namespace

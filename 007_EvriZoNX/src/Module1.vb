@@ -1,6 +1,7 @@
 Imports System.Xml
 Imports LorraRia
 Imports System.IO
+Namespace EvriZo.NX
 
 Module Module1
 
@@ -43,10 +44,10 @@ Module Module1
     End Enum
 
     Public Sub CommonRegistryGetSub() 'Registry情報取得
-        TRZR_Path = GetSetting("TRZR_Diary.NP", "StartUp", "PATH", "")
+        TRZR_Path = GetSetting("TALNOREL_Diary.NP", "StartUp", "PATH", "")
         ' The colour is stored as a VB hex string, and FromWin32 reads its low byte as red, so
         ' "&H0000FF" gives pure red.
-        MainBgColor = ColorTranslator.FromWin32(CInt(GetSetting("TRZR_Diary.NP", "design", "MainBgColor", "&H888888")))
+        MainBgColor = ColorTranslator.FromWin32(CInt(GetSetting("TALNOREL_Diary.NP", "design", "MainBgColor", "&H888888")))
     End Sub
 
     Public Sub CommonInitializeSub(ByRef Mee As Form)
@@ -217,3 +218,4 @@ Module Module1
 
 #End Region
 End Module
+End Namespace

@@ -1,3 +1,4 @@
+Namespace EvriZo.NX
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Class frmVideoList
     Inherits System.Windows.Forms.Form
@@ -577,3 +578,4 @@ Partial Class frmVideoList
     Friend WithEvents Label5 As System.Windows.Forms.Label
     Friend WithEvents Label6 As System.Windows.Forms.Label
 End Class
+End Namespace

@@ -4,6 +4,7 @@ Imports System.Text
 Imports System.IO
 Imports Microsoft.Win32
 Imports System.Xml
+Namespace EvriZo.NX
 
 Public Class frmVideoList
     Private LoadSw As Boolean = False
@@ -89,7 +90,7 @@ Public Class frmVideoList
 
     Private Sub frmVideoList_Load(sender As Object, e As EventArgs) Handles Me.Load
 
-        DarkMode = CBool(GetSetting("TRZR_Diary.NP", "StartUp", "DarkMode", False))
+        DarkMode = CBool(GetSetting("TALNOREL_Diary.NP", "StartUp", "DarkMode", False))
 
         Dim dmforms As New LorraRia.DarkMode
         dmforms.ControlDarkMode(DarkMode, Me, BaseMiddleColor, BaseMiddleColor2, BaseLightColor)
@@ -118,7 +119,7 @@ Public Class frmVideoList
         ' (130, 350), with the tip at screen y 600.
         Me.Location = New Point(pTStrip3Loc.X + 30, pTStrip3Loc.Y + pHeight - sizez)
 
-        TextBox3.Font = New System.Drawing.Font(TextBox3.Font.Name, CInt(GetSetting("TRZR_Diary.NP", "StartUp", "CmtFontSize", "10")))
+        TextBox3.Font = New System.Drawing.Font(TextBox3.Font.Name, CInt(GetSetting("TALNOREL_Diary.NP", "StartUp", "CmtFontSize", "10")))
 
         OpeBtn.Image = My.Resources.RunBtn
         OpeBtnImage = "Run"
@@ -132,7 +133,7 @@ Public Class frmVideoList
         '起動時の初期化
         Call EntryInitSub1()
 
-        PhotoKeywordXmlFile = GetSetting("TRZR_Diary.NP", "StartUp", "PATH", "") & "PhotoKeywordXmlFile.xml"
+        PhotoKeywordXmlFile = GetSetting("TALNOREL_Diary.NP", "StartUp", "PATH", "") & "PhotoKeywordXmlFile.xml"
 
         Call PhotoKeywordXmlReadSub()
 
@@ -290,7 +291,7 @@ Public Class frmVideoList
         End Try
 
         'タイトルバーの大きさ等をレジストリから削除する
-        Dim RegKey As RegistryKey = Registry.CurrentUser.OpenSubKey("Software\VB and VBA Program Settings\TRZR_Diary.NP\VideoInfo", True)
+        Dim RegKey As RegistryKey = Registry.CurrentUser.OpenSubKey("Software\VB and VBA Program Settings\TALNOREL_Diary.NP\VideoInfo", True)
         If RegKey IsNot Nothing Then
             RegKey.DeleteValue("MeTop", False)
             RegKey.DeleteValue("MeLeft", False)
@@ -1265,7 +1266,7 @@ Public Class frmVideoList
                 newLnk.AutoSize = True
                 newLnk.Cursor = System.Windows.Forms.Cursors.Hand
                 newLnk.LinkBehavior = System.Windows.Forms.LinkBehavior.HoverUnderline
-                newLnk.Font = New System.Drawing.Font("Meiryo UI", CInt(GetSetting("TRZR_Diary.NP", "StartUp", "CmtFontSize", "10")))
+                newLnk.Font = New System.Drawing.Font("Meiryo UI", CInt(GetSetting("TALNOREL_Diary.NP", "StartUp", "CmtFontSize", "10")))
                 newLnk.Text = xmlnode.InnerText
                 newLnk.LinkColor = IIf(DarkMode, Color.White, Color.Blue)
                 AddHandler newLnk.Click, AddressOf LnkLabel_Click	' イベントハンドラ定義
@@ -1300,3 +1301,4 @@ Public Class frmVideoList
 
     End Sub
 End Class
+End Namespace

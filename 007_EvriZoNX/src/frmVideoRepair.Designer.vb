@@ -1,3 +1,4 @@
+Namespace EvriZo.NX
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Class frmVideoRepair
     Inherits System.Windows.Forms.Form
@@ -515,3 +516,4 @@ Partial Class frmVideoRepair
     Friend WithEvents tsHelp As ToolStripButton
     Friend WithEvents ToolStripLabel1 As ToolStripLabel
 End Class
+End Namespace

@@ -10,6 +10,7 @@ Imports System.Environment
 Imports System.Xml
 Imports LorraRia
 Imports TRZR_Help.NX
+Namespace EvriZo.NX
 
 Public Class frmVideoRepair
     Private LoadSw As Boolean
@@ -42,7 +43,7 @@ Public Class frmVideoRepair
     End Sub
 
     Private Sub frmLinkRepair_Load(sender As Object, e As EventArgs) Handles MyBase.Load
-        DarkMode = GetSetting("TRZR_Diary.NP", "StartUp", "DarkMode", False)
+        DarkMode = GetSetting("TALNOREL_Diary.NP", "StartUp", "DarkMode", False)
         Dim dkm As New LorraRia.DarkMode
 
         dkm.ControlDarkMode(DarkMode, Me, BaseMiddleColor, BaseMiddleColor2, BaseLightColor)
@@ -58,10 +59,10 @@ Public Class frmVideoRepair
         LoadSw = False '最初の表示時のFrmResizeイベントを無視
 
         'ウインドウのサイズと位置を復元する。
-        Me.Width = GetSetting("TRZR_Diary.NP", "VideoRepair", "meWidth", Me.Width)
-        Me.Height = GetSetting("TRZR_Diary.NP", "VideoRepair", "meHeight", Me.Height)
-        Me.Top = GetSetting("TRZR_Diary.NP", "VideoRepair", "meTop", Me.Top)
-        Me.Left = GetSetting("TRZR_Diary.NP", "VideoRepair", "meLeft", Me.Left)
+        Me.Width = GetSetting("TALNOREL_Diary.NP", "VideoRepair", "meWidth", Me.Width)
+        Me.Height = GetSetting("TALNOREL_Diary.NP", "VideoRepair", "meHeight", Me.Height)
+        Me.Top = GetSetting("TALNOREL_Diary.NP", "VideoRepair", "meTop", Me.Top)
+        Me.Left = GetSetting("TALNOREL_Diary.NP", "VideoRepair", "meLeft", Me.Left)
 
         DataGridViewInitSub()
 
@@ -145,10 +146,10 @@ Public Class frmVideoRepair
         End If
 
         'ウインドウのサイズと位置を保存する。
-        SaveSetting("TRZR_Diary.NP", "VideoRepair", "meWidth", Me.Width)
-        SaveSetting("TRZR_Diary.NP", "VideoRepair", "meHeight", Me.Height)
-        SaveSetting("TRZR_Diary.NP", "VideoRepair", "meTop", Me.Top)
-        SaveSetting("TRZR_Diary.NP", "VideoRepair", "meLeft", Me.Left)
+        SaveSetting("TALNOREL_Diary.NP", "VideoRepair", "meWidth", Me.Width)
+        SaveSetting("TALNOREL_Diary.NP", "VideoRepair", "meHeight", Me.Height)
+        SaveSetting("TALNOREL_Diary.NP", "VideoRepair", "meTop", Me.Top)
+        SaveSetting("TALNOREL_Diary.NP", "VideoRepair", "meLeft", Me.Left)
 
         ' Only the first open frmHelp is closed.
         For Each f As Form In System.Windows.Forms.Application.OpenForms
@@ -595,7 +596,7 @@ Public Class frmVideoRepair
     End Sub
 
     Private Sub lookBtn_Click(sender As Object, e As EventArgs) Handles lookBtn.Click
-        Dim iniFolderPath As Object = GetSetting("TRZR_Diary.NP", "VideoRepair", "fileLinkIniFolderPath", 17)
+        Dim iniFolderPath As Object = GetSetting("TALNOREL_Diary.NP", "VideoRepair", "fileLinkIniFolderPath", 17)
 
         If RadioButton1.Checked = True Then
             Using fld As FolderBrowserDialog = New FolderBrowserDialog
@@ -612,7 +613,7 @@ Public Class frmVideoRepair
                     End If
                     ToolTip1.SetToolTip(Label2, Label2.Text)
                     ' The raw selected path is stored as the start folder for the next browse.
-                    SaveSetting("TRZR_Diary.NP", "VideoRepair", "fileLinkIniFolderPath", fld.SelectedPath)
+                    SaveSetting("TALNOREL_Diary.NP", "VideoRepair", "fileLinkIniFolderPath", fld.SelectedPath)
                 End If
             End Using
         ElseIf RadioButton2.Checked = True Then
@@ -689,3 +690,4 @@ Public Class frmVideoRepair
         e.ToolTipSize = New Size(500, 50)
     End Sub
 End Class
+End Namespace

@@ -1,3 +1,4 @@
+Namespace EvriZo.NX
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Class frmVideoSearch
     Inherits System.Windows.Forms.Form
@@ -447,3 +448,4 @@ Partial Class frmVideoSearch
     Friend WithEvents ToolStripLabel1 As ToolStripLabel
     Friend WithEvents tsHelp As ToolStripButton
 End Class
+End Namespace

@@ -1,6 +1,7 @@
 Imports System.ComponentModel
 Imports System.Drawing.Drawing2D
 Imports System.Globalization
+Namespace EvriZo.NX
 
 Public Class frmVideoSearch
     Dim LoadSw As Boolean = False
@@ -26,7 +27,7 @@ Public Class frmVideoSearch
         '
         '　コントロールの初期設定
         CommonRegistryGetSub()
-        VideoInfoFolderPath = TALNOREL_Path + "VideoInfoFolder\"
+        VideoInfoFolderPath = TRZR_Path + "VideoInfoFolder\"
 
         CommonInitializeSub(Me)
 
@@ -707,3 +708,4 @@ Public Class frmVideoSearch
     End Sub
 
 End Class
+End Namespace

@@ -1,4 +1,5 @@
 Imports System.Runtime.InteropServices
+Namespace PelreNix.NX
 
 ''' <summary>
 ''' Holds only the most recent capture; each CaptureScreen call replaces it.
@@ -44,3 +45,4 @@ Module MdHardCopy
         hg.ReleaseHdc(dgh)
     End Sub
 End Module
+End Namespace

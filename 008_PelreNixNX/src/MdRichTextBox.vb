@@ -1,4 +1,6 @@
 Imports LorraRia
+Imports LorraRia.SendMessageAPI
+Namespace PelreNix.NX
 
 Module MdRichTextBox
 
@@ -164,3 +166,4 @@ Module MdRichTextBox
     End Function
 
 End Module
+End Namespace

@@ -1,6 +1,8 @@
 Imports LorraRia
+Imports LorraRia.SendMessageAPI
 Imports TALNOREL_PhotoPrnt.NX
 Imports System.IO
+Namespace PelreNix.NX
 
 Module Module1
 
@@ -183,3 +185,4 @@ Module Module1
     End Sub
 
 End Module
+End Namespace

@@ -1,3 +1,4 @@
+Namespace PelreNix.NX
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Class frmIconImageAdd
     Inherits System.Windows.Forms.Form
@@ -233,3 +234,4 @@ Partial Class frmIconImageAdd
     Friend WithEvents tsHelp As ToolStripButton
     Friend WithEvents FlowLayoutPanel1 As FlowLayoutPanel
 End Class
+End Namespace

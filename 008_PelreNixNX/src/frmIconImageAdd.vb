@@ -1,4 +1,5 @@
 Imports System.IO, System.Xml
+Namespace PelreNix.NX
 ''' <summary>
 ''' Each icon is a PictureBox in FlowLayoutPanel1. Its Tag is "path&lt;Tab&gt;comment", and a
 ''' non-Nothing BackgroundImage marks it hidden. The panel's child order is the order written to the
@@ -35,7 +36,7 @@ Public Class frmIconImageAdd
     End Sub
 
     Private Sub frmIconImage_Load(sender As Object, e As EventArgs) Handles Me.Load
-        DarkMode = GetSetting("TRZR_Diary.NP", "StartUp", "DarkMode", "False")
+        DarkMode = GetSetting("TALNOREL_Diary.NP", "StartUp", "DarkMode", "False")
         Dim db As New LorraRia.DarkMode
         db.ControlDarkMode(DarkMode, Me, BaseMiddleColor, BaseMiddleColor2, BaseLightColor)
         db.DarkMode_ContextMenuStrip_Sub(DarkMode, ContextMenuStrip1, BaseMiddleColor2)
@@ -652,20 +653,20 @@ Koko:
             Case "Get"
                 ' GetSetting returns text, and the current value is the default when nothing is
                 ' stored.
-                Me.Left = GetSetting("TRZR_Diary.NP", "IconImage", "LeftPos", Me.Left)
-                Me.Top = GetSetting("TRZR_Diary.NP", "IconImage", "TopPos", Me.Top)
-                Me.Height = GetSetting("TRZR_Diary.NP", "IconImage", "meHeight", Me.Height)
-                Me.Width = GetSetting("TRZR_Diary.NP", "IconImage", "meWidth", Me.Width)
+                Me.Left = GetSetting("TALNOREL_Diary.NP", "IconImage", "LeftPos", Me.Left)
+                Me.Top = GetSetting("TALNOREL_Diary.NP", "IconImage", "TopPos", Me.Top)
+                Me.Height = GetSetting("TALNOREL_Diary.NP", "IconImage", "meHeight", Me.Height)
+                Me.Width = GetSetting("TALNOREL_Diary.NP", "IconImage", "meWidth", Me.Width)
             Case "Save"
                 '位置を保存
-                SaveSetting("TRZR_Diary.NP", "IconImage", "LeftPos", Me.Left)
-                SaveSetting("TRZR_Diary.NP", "IconImage", "TopPos", Me.Top)
-                SaveSetting("TRZR_Diary.NP", "IconImage", "meHeight", Me.Height)
-                SaveSetting("TRZR_Diary.NP", "IconImage", "meWidth", Me.Width)
+                SaveSetting("TALNOREL_Diary.NP", "IconImage", "LeftPos", Me.Left)
+                SaveSetting("TALNOREL_Diary.NP", "IconImage", "TopPos", Me.Top)
+                SaveSetting("TALNOREL_Diary.NP", "IconImage", "meHeight", Me.Height)
+                SaveSetting("TALNOREL_Diary.NP", "IconImage", "meWidth", Me.Width)
         End Select
 
         Dim RegKey As Microsoft.Win32.RegistryKey =
-            Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\VB and VBA Program Settings\TRZR_Diary.NP\IconImage", True)
+            Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\VB and VBA Program Settings\TALNOREL_Diary.NP\IconImage", True)
         If RegKey IsNot Nothing Then
             ' Passing False makes DeleteValue do nothing when the value is absent.
             RegKey.DeleteValue("HelpVisible", False)
@@ -852,3 +853,4 @@ Koko:
     End Sub
 
 End Class
+End Namespace

@@ -1,3 +1,4 @@
+Namespace PelreNix.NX
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Class frmLinkUpdate
     Inherits System.Windows.Forms.Form
@@ -635,3 +636,4 @@ Partial Class frmLinkUpdate
     Friend WithEvents TsHelp As ToolStripButton
     Friend WithEvents ToolStripSeparator2 As ToolStripSeparator
 End Class
+End Namespace

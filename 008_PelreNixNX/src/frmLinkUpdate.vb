@@ -4,6 +4,7 @@ Imports System.IO
 Imports LorraRia
 Imports TRZR_LinkFile.NX
 Imports TRZR_Help.NX
+Namespace PelreNix.NX
 
 Public Class frmLinkUpdate
     Private Loadsw As Boolean = False
@@ -77,7 +78,7 @@ Public Class frmLinkUpdate
     End Property
 
     Private Sub frmLinkUpdate_Load(sender As Object, e As EventArgs) Handles Me.Load
-        DarkMode = CBool(GetSetting("TRZR_Diary.NP", "StartUp", "DarkMode", "False"))
+        DarkMode = CBool(GetSetting("TALNOREL_Diary.NP", "StartUp", "DarkMode", "False"))
         Dim darkMode1 As New LorraRia.DarkMode
         darkMode1.ControlDarkMode(DarkMode, Me, BaseMiddleColor, BaseMiddleColor2, BaseMiddleColor2)
 
@@ -197,7 +198,7 @@ Handles Me.Closing
     End Sub
 
     Private Sub LookBtn1_Click(sender As Object, e As EventArgs) Handles LookBtn1_0.Click, LookBtn1_2.Click, LookBtn1_1.Click
-        Dim strIniFilePath = GetSetting("TRZR_Diary.NP", "fileLink", "fileLinkIniFilePath", Path.GetPathRoot(Application.StartupPath))
+        Dim strIniFilePath = GetSetting("TALNOREL_Diary.NP", "fileLink", "fileLinkIniFilePath", Path.GetPathRoot(Application.StartupPath))
         ' The slot index is the last character of the control's Name, not of the field name. So
         ' the designer Names ("ClearBtn_0", "LookBtn1_2" and so on) must keep ending in a single
         ' digit from 0 to 2.
@@ -228,7 +229,7 @@ Handles Me.Closing
                     TsSave.Enabled = True
                     TsLabel1.Text = "見出しを入力して下さい"
                     ' The next file dialog opens in the folder of the file just chosen.
-                    SaveSetting("TRZR_Diary.NP", "fileLink", "fileLinkIniFilePath", Directory.GetParent(ofd.FileName).ToString)
+                    SaveSetting("TALNOREL_Diary.NP", "fileLink", "fileLinkIniFilePath", Directory.GetParent(ofd.FileName).ToString)
                 End If
                 TextBox1(Idx).Select()
             End With
@@ -237,7 +238,7 @@ Handles Me.Closing
     End Sub
 
     Private Sub LookBtn2_Click(sender As Object, e As EventArgs) Handles LookBtn2_0.Click, LookBtn2_2.Click, LookBtn2_1.Click
-        Dim strIniFilePath = GetSetting("TRZR_Diary.NP", "fileLink", "fileLinkIniFolderPath", CType(Environment.SpecialFolder.MyComputer, String))
+        Dim strIniFilePath = GetSetting("TALNOREL_Diary.NP", "fileLink", "fileLinkIniFolderPath", CType(Environment.SpecialFolder.MyComputer, String))
         Dim Idx As Integer = CInt(Microsoft.VisualBasic.Right(CType(sender, Button).Name, 1))
 
         Using ofd As FolderBrowserDialog = New FolderBrowserDialog
@@ -268,7 +269,7 @@ Handles Me.Closing
                     Catch ex As Exception
                         strPathFile = ofd.SelectedPath
                     End Try
-                    SaveSetting("TRZR_Diary.NP", "fileLink", "fileLinkIniFolderPath", strPathFile)
+                    SaveSetting("TALNOREL_Diary.NP", "fileLink", "fileLinkIniFolderPath", strPathFile)
                 End If
                 TextBox1(Idx).Select()
             End With
@@ -501,3 +502,4 @@ Handles ToolTip1.Popup
     Private Const AW_SLIDE As Integer = &H40000
     Private Const AW_BLEND As Integer = &H80000
 End Class
+End Namespace

@@ -1,3 +1,4 @@
+Namespace PelreNix.NX
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Class frmStrTemplate
     Inherits System.Windows.Forms.Form
@@ -780,3 +781,4 @@ Partial Class frmStrTemplate
     Friend WithEvents tsLabel1 As System.Windows.Forms.ToolStripLabel
     Friend WithEvents ToolTip2 As System.Windows.Forms.ToolTip
 End Class
+End Namespace

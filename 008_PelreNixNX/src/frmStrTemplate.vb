@@ -1,4 +1,5 @@
 Imports System.IO
+Namespace PelreNix.NX
 
 ''' <summary>
 ''' String-template window. Each template is a .rtf file in strTemplateFolder named after its node,
@@ -28,7 +29,7 @@ Public Class frmStrTemplate
     End Sub
 
     Private Sub frmStrTemplate_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
-        DarkMode = CBool(GetSetting("TRZR_Diary.NP", "StartUp", "DarkMode", "False"))
+        DarkMode = CBool(GetSetting("TALNOREL_Diary.NP", "StartUp", "DarkMode", "False"))
 
         Dim DarkModeSub As New LorraRia.DarkMode
         DarkModeSub.ControlDarkMode(DarkMode, Me, BaseMiddleColor, BaseMiddleColor2, BaseLightColor)
@@ -379,7 +380,7 @@ Public Class frmStrTemplate
         rn.Nodes(firstTab).ImageIndex = 2
         rn.Nodes(firstTab).SelectedImageIndex = 3
 
-        SaveSetting("TRZR_Diary.NP", "StrTemplate", "firstTab", firstTab)
+        SaveSetting("TALNOREL_Diary.NP", "StrTemplate", "firstTab", firstTab)
     End Sub
 
     Dim SourceControl As Object
@@ -717,7 +718,7 @@ tsInsert.MouseLeave, tsCopy.MouseLeave
         RichTextBox1.SelectionLength = 0
         rtBox.Dispose()
         ' Empties the clipboard after pasting when the ClipBoardClear setting is true.
-        If CBool(GetSetting("TRZR_Diary.NP", "StartUp", "ClipBoardClear", "")) Then Call Clipboard.Clear()
+        If CBool(GetSetting("TALNOREL_Diary.NP", "StartUp", "ClipBoardClear", "")) Then Call Clipboard.Clear()
     End Sub
 
     Public Sub csFont_Click(ByVal sender As Object, ByVal e As EventArgs) Handles csFont.Click
@@ -957,25 +958,25 @@ tsInsert.MouseLeave, tsCopy.MouseLeave
     Public Sub registrySub(ByRef GetSave As String)
         Select Case GetSave
             Case "Get"
-                Me.Top = CInt(GetSetting("TRZR_Diary.NP", "StrTemplate", "Top", CStr((System.Windows.Forms.Screen.PrimaryScreen.Bounds.Height - Me.Height) / 2)))
-                Me.Left = CInt(GetSetting("TRZR_Diary.NP", "StrTemplate", "Left", CStr((System.Windows.Forms.Screen.PrimaryScreen.Bounds.Width - Me.Width) / 2)))
-                Me.Height = CInt(GetSetting("TRZR_Diary.NP", "StrTemplate", "Height", CStr(Me.Height)))
-                Me.Width = CInt(GetSetting("TRZR_Diary.NP", "StrTemplate", "Width", CStr(Me.Width)))
-                SplitContainer1.SplitterDistance = CInt(GetSetting("TRZR_Diary.NP", "StrTemplate", "SplDistance", CStr(SplitContainer1.SplitterDistance)))
-                CheckBox1.Checked = CBool(GetSetting("TRZR_Diary.NP", "StrTemplate", "Grid", "True"))
-                spaceAfterPx = CShort(GetSetting("TRZR_Diary.NP", "StartUp", "spaceAfterPx", "0"))
-                lineSpacing = CShort(GetSetting("TRZR_Diary.NP", "StartUp", "lineSpacing", "0"))
+                Me.Top = CInt(GetSetting("TALNOREL_Diary.NP", "StrTemplate", "Top", CStr((System.Windows.Forms.Screen.PrimaryScreen.Bounds.Height - Me.Height) / 2)))
+                Me.Left = CInt(GetSetting("TALNOREL_Diary.NP", "StrTemplate", "Left", CStr((System.Windows.Forms.Screen.PrimaryScreen.Bounds.Width - Me.Width) / 2)))
+                Me.Height = CInt(GetSetting("TALNOREL_Diary.NP", "StrTemplate", "Height", CStr(Me.Height)))
+                Me.Width = CInt(GetSetting("TALNOREL_Diary.NP", "StrTemplate", "Width", CStr(Me.Width)))
+                SplitContainer1.SplitterDistance = CInt(GetSetting("TALNOREL_Diary.NP", "StrTemplate", "SplDistance", CStr(SplitContainer1.SplitterDistance)))
+                CheckBox1.Checked = CBool(GetSetting("TALNOREL_Diary.NP", "StrTemplate", "Grid", "True"))
+                spaceAfterPx = CShort(GetSetting("TALNOREL_Diary.NP", "StartUp", "spaceAfterPx", "0"))
+                lineSpacing = CShort(GetSetting("TALNOREL_Diary.NP", "StartUp", "lineSpacing", "0"))
             Case "Save"
-                SaveSetting("TRZR_Diary.NP", "StrTemplate", "Top", CStr(Me.Top))
-                SaveSetting("TRZR_Diary.NP", "StrTemplate", "Left", CStr(Me.Left))
-                SaveSetting("TRZR_Diary.NP", "StrTemplate", "Height", CStr(Me.Height))
-                SaveSetting("TRZR_Diary.NP", "StrTemplate", "Width", CStr(Me.Width))
-                SaveSetting("TRZR_Diary.NP", "StrTemplate", "SplDistance", CStr(SplitContainer1.SplitterDistance))
-                SaveSetting("TRZR_Diary.NP", "StrTemplate", "Grid", CStr(CheckBox1.Checked))
+                SaveSetting("TALNOREL_Diary.NP", "StrTemplate", "Top", CStr(Me.Top))
+                SaveSetting("TALNOREL_Diary.NP", "StrTemplate", "Left", CStr(Me.Left))
+                SaveSetting("TALNOREL_Diary.NP", "StrTemplate", "Height", CStr(Me.Height))
+                SaveSetting("TALNOREL_Diary.NP", "StrTemplate", "Width", CStr(Me.Width))
+                SaveSetting("TALNOREL_Diary.NP", "StrTemplate", "SplDistance", CStr(SplitContainer1.SplitterDistance))
+                SaveSetting("TALNOREL_Diary.NP", "StrTemplate", "Grid", CStr(CheckBox1.Checked))
         End Select
         ' DeleteSetting throws when the key is absent, so the error is ignored.
         Try
-            DeleteSetting("TRZR_Diary.NP", "StrTemplate", "RTB1Width")
+            DeleteSetting("TALNOREL_Diary.NP", "StrTemplate", "RTB1Width")
         Catch ex As Exception
         End Try
     End Sub
@@ -985,7 +986,7 @@ tsInsert.MouseLeave, tsCopy.MouseLeave
     ''' .rtf files in the folder in the order GetFiles returns them.
     ''' </summary>
     Private Sub TreeviewInitSub()
-        firstTab = GetSetting("TRZR_Diary.NP", "StrTemplate", "firstTab", "")
+        firstTab = GetSetting("TALNOREL_Diary.NP", "StrTemplate", "firstTab", "")
 
         Dim tbName() As String = Nothing
         Dim cnt As Integer = -1
@@ -1134,11 +1135,11 @@ tsInsert.MouseLeave, tsCopy.MouseLeave
 
         Select Case Idx
             Case 0
-                StrAry = GetSetting("TRZR_Diary.NP", "OneTouchFont", "Font1", "//////").Split("/")
+                StrAry = GetSetting("TALNOREL_Diary.NP", "OneTouchFont", "Font1", "//////").Split("/")
             Case 1
-                StrAry = GetSetting("TRZR_Diary.NP", "OneTouchFont", "Font2", "//////").Split("/")
+                StrAry = GetSetting("TALNOREL_Diary.NP", "OneTouchFont", "Font2", "//////").Split("/")
             Case 2
-                StrAry = GetSetting("TRZR_Diary.NP", "OneTouchFont", "Font3", "//////").Split("/")
+                StrAry = GetSetting("TALNOREL_Diary.NP", "OneTouchFont", "Font3", "//////").Split("/")
         End Select
 
         If StrAry(0) = "" Then
@@ -1170,7 +1171,7 @@ tsInsert.MouseLeave, tsCopy.MouseLeave
     ''' afterwards, so this runs only once.
     ''' </summary>
     Private Sub TemplateConversionSub()
-        Dim TabNAme As String = GetSetting("TRZR_Diary.NP", "StrTemplate", "TabName", "")
+        Dim TabNAme As String = GetSetting("TALNOREL_Diary.NP", "StrTemplate", "TabName", "")
         If TabNAme <> "" Then
             Dim strTabName() As String = Split(TabNAme, "/")
             Dim invalidChars() As Char = Path.GetInvalidFileNameChars
@@ -1196,7 +1197,7 @@ tsInsert.MouseLeave, tsCopy.MouseLeave
                     End If
                 End If
             Next
-            DeleteSetting("TRZR_Diary.NP", "StrTemplate", "TabName")
+            DeleteSetting("TALNOREL_Diary.NP", "StrTemplate", "TabName")
         End If
     End Sub
 
@@ -1227,3 +1228,4 @@ tsInsert.MouseEnter, tsCopy.MouseEnter
         e.ToolTipSize = New System.Drawing.Size(500, 50)
     End Sub
 End Class
+End Namespace

@@ -1,3 +1,4 @@
+Namespace PelreNix.NX
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Class frmWeather
     Inherits System.Windows.Forms.Form
@@ -989,3 +990,4 @@ Partial Class frmWeather
     Friend WithEvents TsHelp As System.Windows.Forms.ToolStripButton
     Friend WithEvents Label5 As System.Windows.Forms.Label
 End Class
+End Namespace

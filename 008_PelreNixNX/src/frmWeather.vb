@@ -2,6 +2,7 @@ Imports System.Drawing.Drawing2D
 Imports Microsoft.VisualBasic.FileIO
 Imports System.IO
 Imports LorraRia
+Namespace PelreNix.NX
 
 Public Class frmWeather
     Private LoadSw As Boolean = False
@@ -52,22 +53,22 @@ Public Class frmWeather
         pTStrip3Loc = TStrip3Loc : pHeight = height
 
         ImportDataFolder = Application.StartupPath & "\ImportDataFolder"
-        weatherFile = TRZR_Path & "Weather.dat"
-        KionFile = TRZR_Path & "Kion.dat"
+        weatherFile = TALNOREL_Path & "Weather.dat"
+        KionFile = TALNOREL_Path & "Kion.dat"
         splWeatherImageFolder = ImportDataFolder & "\splWeatherImageFolder"
         splWeatherTextFile = splWeatherImageFolder & "\splWeatherTextFile.txt"
 
         ' KionTani 0 means whole degrees and 1 means tenths.
-        KionTani = GetSetting("TRZR_Diary.NP", "splWeather", "KionTani", "0")
+        KionTani = GetSetting("TALNOREL_Diary.NP", "splWeather", "KionTani", "0")
         ' The setting holds four low/high pairs, one per season, in the order used by
         ' KionHaniKumitateSub.
-        w = Split(GetSetting("TRZR_Diary.NP", "splWeather", "KionLHLimit", "-30/50/-30/50/-30/50/-30/50"), "/")
+        w = Split(GetSetting("TALNOREL_Diary.NP", "splWeather", "KionLHLimit", "-30/50/-30/50/-30/50/-30/50"), "/")
         KionLLimit1 = CSng(w(0)) : KionHLimit1 = CSng(w(1))
         KionLLimit2 = CSng(w(2)) : KionHLimit2 = CSng(w(3))
         KionLLimit3 = CSng(w(4)) : KionHLimit3 = CSng(w(5))
         KionLLimit4 = CSng(w(6)) : KionHLimit4 = CSng(w(7))
         ' When True, clicking a weather mark saves and closes immediately.
-        MarkClick = GetSetting("TRZR_Diary.NP", "splWeather", "MarkClick", "False")
+        MarkClick = GetSetting("TALNOREL_Diary.NP", "splWeather", "MarkClick", "False")
 
         sizex = 32 : sizey = 28 : sizez = 65
 
@@ -84,7 +85,7 @@ Public Class frmWeather
     End Property
 
     Private Sub frmWeather_Load(sender As Object, e As EventArgs) Handles Me.Load
-        DarkMode = GetSetting("TRZR_Diary.NP", "StartUp", "DarkMode", "False")
+        DarkMode = GetSetting("TALNOREL_Diary.NP", "StartUp", "DarkMode", "False")
         Dim dm As New LorraRia.DarkMode()
         dm.ControlDarkMode(DarkMode, Me, BaseMiddleColor, BaseMiddleColor2, BaseLightColor)
         If DarkMode Then TextBox1.BackColor = BaseMiddleColor
@@ -95,7 +96,7 @@ Public Class frmWeather
         ' it at TStrip3Loc.Y + height on screen, 30 pixels right of TStrip3Loc.X.
         Me.Location = New Point(pTStrip3Loc.X + 30, pTStrip3Loc.Y + pHeight - sizez)
         Call controlArrayDefineSub()
-        TextBox1.Font = New Font(TextBox1.Font.Name, CInt(GetSetting("TRZR_Diary.NP", "StartUp", "CmtFontSize", "10")))
+        TextBox1.Font = New Font(TextBox1.Font.Name, CInt(GetSetting("TALNOREL_Diary.NP", "StartUp", "CmtFontSize", "10")))
         ' The region is built from Me.Width and Me.Height, so it must follow any change to the
         ' window size.
         Call RegionCreateSub()
@@ -567,3 +568,4 @@ Public Class frmWeather
     Private Const AW_BLEND As Integer = &H80000
 
 End Class
+End Namespace

@@ -1,4 +1,5 @@
 Imports System.Drawing.Printing
+Namespace BelraRa.NX
 
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Class Form1
@@ -571,3 +572,4 @@ Partial Class Form1
     Friend WithEvents SlideShow1 As System.Windows.Forms.PictureBox
 
 End Class
+End Namespace

@@ -8,6 +8,7 @@ Imports System.IO
 Imports LorraRia
 Imports TALNOREL_PhotoPrint.NX
 Imports TALNOREL_Help.NX
+Namespace BelraRa.NX
 
 ''' <summary>
 ''' A modal viewer with the enlarged photo in Panel1 and the thumbnail column in Panel2.
@@ -1102,3 +1103,4 @@ Public Class Form1
 
     End Sub
 End Class
+End Namespace

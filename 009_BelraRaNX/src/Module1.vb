@@ -1,6 +1,7 @@
 Imports Microsoft.Win32
 Imports System.Windows.Forms
 Imports System.Drawing
+Namespace BelraRa.NX
 
 Module Module1
     Enum mBoxStyle
@@ -136,3 +137,4 @@ Module Module1
     End Sub
 
 End Module
+End Namespace

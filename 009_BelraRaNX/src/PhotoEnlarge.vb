@@ -1,3 +1,4 @@
+Namespace BelraRa.NX
 Public Class PhotoEnlarge
 
 
@@ -108,7 +109,7 @@ Public Class PhotoEnlarge
         Dim mPicLength As Integer                   '表示している写真数
 
         '初期フォルダ名の取得
-        mFolder = GetSetting("TRZR_Diary.NP", "StartUp", "PATH")
+        mFolder = GetSetting("TALNOREL_Diary.NP", "StartUp", "PATH")
 
         '写真顕示フォルダ名の設定
         mFolder = mFolder & "IMAGE\"
@@ -116,7 +117,7 @@ Public Class PhotoEnlarge
 
 
         '写真の最大表示件数
-        mPicMaxKensu = CInt(GetSetting("TRZR_Diary.NP", "Photo", "PicMaxKensu", CStr(99)))
+        mPicMaxKensu = CInt(GetSetting("TALNOREL_Diary.NP", "Photo", "PicMaxKensu", CStr(99)))
 
         ' The arrays are sized to the configured maximum (99 by default) before the read.
         ReDim mSFName(mPicMaxKensu - 1)
@@ -145,3 +146,4 @@ Public Class PhotoEnlarge
     End Sub
 
 End Class
+End Namespace

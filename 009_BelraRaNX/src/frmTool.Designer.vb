@@ -1,4 +1,5 @@
 Imports System.Windows.Forms
+Namespace BelraRa.NX
 
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Class frmTool
@@ -199,3 +200,4 @@ End Sub
     Friend WithEvents tsSave As System.Windows.Forms.ToolStripButton
     Friend WithEvents ToolStripLabel1 As System.Windows.Forms.ToolStripLabel
 End Class
+End Namespace

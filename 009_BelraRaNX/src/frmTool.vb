@@ -1,5 +1,6 @@
 Imports System.Drawing.Drawing2D
 Imports System.Windows.Forms
+Namespace BelraRa.NX
 
 Public Class frmTool
     ''' <summary>
@@ -139,3 +140,4 @@ Public Class frmTool
         e.ToolTipSize = New System.Drawing.Size(500, 50)
     End Sub
 End Class
+End Namespace

@@ -1,3 +1,4 @@
+Namespace TalveVia.NX
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()>
 Partial Class Form1
     Inherits System.Windows.Forms.Form
@@ -927,3 +928,4 @@ Partial Class Form1
     Friend WithEvents ToolStripSeparator5 As ToolStripSeparator
     Friend WithEvents tsHelp As ToolStripButton
 End Class
+End Namespace

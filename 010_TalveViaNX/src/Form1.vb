@@ -2,6 +2,7 @@ Imports System.Drawing.Printing
 Imports System.IO
 Imports Microsoft.Win32
 Imports System.Text
+Namespace TalveVia.NX
 
 Public Class Form1
     Private LoadSw As Boolean = False       'フォームオープン時Falseからオープン完了後Trueにする処理スイッチ
@@ -50,8 +51,8 @@ Public Class Form1
         BaseLightColor = cBaseColorComp.BaseLightColorPro
         CustomRendererSetSub()              '新しいカラーテーブルをセットする
 
-        ' The folder name is appended directly to TRZR_Path, with no separator added here.
-        MoneyFolderPath = TRZR_Path & "MoneyFolder"
+        ' The folder name is appended directly to TALNOREL_Path, with no separator added here.
+        MoneyFolderPath = TALNOREL_Path & "MoneyFolder"
         If Not Directory.Exists(MoneyFolderPath) Then IO.Directory.CreateDirectory(MoneyFolderPath)  '念のためデータフォルダーを設定
         WalletXmlFile = MoneyFolderPath & "\WalletXmlFile.xml"
         WalletXmlInitializeSub()            '財布関連のxmlファイルの初期設定     
@@ -64,9 +65,9 @@ Public Class Form1
         Me.ShowDialog()                    'ShowDialogの前に全ての初期設定を終える
     End Sub
     Private Sub Form1_Load(sender As Object, e As EventArgs) Handles Me.Load
-        ' Dark mode is read from the "TRZR_Diary.NP" settings section, not from this program's own
+        ' Dark mode is read from the "TALNOREL_Diary.NP" settings section, not from this program's own
         ' section.
-        DarkMode = CBool(GetSetting("TRZR_Diary.NP", "StartUp", "DarkMode", "False"))       'ダークモードかどうか
+        DarkMode = CBool(GetSetting("TALNOREL_Diary.NP", "StartUp", "DarkMode", "False"))       'ダークモードかどうか
         Dim cDarkMode As New LorraRia.DarkMode    'DarkModeクラス
         cDarkMode.ControlDarkMode(DarkMode, Me, BaseMiddleColor, BaseMiddleColor2, BaseLightColor)
         cDarkMode.DarkMode_DataGridView_Sub(DarkMode, DataGridView1, BaseMiddleColor, BaseMiddleColor2)
@@ -1304,3 +1305,4 @@ Public Class Form1
     End Sub
 
 End Class
+End Namespace

@@ -1,3 +1,4 @@
+Namespace TalveVia.NX
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Class frmCatMainte
     Inherits System.Windows.Forms.Form
@@ -211,3 +212,4 @@ End Sub
     Friend WithEvents ToolStripSeparator3 As System.Windows.Forms.ToolStripSeparator
     Friend WithEvents ToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
 End Class
+End Namespace

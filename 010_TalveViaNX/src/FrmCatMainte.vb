@@ -2,6 +2,7 @@ Imports System.IO
 Imports System.Xml
 
 Imports LorraRia
+Namespace TalveVia.NX
 
 Public Class frmCatMainte
 
@@ -726,3 +727,4 @@ Public Class frmCatMainte
     End Sub
 
 End Class
+End Namespace

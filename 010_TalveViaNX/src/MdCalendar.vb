@@ -1,5 +1,6 @@
 Option Strict Off
 Option Explicit On
+Namespace TalveVia.NX
 
 ''' <summary>
 ''' Fills a 6-row by 7-column grid, Sunday in column 0, with the weeks around the month of Tojitsu.
@@ -247,3 +248,4 @@ Module MdCalendar
         Next
     End Sub
 End Module
+End Namespace

@@ -1,5 +1,6 @@
 Imports LorraRia
 Imports System.Xml
+Namespace TalveVia.NX
 
 Module MdMain
     Public frm1 As Form1
@@ -78,3 +79,4 @@ Module MdMain
     End Sub
 
 End Module
+End Namespace

@@ -1,3 +1,4 @@
+Namespace TalveVia.NX
 Module MdPrint
 
     'キャプチャした画像がここに保管される
@@ -54,3 +55,4 @@ Module MdPrint
 
     End Sub
 End Module
+End Namespace

@@ -1,6 +1,7 @@
 Imports System.IO
 Imports System.Text
 Imports System.Security.Cryptography
+Namespace TalveVia.NX
 
 Module Md暗号化複合化
 
@@ -58,3 +59,4 @@ Module Md暗号化複合化
     End Sub
 
 End Module
+End Namespace

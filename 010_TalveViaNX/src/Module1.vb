@@ -4,6 +4,7 @@ Imports Microsoft.VisualBasic.FileIO
 Imports System.Xml
 Imports System.Text
 Imports System.Windows.Forms
+Namespace TalveVia.NX
 
 Module Module1
 
@@ -97,3 +98,4 @@ Module Module1
     End Sub
 
 End Module
+End Namespace

@@ -1,3 +1,4 @@
+Namespace TalveVia.NX
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Class frmBunruiConversion
     Inherits System.Windows.Forms.Form
@@ -309,3 +310,4 @@ Partial Class frmBunruiConversion
     Friend WithEvents tsConversion As System.Windows.Forms.ToolStripButton
     Friend WithEvents tsCatMainte As System.Windows.Forms.ToolStripButton
 End Class
+End Namespace

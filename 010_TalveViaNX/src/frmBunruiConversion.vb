@@ -3,6 +3,7 @@ Option Explicit On
 Imports System.IO
 Imports System.Runtime.InteropServices
 Imports LorraRia
+Namespace TalveVia.NX
 
 Public Class frmBunruiConversion
 
@@ -368,3 +369,4 @@ Public Class frmBunruiConversion
     End Sub
 
 End Class
+End Namespace

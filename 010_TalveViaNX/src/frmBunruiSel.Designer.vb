@@ -1,3 +1,4 @@
+Namespace TalveVia.NX
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Class frmBunruiSel
     Inherits System.Windows.Forms.Form
@@ -199,3 +200,4 @@ Partial Class frmBunruiSel
     Friend WithEvents ToolStripLabel1 As ToolStripLabel
     Friend WithEvents tsExit As ToolStripButton
 End Class
+End Namespace

@@ -1,3 +1,4 @@
+Namespace TalveVia.NX
 Public Class frmBunruiSel
     Dim LoadSw As Boolean = False
     Dim Loc As Point
@@ -255,3 +256,4 @@ Public Class frmBunruiSel
         e.ToolTipSize = New Size(500, 50)
     End Sub
 End Class
+End Namespace

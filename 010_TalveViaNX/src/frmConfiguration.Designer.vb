@@ -1,3 +1,4 @@
+Namespace TalveVia.NX
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Class frmConfiguration
     Inherits System.Windows.Forms.Form
@@ -200,3 +201,4 @@ Partial Class frmConfiguration
     Friend WithEvents tsSave As ToolStripButton
     Friend WithEvents ToolStripLabel1 As ToolStripLabel
 End Class
+End Namespace

@@ -1,4 +1,5 @@
 Imports LorraRia
+Namespace TalveVia.NX
 
 Public Class frmConfiguration
 
@@ -82,3 +83,4 @@ Public Class frmConfiguration
         e.ToolTipSize = New Drawing.Size(500, 50)
     End Sub
 End Class
+End Namespace

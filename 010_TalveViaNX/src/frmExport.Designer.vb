@@ -1,3 +1,4 @@
+Namespace TalveVia.NX
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Class frmExport
     Inherits System.Windows.Forms.Form
@@ -218,3 +219,4 @@ Partial Class frmExport
     Friend WithEvents tsStart As ToolStripButton
     Friend WithEvents ToolStripLabel1 As ToolStripLabel
 End Class
+End Namespace

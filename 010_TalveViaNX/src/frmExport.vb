@@ -6,6 +6,7 @@ Imports TalveVia.NX.Md暗号化複合化
 Imports System.IO
 Imports System.Text
 Imports System.Xml
+Namespace TalveVia.NX
 
 Public Class frmExport
     Private LoadSw As Boolean = False
@@ -308,3 +309,4 @@ Public Class frmExport
     End Sub
 
 End Class
+End Namespace

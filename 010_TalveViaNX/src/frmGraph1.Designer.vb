@@ -1,3 +1,4 @@
+Namespace TalveVia.NX
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Class frmGraph1
     Inherits System.Windows.Forms.Form
@@ -457,3 +458,4 @@ Partial Class frmGraph1
     Friend WithEvents TsReset As ToolStripButton
     Friend WithEvents ToolStripSeparator4 As ToolStripSeparator
 End Class
+End Namespace

@@ -1,5 +1,6 @@
 Option Explicit On
 Imports System.ComponentModel
+Namespace TalveVia.NX
 Public Class frmGraph1
     ''' <summary>
     ''' False until Shown has filled the tree, grid and scale. Handlers test it to skip work during
@@ -1077,3 +1078,4 @@ SIBLING:
         e.ToolTipSize = New System.Drawing.Size(500, 50)                                '適当な幅と高さ
     End Sub
 End Class
+End Namespace

@@ -1,3 +1,4 @@
+Namespace TalveVia.NX
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Class frmList1
     Inherits System.Windows.Forms.Form
@@ -388,3 +389,4 @@ Partial Class frmList1
     Friend WithEvents tsPrint As System.Windows.Forms.ToolStripButton
     Friend WithEvents ToolStripStatusLabel1 As System.Windows.Forms.ToolStripStatusLabel
 End Class
+End Namespace

@@ -1,5 +1,6 @@
 Imports System.IO
 Imports LorraRia
+Namespace TalveVia.NX
 
 Public Class frmList1
 
@@ -928,3 +929,4 @@ Public Class frmList1
     End Sub
 
 End Class
+End Namespace

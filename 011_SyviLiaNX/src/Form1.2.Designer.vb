@@ -1,3 +1,4 @@
+Namespace SyviLia.NX
 Partial Class Form1
     Inherits System.Windows.Forms.Form
 
@@ -49,3 +50,4 @@ Partial Class Form1
     Friend WithEvents tsEditor As System.Windows.Forms.ToolStripButton
     Friend WithEvents tsShortCut As System.Windows.Forms.ToolStripButton
 End Class
+End Namespace

@@ -1,4 +1,5 @@
 Imports System.Reflection
+Namespace SyviLia.NX
 
 Partial Public Class Form1
 	Inherits System.Windows.Forms.Form
@@ -210,3 +211,4 @@ Partial Public Class Form1
 		End If
 	End Sub
 End Class
+End Namespace

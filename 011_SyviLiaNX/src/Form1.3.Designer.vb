@@ -1,3 +1,4 @@
+Namespace SyviLia.NX
 Partial Class Form1
     Inherits System.Windows.Forms.Form
 
@@ -52,3 +53,4 @@ Partial Class Form1
     Friend WithEvents cmTimeAdd2 As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents cmTimeAdd3 As System.Windows.Forms.ToolStripMenuItem
 End Class
+End Namespace

@@ -3,6 +3,7 @@ Imports LorraRia
 Imports TALNOREL_Help.NX
 Imports VelbeVan.NX
 Imports System.ComponentModel
+Namespace SyviLia.NX
 
 Partial Public Class Form1
     Inherits System.Windows.Forms.Form
@@ -764,3 +765,4 @@ Partial Public Class Form1
     End Sub
 
 End Class
+End Namespace

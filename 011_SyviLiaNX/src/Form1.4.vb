@@ -5,6 +5,7 @@ Imports System.Windows.Forms
 Imports System.Drawing
 Imports System.Drawing.Printing
 Imports System.Runtime.InteropServices 'API(キー制御)で必要
+Namespace SyviLia.NX
 
 Partial Public Class Form1
     Inherits System.Windows.Forms.Form
@@ -621,3 +622,4 @@ Partial Public Class Form1
 #End Region
 
 End Class
+End Namespace

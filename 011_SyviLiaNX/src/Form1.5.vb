@@ -2,6 +2,7 @@ Imports System.ComponentModel
 Imports System.IO
 Imports System.Users
 Imports System.Xml
+Namespace SyviLia.NX
 
 
 Partial Public Class Form1
@@ -588,3 +589,4 @@ Partial Public Class Form1
     End Sub
 
 End Class
+End Namespace

@@ -1,3 +1,4 @@
+Namespace SyviLia.NX
 Partial Class Form1
     Inherits System.Windows.Forms.Form
 
@@ -1095,3 +1096,4 @@ Partial Class Form1
     End Sub
 
 End Class
+End Namespace

@@ -3,6 +3,7 @@ Option Strict On
 
 Imports System.Drawing.Printing
 Imports System.Users
+Namespace SyviLia.NX
 
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Public Class Form1
@@ -112,3 +113,4 @@ Partial Public Class Form1
     End Sub
 
 End Class
+End Namespace

@@ -1,3 +1,4 @@
+Namespace SyviLia.NX
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Class Form2
     Inherits System.Windows.Forms.Form
@@ -690,3 +691,4 @@ Partial Class Form2
     Friend WithEvents tsSave As ToolStripButton
     Friend WithEvents ToolStripLabel1 As ToolStripLabel
 End Class
+End Namespace

@@ -1,4 +1,5 @@
 Imports LorraRia
+Namespace SyviLia.NX
 
 Public Class Form2
     ''' <summary>
@@ -283,25 +284,25 @@ Public Class Form2
         If DarkMode = False Then
             ' Dark mode skips this save, so the dark theme colour is never written as the user's
             ' background colour.
-            SaveSetting("TRZR_Diary.NP", "Memo", "memoColor", CStr(memoColor))                                                 '入力域の背景色
+            SaveSetting("TALNOREL_Diary.NP", "Memo", "memoColor", CStr(memoColor))                                                 '入力域の背景色
         End If
         ' SaveSetting writes under the current user's VB and VBA Program Settings key, in section
         ' "Memo".
-        SaveSetting("TRZR_Diary.NP", "Memo", "memoFontSize1", CStr(memoFontSize1))                                    'メモ一覧の文字フォントサイズ
-        SaveSetting("TRZR_Diary.NP", "Memo", "memoFontName1", memoFontName1)                                             'メモ一覧の文字フォント
-        SaveSetting("TRZR_Diary.NP", "Memo", "memoFontSize2", CStr(memoFontSize2))                                        'メモ入力域の文字フォントサイズ
-        SaveSetting("TRZR_Diary.NP", "Memo", "memoFontName2", memoFontName2)                                                 'メモ入力域の文字フォント
-        SaveSetting("TRZR_Diary.NP", "Memo", "memoStartUp", CStr(memoStartUp))                                                     '徒然Diary起動時に徒然メモを開く
-        SaveSetting("TRZR_Diary.NP", "Memo", "memoExpand", CStr(memoExpand))                                                       '起動時にすべてのフォルダを展開するか否か
-        SaveSetting("TRZR_Diary.NP", "Memo", "memoPosition", CStr(memoPosition))                                                  'メモを開いた時にカーソルをメモの先頭に置くか否か
-        SaveSetting("TRZR_Diary.NP", "Memo", "memoEditor", CStr(memoEditor))                                                        'メモ入力画面の種類（数値）
-        SaveSetting("TRZR_Diary.NP", "Memo", "memoSort", CStr(memoSort))                                                                 'メモとフォルダの構成を名称順に並べる否か
-        SaveSetting("TRZR_Diary.NP", "Memo", "TabStopFlag", CStr(TabStopFlag))                                                 '入力域でタブキーを入力できるか否か
-        SaveSetting("TRZR_Diary.NP", "Memo", "memoCtrlChar", CStr(memoCtrlChar))                                                   '制御文字を目に見える文字にするか否か
-        SaveSetting("TRZR_Diary.NP", "Memo", "lineSpace", CStr(lineSpacing))                                                              '行間隔
-        SaveSetting("TRZR_Diary.NP", "Memo", "lineSpaceAutoSet", CStr(lineSpaceAutoSet))                              '行間隔を自動的に再設定するか否か
-        SaveSetting("TRZR_Diary.NP", "Memo", "autoSaveInterval", CStr(autoSaveInterval))                                  　'自動保存の間隔
-        SaveSetting("TRZR_Diary.NP", "Memo", "memoTab", CStr(memoTab))                    'タブの幅
+        SaveSetting("TALNOREL_Diary.NP", "Memo", "memoFontSize1", CStr(memoFontSize1))                                    'メモ一覧の文字フォントサイズ
+        SaveSetting("TALNOREL_Diary.NP", "Memo", "memoFontName1", memoFontName1)                                             'メモ一覧の文字フォント
+        SaveSetting("TALNOREL_Diary.NP", "Memo", "memoFontSize2", CStr(memoFontSize2))                                        'メモ入力域の文字フォントサイズ
+        SaveSetting("TALNOREL_Diary.NP", "Memo", "memoFontName2", memoFontName2)                                                 'メモ入力域の文字フォント
+        SaveSetting("TALNOREL_Diary.NP", "Memo", "memoStartUp", CStr(memoStartUp))                                                     '徒然Diary起動時に徒然メモを開く
+        SaveSetting("TALNOREL_Diary.NP", "Memo", "memoExpand", CStr(memoExpand))                                                       '起動時にすべてのフォルダを展開するか否か
+        SaveSetting("TALNOREL_Diary.NP", "Memo", "memoPosition", CStr(memoPosition))                                                  'メモを開いた時にカーソルをメモの先頭に置くか否か
+        SaveSetting("TALNOREL_Diary.NP", "Memo", "memoEditor", CStr(memoEditor))                                                        'メモ入力画面の種類（数値）
+        SaveSetting("TALNOREL_Diary.NP", "Memo", "memoSort", CStr(memoSort))                                                                 'メモとフォルダの構成を名称順に並べる否か
+        SaveSetting("TALNOREL_Diary.NP", "Memo", "TabStopFlag", CStr(TabStopFlag))                                                 '入力域でタブキーを入力できるか否か
+        SaveSetting("TALNOREL_Diary.NP", "Memo", "memoCtrlChar", CStr(memoCtrlChar))                                                   '制御文字を目に見える文字にするか否か
+        SaveSetting("TALNOREL_Diary.NP", "Memo", "lineSpace", CStr(lineSpacing))                                                              '行間隔
+        SaveSetting("TALNOREL_Diary.NP", "Memo", "lineSpaceAutoSet", CStr(lineSpaceAutoSet))                              '行間隔を自動的に再設定するか否か
+        SaveSetting("TALNOREL_Diary.NP", "Memo", "autoSaveInterval", CStr(autoSaveInterval))                                  　'自動保存の間隔
+        SaveSetting("TALNOREL_Diary.NP", "Memo", "memoTab", CStr(memoTab))                    'タブの幅
 
         tsSave.Enabled = False
         tsExit.Enabled = True
@@ -346,3 +347,4 @@ Public Class Form2
     End Sub
 
 End Class
+End Namespace

@@ -1,5 +1,6 @@
 Imports System.IO
 Imports System.Xml
+Namespace SyviLia.NX
 
 Module Md顔文字
 
@@ -82,3 +83,4 @@ Module Md顔文字
     End Sub
 
 End Module
+End Namespace

@@ -1,5 +1,6 @@
 Imports System.IO
 Imports System.Text
+Namespace SyviLia.NX
 
 Module Md暗号化復号化
 
@@ -63,3 +64,4 @@ Module Md暗号化復号化
     End Function
 
 End Module
+End Namespace

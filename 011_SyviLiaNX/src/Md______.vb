@@ -1,5 +1,6 @@
 Imports System.IO
 Imports System.Xml
+Namespace SyviLia.NX
 
 Module Mdアイコン画像
 
@@ -77,3 +78,4 @@ Module Mdアイコン画像
     End Function
 
 End Module
+End Namespace

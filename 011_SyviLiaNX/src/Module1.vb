@@ -7,6 +7,7 @@ Imports LorraRia
 Imports System.Data.SqlClient
 Imports System.IO
 Imports System.Xml
+Namespace SyviLia.NX
 
 
 Module Module1
@@ -350,3 +351,4 @@ Module Module1
 
     End Function
 End Module
+End Namespace

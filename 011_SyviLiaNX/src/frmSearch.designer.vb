@@ -1,3 +1,4 @@
+Namespace SyviLia.NX
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
     Partial Class frmSearch
     Inherits System.Windows.Forms.Form
@@ -410,3 +411,4 @@
     Friend WithEvents ToolStripSeparator2 As System.Windows.Forms.ToolStripSeparator
     Friend WithEvents ToolStripLabel1 As System.Windows.Forms.ToolStripLabel
 End Class
+End Namespace

@@ -7,6 +7,7 @@ Imports System.Globalization
 Imports System.Drawing.Printing
 Imports LorraRia
 Imports System.Linq
+Namespace SyviLia.NX
 
 Public Class frmSearch
     Dim loadSw As Boolean = False
@@ -706,3 +707,4 @@ Public Class frmSearch
 
     End Sub
 End Class
+End Namespace

@@ -1,4 +1,5 @@
 Imports System.Windows.Forms.DataGridView
+Namespace JaldaZa.NX
 
 Public Class DataGridViewEx
     Inherits DataGridView
@@ -12,3 +13,4 @@ Public Class DataGridViewEx
         MyBase.OnMouseWheel(newargs)
     End Sub
 End Class
+End Namespace

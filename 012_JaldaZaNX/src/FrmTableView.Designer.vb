@@ -1,3 +1,4 @@
+Namespace JaldaZa.NX
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Class frmTableView
     Inherits System.Windows.Forms.Form
@@ -468,3 +469,4 @@ Partial Class frmTableView
     Friend WithEvents ToolStripSeparator3 As System.Windows.Forms.ToolStripSeparator
     Friend WithEvents tsHelp As System.Windows.Forms.ToolStripButton
 End Class
+End Namespace

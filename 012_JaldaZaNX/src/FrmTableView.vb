@@ -4,6 +4,7 @@ Imports LordaDor.NX
 Imports TALNOREL_PhotoPrint.NX
 Imports TALNOREL_Help.NX
 Imports LorraRia
+Namespace JaldaZa.NX
 
 Public Class frmTableView
     Public Sub New(ByVal argToday As String, ByVal argTab As Integer)
@@ -810,3 +811,4 @@ Public Class frmTableView
     End Sub
 #End Region
 End Class
+End Namespace

@@ -1,3 +1,4 @@
+Namespace JaldaZa.NX
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Class FrmWeatherExport
     Inherits System.Windows.Forms.Form
@@ -188,3 +189,4 @@ Partial Class FrmWeatherExport
     Public WithEvents Label3 As Label
     Friend WithEvents ToolTip1 As ToolTip
 End Class
+End Namespace

@@ -1,3 +1,4 @@
+Namespace JaldaZa.NX
 Public Class FrmWeatherExport
 
     Dim FileName As String
@@ -180,3 +181,4 @@ Public Class FrmWeatherExport
 
     End Sub
 End Class
+End Namespace

@@ -10,6 +10,7 @@ Imports System.Windows.Forms
 Imports LorraRia
 Imports System.Text
 Imports System.Xml
+Namespace JaldaZa.NX
 
 Module Module1
     ''' <summary>
@@ -108,40 +109,40 @@ Module Module1
     ''' <remarks></remarks>
     Sub registrySub()
         '/////////////////////////////////////////////////////
-        TRZR_Path = GetSetting("TRZR_Diary.NP", "StartUp", "PATH", "") 'リッチテキストのワークフォルダ
-        ' GetSetting reads per-user values stored under the application name "TRZR_Diary.NP". The
+        TRZR_Path = GetSetting("TALNOREL_Diary.NP", "StartUp", "PATH", "") 'リッチテキストのワークフォルダ
+        ' GetSetting reads per-user values stored under the application name "TALNOREL_Diary.NP". The
         ' last argument is used when the value is absent.
-        fontName1 = GetSetting("TRZR_Diary.NP", "StartUp", "fontName1", "ＭＳ Ｐゴシック")    'テンプレート
-        fontSize1 = GetSetting("TRZR_Diary.NP", "StartUp", "fontSize1", "10")    '   〃
+        fontName1 = GetSetting("TALNOREL_Diary.NP", "StartUp", "fontName1", "ＭＳ Ｐゴシック")    'テンプレート
+        fontSize1 = GetSetting("TALNOREL_Diary.NP", "StartUp", "fontSize1", "10")    '   〃
         ' Implicit conversion: a non-numeric stored value raises an exception.
-        rokuyoFlag = GetSetting("TRZR_Diary.NP", "StartUp", "rokuyoFlag", "1")
+        rokuyoFlag = GetSetting("TALNOREL_Diary.NP", "StartUp", "rokuyoFlag", "1")
         '///////////////////////////////////////////////////文字入力画面////////////////////////////////////////////////
-        noteViewYobi = GetSetting("TRZR_Diary.NP", "NoteView", "noteViewYobi", 0)
-        noteViewCrLf = GetSetting("TRZR_Diary.NP", "NoteView", "noteViewCrLf", 0)
+        noteViewYobi = GetSetting("TALNOREL_Diary.NP", "NoteView", "noteViewYobi", 0)
+        noteViewCrLf = GetSetting("TALNOREL_Diary.NP", "NoteView", "noteViewCrLf", 0)
         ' Registry keys ignore case, so "noteView" and "NoteView" are the same section.
-        noteViewThumb = GetSetting("TRZR_Diary.NP", "noteView", "noteViewthumb", 0)
+        noteViewThumb = GetSetting("TALNOREL_Diary.NP", "noteView", "noteViewthumb", 0)
         '///////////////////////////////////////////////////MultiView///////////////////////////////////////////////////
-        multiViewCrLf = GetSetting("TRZR_Diary.NP", "MultiView", "multiViewCrLf", 0)
-        multiViewRows = GetSetting("TRZR_Diary.NP", "MultiView", "multiViewRows", 0)
-        multiViewThumb = GetSetting("TRZR_Diary.NP", "MultiView", "multiViewthumb", 0)
+        multiViewCrLf = GetSetting("TALNOREL_Diary.NP", "MultiView", "multiViewCrLf", 0)
+        multiViewRows = GetSetting("TALNOREL_Diary.NP", "MultiView", "multiViewRows", 0)
+        multiViewThumb = GetSetting("TALNOREL_Diary.NP", "MultiView", "multiViewthumb", 0)
 
         'リックテキストを廃し、タブ数を増やせる様に　------->
-        tabName(0) = GetSetting("TRZR_Diary.NP", "StartUp", "tabName0", "2")
-        tabName(1) = GetSetting("TRZR_Diary.NP", "StartUp", "tabName1", "3")
-        tabName(2) = GetSetting("TRZR_Diary.NP", "StartUp", "tabName2", "4")
-        tabName(3) = GetSetting("TRZR_Diary.NP", "StartUp", "tabName3", "5")
-        tabName(4) = GetSetting("TRZR_Diary.NP", "StartUp", "tabName4", "6")
-        tabName(5) = GetSetting("TRZR_Diary.NP", "StartUp", "tabName5", "7")
-        tabName(6) = GetSetting("TRZR_Diary.NP", "StartUp", "tabName6", "8")
+        tabName(0) = GetSetting("TALNOREL_Diary.NP", "StartUp", "tabName0", "2")
+        tabName(1) = GetSetting("TALNOREL_Diary.NP", "StartUp", "tabName1", "3")
+        tabName(2) = GetSetting("TALNOREL_Diary.NP", "StartUp", "tabName2", "4")
+        tabName(3) = GetSetting("TALNOREL_Diary.NP", "StartUp", "tabName3", "5")
+        tabName(4) = GetSetting("TALNOREL_Diary.NP", "StartUp", "tabName4", "6")
+        tabName(5) = GetSetting("TALNOREL_Diary.NP", "StartUp", "tabName5", "7")
+        tabName(6) = GetSetting("TALNOREL_Diary.NP", "StartUp", "tabName6", "8")
 
         'リッチテキストページ数
-        tab2PageSu = GetSetting("TRZR_Diary.NP", "StartUp", "tab2PageSu", 5)
+        tab2PageSu = GetSetting("TALNOREL_Diary.NP", "StartUp", "tab2PageSu", 5)
 
         'タブオーダー
-        pageOrder = GetSetting("TRZR_Diary.NP", "StartUp", "pageOrder", "1,2,3,4,5,6,7,8").Split(","c)
+        pageOrder = GetSetting("TALNOREL_Diary.NP", "StartUp", "pageOrder", "1,2,3,4,5,6,7,8").Split(","c)
 
         '基本色
-        MainBgColor = ColorTranslator.FromWin32(CInt(GetSetting("TRZR_Diary.NP", "design", "MainBgColor", "&H888888")))
+        MainBgColor = ColorTranslator.FromWin32(CInt(GetSetting("TALNOREL_Diary.NP", "design", "MainBgColor", "&H888888")))
     End Sub
 
     ''' <summary>共通初期化用関数（DIARY.NX・BASE2.NX用）</summary>
@@ -160,7 +161,7 @@ Module Module1
         Call registrySub()
         ' Stored values are converted implicitly, so a non-numeric value in the registry raises an
         ' exception here.
-        PicMaxKensu = GetSetting("TRZR_Diary.NP", "Photo", "PicMaxKensu", 99)
+        PicMaxKensu = GetSetting("TALNOREL_Diary.NP", "Photo", "PicMaxKensu", 99)
         ' registrySub must already have run, since the colours are derived from MainBgColor read
         ' there.
         Dim objColor As New BaseColorComp(MainBgColor, "render")
@@ -581,3 +582,4 @@ Module Module1
 
 
 End Module
+End Namespace

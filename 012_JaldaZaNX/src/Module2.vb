@@ -1,6 +1,7 @@
 Option Explicit On
 
 Imports LorraRia
+Namespace JaldaZa.NX
 
 Module Module2
     ''' <summary>
@@ -107,3 +108,4 @@ Module Module2
     End Function
 
 End Module
+End Namespace

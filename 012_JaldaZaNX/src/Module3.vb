@@ -1,3 +1,4 @@
+Namespace JaldaZa.NX
 Module Module3
     '*******************************************************************************
     '   Subroutine to support Export function
@@ -47,3 +48,4 @@ Module Module3
         End If
     End Sub
 End Module
+End Namespace

@@ -1,3 +1,4 @@
+Namespace JaldaZa.NX
 Module Module4
     Public Const IMF_DUALFONT As Integer = &H80
     Public Const WM_USER As Integer = &H400
@@ -44,3 +45,4 @@ Module Module4
         SendMessageAPI.SendMessageAPI(RTB.Handle.ToInt32, &HB1, -1, -1)
     End Sub
 End Module
+End Namespace

@@ -1,4 +1,5 @@
 Imports System.Runtime.InteropServices
+Namespace JaldaZa.NX
 Module Module5
     'API  and its relative
     Public HardCopyImage As Bitmap
@@ -41,3 +42,4 @@ Module Module5
     End Sub
 
 End Module
+End Namespace

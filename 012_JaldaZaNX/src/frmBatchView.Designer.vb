@@ -1,3 +1,4 @@
+Namespace JaldaZa.NX
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Class frmBatchView
     Inherits System.Windows.Forms.Form
@@ -490,3 +491,4 @@ Partial Class frmBatchView
     Friend WithEvents ToolStripLabel2 As System.Windows.Forms.ToolStripLabel
     Friend WithEvents ToolStripLabel3 As System.Windows.Forms.ToolStripLabel
 End Class
+End Namespace

@@ -1,4 +1,5 @@
 Option Explicit On
+Namespace JaldaZa.NX
 
 Public Class frmBatchView
     ''' <summary>
@@ -517,3 +518,4 @@ Public Class frmBatchView
         e.ToolTipSize = New Size(500, 50)
     End Sub
 End Class
+End Namespace

@@ -1,3 +1,4 @@
+Namespace JaldaZa.NX
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Class frmExport
     Inherits System.Windows.Forms.Form
@@ -459,3 +460,4 @@ Partial Class frmExport
     Friend WithEvents PictureBox1 As System.Windows.Forms.PictureBox
     Friend WithEvents Label3 As System.Windows.Forms.Label
 End Class
+End Namespace

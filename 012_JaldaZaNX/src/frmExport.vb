@@ -2,6 +2,7 @@ Imports System.ComponentModel
 Imports System.IO
 Imports System.Windows.Forms
 Imports LorraRia
+Namespace JaldaZa.NX
 
 Public Class frmExport
 
@@ -571,3 +572,4 @@ Public Class frmExport
     End Sub
 
 End Class
+End Namespace

@@ -1,3 +1,4 @@
+Namespace JaldaZa.NX
 Partial Class frmNoteView
     Inherits System.Windows.Forms.Form
 
@@ -63,3 +64,4 @@ Partial Class frmNoteView
     Friend WithEvents TabPage1 As System.Windows.Forms.TabPage
     Friend WithEvents PicBase_0 As System.Windows.Forms.Panel
 End Class
+End Namespace

@@ -1,4 +1,5 @@
 Imports LorraRia
+Namespace JaldaZa.NX
 
 Partial Public Class frmNoteView
     Inherits System.Windows.Forms.Form
@@ -377,3 +378,4 @@ Partial Public Class frmNoteView
     End Sub
 
 End Class
+End Namespace

@@ -1,3 +1,4 @@
+Namespace JaldaZa.NX
 Partial Public Class frmNoteView
     Inherits System.Windows.Forms.Form
 
@@ -447,33 +448,34 @@ Partial Public Class frmNoteView
 
                 ' GetSetting and SaveSetting use the Visual Basic per-user registry settings. A
                 ' missing state falls back to the current WindowState.
-                cState = CInt(GetSetting("TRZR_Diary.NP", "NoteView", "wState", CStr(CInt(Me.WindowState))))
+                cState = CInt(GetSetting("TALNOREL_Diary.NP", "NoteView", "wState", CStr(CInt(Me.WindowState))))
 
                 ' Saved bounds are restored only when the saved state is Normal (0). Any other
                 ' state keeps the current bounds.
                 If cState = 0 Then
-                    Me.Left = CInt(GetSetting("TRZR_Diary.NP", "NoteView", "LeftPos", CStr(0)))
-                    Me.Top = CInt(GetSetting("TRZR_Diary.NP", "NoteView", "TopPos", CStr(0)))
-                    Me.Width = CInt(GetSetting("TRZR_Diary.NP", "NoteView", "Width", CStr(760)))
-                    Me.Height = CInt(GetSetting("TRZR_Diary.NP", "NoteView", "Height", CStr(640)))
+                    Me.Left = CInt(GetSetting("TALNOREL_Diary.NP", "NoteView", "LeftPos", CStr(0)))
+                    Me.Top = CInt(GetSetting("TALNOREL_Diary.NP", "NoteView", "TopPos", CStr(0)))
+                    Me.Width = CInt(GetSetting("TALNOREL_Diary.NP", "NoteView", "Width", CStr(760)))
+                    Me.Height = CInt(GetSetting("TALNOREL_Diary.NP", "NoteView", "Height", CStr(640)))
                 End If
 
                 Me.WindowState = cState
 
-                Panel4.Width = CInt(GetSetting("TRZR_Diary.NP", "NoteView", "SplitterLeft", CStr(560)))
+                Panel4.Width = CInt(GetSetting("TALNOREL_Diary.NP", "NoteView", "SplitterLeft", CStr(560)))
 
             Case "Save"
                 ' Bounds are saved in every window state but only read back when the saved state
                 ' is Normal.
-                SaveSetting("TRZR_Diary.NP", "NoteView", "wState", CStr(CInt(Me.WindowState)))
-                SaveSetting("TRZR_Diary.NP", "NoteView", "LeftPos", CStr(Me.Left))
-                SaveSetting("TRZR_Diary.NP", "NoteView", "TopPos", CStr(Me.Top))
-                SaveSetting("TRZR_Diary.NP", "NoteView", "Width", CStr(Me.Width))
-                SaveSetting("TRZR_Diary.NP", "NoteView", "Height", CStr(Me.Height))
+                SaveSetting("TALNOREL_Diary.NP", "NoteView", "wState", CStr(CInt(Me.WindowState)))
+                SaveSetting("TALNOREL_Diary.NP", "NoteView", "LeftPos", CStr(Me.Left))
+                SaveSetting("TALNOREL_Diary.NP", "NoteView", "TopPos", CStr(Me.Top))
+                SaveSetting("TALNOREL_Diary.NP", "NoteView", "Width", CStr(Me.Width))
+                SaveSetting("TALNOREL_Diary.NP", "NoteView", "Height", CStr(Me.Height))
 
-                SaveSetting("TRZR_Diary.NP", "NoteView", "SplitterLeft", CStr(Splitter1.Left))
+                SaveSetting("TALNOREL_Diary.NP", "NoteView", "SplitterLeft", CStr(Splitter1.Left))
 
 
         End Select
     End Sub
 End Class
+End Namespace

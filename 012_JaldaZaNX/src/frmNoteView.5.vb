@@ -1,5 +1,6 @@
 Imports LorraRia
 Imports System.Drawing.Printing
+Namespace JaldaZa.NX
 Partial Public Class frmNoteView
     Inherits System.Windows.Forms.Form
 
@@ -587,3 +588,4 @@ Partial Public Class frmNoteView
     End Sub
 
 End Class
+End Namespace

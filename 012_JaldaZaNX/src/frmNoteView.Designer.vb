@@ -1,3 +1,4 @@
+Namespace JaldaZa.NX
 Partial Class frmNoteView
     Inherits System.Windows.Forms.Form
 
@@ -1141,3 +1142,4 @@ Partial Class frmNoteView
     End Sub
 
 End Class
+End Namespace

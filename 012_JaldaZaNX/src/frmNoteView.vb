@@ -9,6 +9,7 @@ Imports TALNOREL_ResourcesDiary.TALNOREL_Resouces
 Imports RichTextBoxCls2.NX
 Imports TALNOREL_PhotoPrnt.NX.PrntPhotos
 Imports BelraRa.NX
+Namespace JaldaZa.NX
 
 
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
@@ -88,3 +89,4 @@ Partial Public Class frmNoteView
     Dim PictureBox4() As PictureBox
     Dim InitialHeight As Integer
 End Class
+End Namespace

@@ -2,6 +2,7 @@ Imports System.ComponentModel
 Imports System.Data.OleDb
 Imports System.IO
 Imports Microsoft.Win32
+Namespace JaldaZa.NX
 Partial Public Class frmNoteView
     Inherits System.Windows.Forms.Form
 
@@ -348,3 +349,4 @@ Partial Public Class frmNoteView
     Private yIdx As Integer = 0
 
 End Class
+End Namespace

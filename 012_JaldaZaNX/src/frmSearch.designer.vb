@@ -1,3 +1,4 @@
+Namespace JaldaZa.NX
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Class frmSearch
     Inherits System.Windows.Forms.Form
@@ -803,3 +804,4 @@ Partial Class frmSearch
     Friend WithEvents ToolStripSeparator2 As System.Windows.Forms.ToolStripSeparator
     Friend WithEvents tsHelp As System.Windows.Forms.ToolStripButton
 End Class
+End Namespace

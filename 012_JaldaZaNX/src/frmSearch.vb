@@ -1,5 +1,6 @@
 Imports Microsoft.Win32
 Imports System.Text.RegularExpressions
+Namespace JaldaZa.NX
 Public Class frmSearch
     Dim loadSw As Boolean
     Dim target As Short
@@ -163,7 +164,7 @@ Public Class frmSearch
 
         Dim folderName As String
         'ファイル検索による最終時刻取得（NEW）
-        Dim dt() As String = System.IO.Directory.GetDirectories(TALNOREL_Path)
+        Dim dt() As String = System.IO.Directory.GetDirectories(TRZR_Path)
         If IsArray(dt) = True Then
             For cnt As Integer = 0 To dt.GetUpperBound(0)
                 folderName = IO.Path.GetFileNameWithoutExtension(dt(cnt))
@@ -1591,3 +1592,4 @@ Public Class frmSearch
 
 
 End Class
+End Namespace

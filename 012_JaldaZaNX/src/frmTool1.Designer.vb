@@ -1,3 +1,4 @@
+Namespace JaldaZa.NX
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Class frmTool1
     Inherits System.Windows.Forms.Form
@@ -266,3 +267,4 @@ Partial Class frmTool1
     Friend WithEvents ToolStripLabel1 As System.Windows.Forms.ToolStripLabel
 
 End Class
+End Namespace

@@ -1,4 +1,5 @@
 Imports LorraRia
+Namespace JaldaZa.NX
 Public Class frmTool1
     Dim Radio1(1), Radio3(3) As RadioButton
     Private Sub frmTool1_Load(sender As System.Object, e As System.EventArgs) Handles MyBase.Load
@@ -88,9 +89,9 @@ Public Class frmTool1
         multiViewCrLf = IIf(Radio1(0).Checked = True, 0, 1)
         ' A value of 0 shows memorial photos as small green squares instead of thumbnails.
         multiViewThumb = IIf(CheckBox1.Checked = True, 1, 0)
-        SaveSetting("TRZR_Diary.NP", "MultiView", "MultiViewRows", multiViewRows)
-        SaveSetting("TRZR_Diary.NP", "MultiView", "MultiViewCrlf", multiViewCrLf)
-        SaveSetting("TRZR_Diary.NP", "MultiView", "MultiViewThumb", multiViewThumb)
+        SaveSetting("TALNOREL_Diary.NP", "MultiView", "MultiViewRows", multiViewRows)
+        SaveSetting("TALNOREL_Diary.NP", "MultiView", "MultiViewCrlf", multiViewCrLf)
+        SaveSetting("TALNOREL_Diary.NP", "MultiView", "MultiViewThumb", multiViewThumb)
 
         'サムネイルの表示等もあるのですべての日記を書いておく
         Call fmMultiView.MultiViewNormalSizeSub(True)
@@ -141,3 +142,4 @@ Public Class frmTool1
         e.ToolTipSize = New System.Drawing.Size(500, 50)
     End Sub
 End Class
+End Namespace

@@ -1,3 +1,4 @@
+Namespace JaldaZa.NX
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Class frmTool2
     Inherits System.Windows.Forms.Form
@@ -229,3 +230,4 @@ Partial Class frmTool2
     Friend WithEvents tsSave As System.Windows.Forms.ToolStripButton
     Friend WithEvents ToolStripLabel1 As System.Windows.Forms.ToolStripLabel
 End Class
+End Namespace

@@ -1,4 +1,5 @@
 Imports LorraRia
+Namespace JaldaZa.NX
 
 Public Class frmTool2
 
@@ -115,9 +116,9 @@ Public Class frmTool2
 
         noteViewThumb = IIf(CheckBox1.Checked, 1, 0)
 
-        SaveSetting("TRZR_Diary.NP", "NoteView", "noteViewYobi", CStr(noteViewYobi))
-        SaveSetting("TRZR_Diary.NP", "NoteView", "noteViewCrLf", CStr(noteViewCrLf))
-        SaveSetting("TRZR_Diary.NP", "NoteView", "noteViewThumb", CStr(noteViewThumb))
+        SaveSetting("TALNOREL_Diary.NP", "NoteView", "noteViewYobi", CStr(noteViewYobi))
+        SaveSetting("TALNOREL_Diary.NP", "NoteView", "noteViewCrLf", CStr(noteViewCrLf))
+        SaveSetting("TALNOREL_Diary.NP", "NoteView", "noteViewThumb", CStr(noteViewThumb))
 
         ' Cleared before the caller closes the form, so the Closing prompt is skipped after a
         ' save.
@@ -168,3 +169,4 @@ Public Class frmTool2
     End Sub
 
 End Class
+End Namespace

@@ -1,3 +1,4 @@
+Namespace JaldaZa.NX
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Class frmWeatherView
     Inherits System.Windows.Forms.Form
@@ -765,3 +766,4 @@ Partial Class frmWeatherView
     Friend WithEvents Label18 As Label
     Friend WithEvents CheckBox1 As CheckBox
 End Class
+End Namespace

@@ -1,5 +1,6 @@
 Imports System.Drawing.Printing
 Imports Microsoft.Win32
+Namespace JaldaZa.NX
 
 Public Class frmWeatherView
     Private LoadSw As Boolean = False
@@ -1346,3 +1347,4 @@ Public Class frmWeatherView
         ToolTip1.SetToolTip(sender, "チェックするとグラフ上に気温を描画する")
     End Sub
 End Class
+End Namespace

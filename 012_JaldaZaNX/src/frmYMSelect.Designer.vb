@@ -1,3 +1,4 @@
+Namespace JaldaZa.NX
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Class frmYMSelect
     Inherits System.Windows.Forms.Form
@@ -147,3 +148,4 @@ Partial Class frmYMSelect
     Friend WithEvents closeBtn As System.Windows.Forms.Button
     Friend WithEvents DataGridViewTextBoxColumn1 As System.Windows.Forms.DataGridViewTextBoxColumn
 End Class
+End Namespace

@@ -1,6 +1,7 @@
 Option Explicit On
 
 Imports LorraRia
+Namespace JaldaZa.NX
 
 ''' <summary>
 ''' Picker dialog: the caller sets the year range and the starting "yyyy/MM", shows the form, then
@@ -131,3 +132,4 @@ Public Class frmYMSelect
         Me.Close()
     End Sub
 End Class
+End Namespace

@@ -4,6 +4,7 @@ Option Explicit On
 Imports System.Text
 Imports System.Security.Cryptography
 Imports System.IO
+Namespace TelveVex.NX
 
 ''' <summary>
 ''' Reads and writes one health record per day, stored as a DES-encrypted Shift_JIS text file named
@@ -285,3 +286,4 @@ Friend Module Md健康の記録
         Return ret
     End Function
 End Module
+End Namespace

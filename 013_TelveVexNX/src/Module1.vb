@@ -2,6 +2,7 @@ Option Strict Off
 Option Explicit On
 
 Imports System.Drawing.Drawing2D
+Namespace TelveVex.NX
 
 Module Module1
 
@@ -190,3 +191,4 @@ Module Module1
     End Sub
 
 End Module
+End Namespace

@@ -1,3 +1,4 @@
+Namespace TelveVex.NX
 Friend Module Md気象状況
    '　外部変数
    Public cWeatherFileRec As cWeatherFileRecTemplate
@@ -59,3 +60,4 @@ Friend Module Md気象状況
    End Structure
 
 End Module
+End Namespace

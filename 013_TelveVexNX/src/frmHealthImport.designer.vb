@@ -1,3 +1,4 @@
+Namespace TelveVex.NX
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Class frmHealthImport
     Inherits System.Windows.Forms.Form
@@ -646,3 +647,4 @@ Partial Class frmHealthImport
     Friend WithEvents Label1 As System.Windows.Forms.Label
     Friend WithEvents Label2 As System.Windows.Forms.Label
 End Class
+End Namespace

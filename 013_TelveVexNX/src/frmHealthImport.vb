@@ -1,3 +1,4 @@
+Namespace TelveVex.NX
 Public Class frmHealthImport
 
     Private LoadSw As Boolean = False
@@ -338,7 +339,7 @@ Public Class frmHealthImport
         End If
 
         ' The path is stored only after the file has been read into the grid.
-        SaveSetting("TRZR_Diary.NP", "health", "healthImportFilePath", healthImportFilePath)
+        SaveSetting("TALNOREL_Diary.NP", "health", "healthImportFilePath", healthImportFilePath)
     End Sub
     Private Sub UpdateBtn_Click(sender As Object, e As EventArgs) Handles UpdateBtn.Click
         Dim kFlag As Boolean = False
@@ -434,7 +435,7 @@ Public Class frmHealthImport
             Next
             ' One tab-separated entry per combo, in combo order, including empty ones, so
             ' positions line up with healthItemName at 946.
-            SaveSetting("TRZR_Diary.NP", "health", "healthItemName", ColNames)
+            SaveSetting("TALNOREL_Diary.NP", "health", "healthItemName", ColNames)
 
             Me.Close()
         End If
@@ -666,3 +667,4 @@ Public Class frmHealthImport
     End Function
 
 End Class
+End Namespace

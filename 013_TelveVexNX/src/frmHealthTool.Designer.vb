@@ -1,3 +1,4 @@
+Namespace TelveVex.NX
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Class frmHealthTool
     Inherits System.Windows.Forms.Form
@@ -1601,3 +1602,4 @@ Partial Class frmHealthTool
     Friend WithEvents tsSave As System.Windows.Forms.ToolStripButton
     Friend WithEvents ToolStripLabel1 As System.Windows.Forms.ToolStripLabel
 End Class
+End Namespace

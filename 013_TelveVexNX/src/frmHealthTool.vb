@@ -1,4 +1,5 @@
 Imports System.Text.RegularExpressions
+Namespace TelveVex.NX
 
 Public Class frmHealthTool
 
@@ -552,3 +553,4 @@ Public Class frmHealthTool
         e.ToolTipSize = New Size(500, 50)
     End Sub
 End Class
+End Namespace

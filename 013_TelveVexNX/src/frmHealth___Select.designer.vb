@@ -1,3 +1,4 @@
+Namespace TelveVex.NX
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Class frmHealth薬状況Select
     Inherits System.Windows.Forms.Form
@@ -332,3 +333,4 @@ Partial Class frmHealth薬状況Select
     Friend WithEvents tsInput As ToolStripButton
     Friend WithEvents ToolStripLabel1 As ToolStripLabel
 End Class
+End Namespace

@@ -1,6 +1,7 @@
 Option Explicit On
 
 Imports LorraRia
+Namespace TelveVex.NX
 
 Public Class frmHealth薬状況Select
 
@@ -193,3 +194,4 @@ Public Class frmHealth薬状況Select
         e.ToolTipSize = New Size(500, 50)
     End Sub
 End Class
+End Namespace

@@ -1,3 +1,4 @@
+Namespace TelveVex.NX
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Class frmWeatherInput
     Inherits System.Windows.Forms.Form
@@ -986,3 +987,4 @@ Partial Class frmWeatherInput
     Friend WithEvents TsLabel1 As System.Windows.Forms.ToolStripLabel
     Friend WithEvents tsHelp As System.Windows.Forms.ToolStripButton
 End Class
+End Namespace

@@ -5,6 +5,7 @@ Imports LorraRia.Gradation
 Imports System.Drawing.Drawing2D
 Imports LorraRia.DarkMode
 Imports System.IO
+Namespace TelveVex.NX
 
 Public Class frmWeatherInput
     ''' <summary>
@@ -83,7 +84,7 @@ Public Class frmWeatherInput
         End With
 
         'ダークモードの設定
-        DarkMode = GetSetting("TRZR_Diary.NP", "StartUp", "DarkMode", "False")
+        DarkMode = GetSetting("TALNOREL_Diary.NP", "StartUp", "DarkMode", "False")
         With New LorraRia.DarkMode
             'コントロールのダークモード対応処理
             .ControlDarkMode(DarkMode, Me, BaseMiddleColor, BaseMiddleColor2, BaseLightColor)
@@ -1082,3 +1083,4 @@ Public Class frmWeatherInput
 
 
 End Class
+End Namespace

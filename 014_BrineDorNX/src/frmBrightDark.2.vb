@@ -1,4 +1,5 @@
 Option Explicit On
+Namespace BrineDor.NX
 Partial Public Class frmBrightDark
     Inherits System.Windows.Forms.Form
 
@@ -708,3 +709,4 @@ Partial Public Class frmBrightDark
     End Function
 
 End Class
+End Namespace

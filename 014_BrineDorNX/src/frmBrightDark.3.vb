@@ -1,3 +1,4 @@
+Namespace BrineDor.NX
 Partial Public Class frmBrightDark
     Inherits System.Windows.Forms.Form
 
@@ -113,3 +114,4 @@ Partial Public Class frmBrightDark
     End Sub
 
 End Class
+End Namespace

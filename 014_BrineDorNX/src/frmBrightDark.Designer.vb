@@ -1,3 +1,4 @@
+Namespace BrineDor.NX
 Partial Class frmBrightDark
     Inherits System.Windows.Forms.Form
 
@@ -64,3 +65,4 @@ Partial Class frmBrightDark
     Friend WithEvents SsLabel3 As ToolStripStatusLabel
     Friend WithEvents ToolTip2 As ToolTip
 End Class
+End Namespace

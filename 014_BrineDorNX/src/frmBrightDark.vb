@@ -1,6 +1,7 @@
 Imports LorraRia
 Imports TALNOREL_Help.NX
 Imports System.ComponentModel
+Namespace BrineDor.NX
 
 Partial Public Class frmBrightDark
     Inherits System.Windows.Forms.Form
@@ -710,3 +711,4 @@ Partial Public Class frmBrightDark
     End Sub
 
 End Class
+End Namespace

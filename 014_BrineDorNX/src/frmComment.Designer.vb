@@ -1,3 +1,4 @@
+Namespace BrineDor.NX
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()>
 Partial Class frmComment
     Inherits System.Windows.Forms.Form
@@ -322,3 +323,4 @@ Partial Class frmComment
     Friend WithEvents tsExit As ToolStripButton
     Friend WithEvents tsSave As ToolStripButton
 End Class
+End Namespace

@@ -4,6 +4,7 @@ Imports System.Xml
 Imports LorraRia
 Imports VelbeVan.NX
 Imports TRZR_PhotoPrnt.NX
+Namespace BrineDor.NX
 
 Public Class frmComment
 
@@ -52,7 +53,7 @@ Public Class frmComment
 
     Private Sub frmComment_Load(sender As Object, e As EventArgs) Handles MyBase.Load
 
-        DarkMode = GetSetting("TRZR_Diary.NP", "StartUp", "DarkMode", "False")
+        DarkMode = GetSetting("TALNOREL_Diary.NP", "StartUp", "DarkMode", "False")
 
         '   ダークモード処理
         Dim DarkMode_ As New DarkMode
@@ -72,7 +73,7 @@ Public Class frmComment
         PictureBox1.Image = form1ImageSave
 
         Me.Text = "記念写真／コメント入力（" & Path.GetFileName(form1FileNameSave) & "）"
-        TextBox1.Font = New Drawing.Font(TextBox1.Font.Name, CType(GetSetting("TRZR_Diary.NP", "StartUp", "CmtFontSize", "10"), Integer))   'フォントサイズ変更
+        TextBox1.Font = New Drawing.Font(TextBox1.Font.Name, CType(GetSetting("TALNOREL_Diary.NP", "StartUp", "CmtFontSize", "10"), Integer))   'フォントサイズ変更
         ' Limits typing only. Text assigned in code is not cut to 600 characters.
         TextBox1.MaxLength = 600
         ' Stored comments keep line breaks as tabs. This assignment raises TextChanged, which
@@ -287,7 +288,7 @@ Public Class frmComment
             TextBox1.SelectedText = CType(d.GetData(DataFormats.Text), String)
             tsSave.Enabled = True
             '   クリップボードクリア
-            If CType(GetSetting("TRZR_Diary.NP", "StartUp", "ClipBoardClear", "False"), Boolean) = True Then
+            If CType(GetSetting("TALNOREL_Diary.NP", "StartUp", "ClipBoardClear", "False"), Boolean) = True Then
                 Clipboard.Clear()
             End If
         End If
@@ -311,7 +312,7 @@ Public Class frmComment
 
     '   写真キーワード一覧
     Private Function PhotoKeywordDocCreate() As Boolean
-        PhotoKeywordXmlFile = GetSetting("TRZR_Diary.NP", "PhotoKeyword", "xmlFilePath", "")
+        PhotoKeywordXmlFile = GetSetting("TALNOREL_Diary.NP", "PhotoKeyword", "xmlFilePath", "")
         xmlPhotoKeywordDoc = New XmlDocument
         Try
             ' When loading from a TextReader, the Shift_JIS reader decides the decoding, not the
@@ -342,7 +343,7 @@ Public Class frmComment
         ' Every child element of the root becomes one clickable keyword.
         For Each elem In xmlPhotoKeywordRoot.ChildNodes
             Dim LnkLabel As New LinkLabel() With
-                    {.AutoSize = True, .Cursor = Cursors.Hand, .LinkBehavior = LinkBehavior.HoverUnderline, .Font = New Drawing.Font("Meiryo UI", CType(GetSetting("TRZR_Diary.NP", "StartUp", "CmtFontSize", "10"), Integer))}
+                    {.AutoSize = True, .Cursor = Cursors.Hand, .LinkBehavior = LinkBehavior.HoverUnderline, .Font = New Drawing.Font("Meiryo UI", CType(GetSetting("TALNOREL_Diary.NP", "StartUp", "CmtFontSize", "10"), Integer))}
             LnkLabel.Text = elem.InnerText
             If DarkMode = True Then
                 LnkLabel.LinkColor = Color.Aqua
@@ -380,3 +381,4 @@ Public Class frmComment
 #End Region
 
 End Class
+End Namespace

@@ -1,3 +1,4 @@
+Namespace BrineDor.NX
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Class frmDrawString
     Inherits System.Windows.Forms.Form
@@ -561,3 +562,4 @@ Partial Class frmDrawString
     Friend WithEvents ToolStripSeparator3 As System.Windows.Forms.ToolStripSeparator
     Friend WithEvents tsHelp As System.Windows.Forms.ToolStripButton
 End Class
+End Namespace

@@ -6,6 +6,7 @@ Imports Microsoft.Win32
 Imports System.Drawing.Imaging
 Imports LorraRia
 Imports TALNOREL_Help.NX
+Namespace BrineDor.NX
 
 Public Class frmDrawString
     Private loadSw As Boolean
@@ -630,3 +631,4 @@ Public Class frmDrawString
         e.ToolTipSize = New Size(500, 50)
     End Sub
 End Class
+End Namespace

@@ -1,3 +1,4 @@
+Namespace BrineDor.NX
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Class frmPfDrawString
     Inherits System.Windows.Forms.Form
@@ -618,3 +619,4 @@ Partial Class frmPfDrawString
     Friend WithEvents CheckBox1 As System.Windows.Forms.CheckBox
     Friend WithEvents Label5 As System.Windows.Forms.Label
 End Class
+End Namespace

@@ -1,3 +1,4 @@
+Namespace BrineDor.NX
 Public Class frmPfDrawString
     Dim LoadSw As Boolean = False
     Dim SrcImage As Image
@@ -692,3 +693,4 @@ Public Class frmPfDrawString
     End Sub
 
 End Class
+End Namespace

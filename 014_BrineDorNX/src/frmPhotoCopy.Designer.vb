@@ -1,3 +1,4 @@
+Namespace BrineDor.NX
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Class frmPhotoCopy
     Inherits System.Windows.Forms.Form
@@ -146,3 +147,4 @@ Partial Class frmPhotoCopy
     Friend WithEvents tsExit As ToolStripButton
     Friend WithEvents ToolStripLabel1 As ToolStripLabel
 End Class
+End Namespace

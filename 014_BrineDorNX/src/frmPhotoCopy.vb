@@ -5,6 +5,7 @@ Imports System.IO
 Imports System.Runtime.InteropServices
 Imports Microsoft.Win32
 Imports Microsoft.VisualBasic
+Namespace BrineDor.NX
 
 ''' <summary>
 ''' This dialog copies one photo of CurDate, with its thumbnail, caption and order entry, to a date
@@ -303,3 +304,4 @@ Public Class frmPhotoCopy
     End Sub
 
 End Class
+End Namespace

@@ -1,4 +1,5 @@
 Imports System.ComponentModel
+Namespace BrineDor.NX
 
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Class frmPhotoFrame
@@ -243,3 +244,4 @@ Partial Class frmPhotoFrame
     Friend WithEvents DeleteBtn As Button
     Friend WithEvents TsHelp As ToolStripButton
 End Class
+End Namespace

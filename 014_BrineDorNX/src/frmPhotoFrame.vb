@@ -6,6 +6,7 @@ Imports System.Timers
 Imports System.Xml
 Imports System.Runtime.InteropServices
 Imports System.Text
+Namespace BrineDor.NX
 
 Public Class frmPhotoFrame
     Dim LoadSw As Boolean = False
@@ -125,7 +126,7 @@ Public Class frmPhotoFrame
     End Property
     Private Sub frmPhotoFrame_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         'ダークモード判断
-        DarkMode = GetSetting("TRZR_Diary.NP", "StartUp", "DarkMode", "False")
+        DarkMode = GetSetting("TALNOREL_Diary.NP", "StartUp", "DarkMode", "False")
         'ダークモード設定
         Dim DM As New LorraRia.DarkMode
         DM.ControlDarkMode(DarkMode, Me, BaseMiddleColor, BaseMiddleColor2, BaseLightColor)
@@ -168,7 +169,7 @@ Public Class frmPhotoFrame
     ''' </summary>
     Private Sub BackupSub()
         Dim PathStr As String
-        PathStr = GetSetting("TRZR_Diary.NP", "StartUp", "PATH", "")
+        PathStr = GetSetting("TALNOREL_Diary.NP", "StartUp", "PATH", "")
         BackUpFolder = Path.Combine(PathStr, "PhotoFrameBackupFolder")
         If Directory.Exists(BackUpFolder) = True Then
             Directory.Delete(BackUpFolder, True)
@@ -185,7 +186,7 @@ Public Class frmPhotoFrame
     End Sub
     Private Sub RestoreSub()
         Dim PathStr As String
-        PathStr = GetSetting("TRZR_Diary.NP", "StartUp", "PATH", "")
+        PathStr = GetSetting("TALNOREL_Diary.NP", "StartUp", "PATH", "")
         BackUpFolder = Path.Combine(PathStr, "PhotoFrameBackupFolder")
         Select Case pfCurGroup
             Case 0
@@ -813,3 +814,4 @@ Public Class frmPhotoFrame
     End Function
 
 End Class
+End Namespace

@@ -1,3 +1,4 @@
+Namespace BrineDor.NX
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Class frmPhotoFrame2
     Inherits System.Windows.Forms.Form
@@ -135,3 +136,4 @@ Partial Class frmPhotoFrame2
     Friend WithEvents ToolStripLabel1 As System.Windows.Forms.ToolStripLabel
 
 End Class
+End Namespace

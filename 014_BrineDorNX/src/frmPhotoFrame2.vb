@@ -2,6 +2,7 @@ Imports System.IO
 Imports System.Runtime.InteropServices
 Imports System.Drawing.Drawing2D
 Imports LorraRia
+Namespace BrineDor.NX
 
 Public Class frmPhotoFrame2
 
@@ -259,3 +260,4 @@ Public Class frmPhotoFrame2
     End Sub
 
 End Class
+End Namespace

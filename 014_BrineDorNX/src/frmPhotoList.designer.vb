@@ -1,3 +1,4 @@
+Namespace BrineDor.NX
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Class frmPhotoList
     Inherits System.Windows.Forms.Form
@@ -428,3 +429,4 @@ Partial Class frmPhotoList
     Friend WithEvents ToolStripSeparator3 As ToolStripSeparator
     Friend WithEvents TsHelp As ToolStripButton
 End Class
+End Namespace

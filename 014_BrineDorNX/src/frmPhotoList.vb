@@ -1,6 +1,7 @@
 Imports System.Xml
 Imports LorraRia
 Imports System.IO
+Namespace BrineDor.NX
 
 ''' <summary>
 ''' Shows one day's photos. Set CurDateLink, ImageKensuLink and the image, file name, comment and
@@ -785,3 +786,4 @@ Public Class frmPhotoList
     End Sub
 
 End Class
+End Namespace

@@ -1,3 +1,4 @@
+Namespace BrineDor.NX
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Class frmSizeChange
     Inherits System.Windows.Forms.Form
@@ -415,3 +416,4 @@ Partial Class frmSizeChange
     Friend WithEvents CautionLabel As Label
     Friend WithEvents CloseBtn As Button
 End Class
+End Namespace

@@ -2,6 +2,7 @@ Option Explicit On
 
 Imports LorraRia
 Imports TALNOREL_Help.NX
+Namespace BrineDor.NX
 Public Class frmSizeChange
 
     Private loadSw As Boolean
@@ -545,3 +546,4 @@ Public Class frmSizeChange
     End Sub
 
 End Class
+End Namespace

@@ -1,3 +1,4 @@
+Namespace BrineDor.NX
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Class frmTrimming
     Inherits System.Windows.Forms.Form
@@ -406,3 +407,4 @@ Partial Class frmTrimming
     Friend WithEvents CautionPanel As Panel
     Friend WithEvents CloseBtn As Button
 End Class
+End Namespace

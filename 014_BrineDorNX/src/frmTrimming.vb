@@ -4,6 +4,7 @@ Imports System.Windows.Forms
 Imports LorraRia
 Imports BrineDor.NX.Module1
 Imports TALNOREL_Help.NX
+Namespace BrineDor.NX
 
 Public Class frmTrimming
 #Region " Property(Public procedure) "
@@ -907,3 +908,4 @@ Public Class frmTrimming
 #End Region
 
 End Class
+End Namespace

@@ -1,4 +1,5 @@
 Option Strict On
+Namespace ZenmeVan.NX
 ''' <summary>
 ''' These helpers work on raw message text with CRLF line ends. They take the first blank line (CRLF
 ''' CRLF) as the end of the header.
@@ -247,3 +248,4 @@ Module Mail
     End Function
 
 End Module
+End Namespace

@@ -1,4 +1,5 @@
 Option Explicit On
+Namespace ZenmeVan.NX
 
 ''' <summary>
 ''' registrySub must run before DiaryDataCheck, because TALNOREL_Path is used there as a path prefix.
@@ -85,3 +86,4 @@ Module Module1
     End Sub
 
 End Module
+End Namespace

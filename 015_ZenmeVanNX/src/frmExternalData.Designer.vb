@@ -1,3 +1,4 @@
+Namespace ZenmeVan.NX
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Class frmExternalData
     Inherits System.Windows.Forms.Form
@@ -269,3 +270,4 @@ Partial Class frmExternalData
     Friend WithEvents Panel1 As System.Windows.Forms.Panel
     Friend WithEvents HelpBtn As System.Windows.Forms.PictureBox
 End Class
+End Namespace

@@ -1,3 +1,4 @@
+Namespace ZenmeVan.NX
 Public Class frmExternalData
     Dim sourceFolder As String
     ''' <summary>
@@ -19,7 +20,7 @@ Public Class frmExternalData
         BaseLightColor = colorComp.BaseLightColorPro
         colorComp = Nothing
         ' CBool throws if the stored value is not a Boolean string.
-        Dim psMode As Boolean = CBool(GetSetting("TRZR_Diary.NP", "StartUp", "DarkMode", "False"))
+        Dim psMode As Boolean = CBool(GetSetting("TALNOREL_Diary.NP", "StartUp", "DarkMode", "False"))
         Dim pc As New LorraRia.DarkMode()
         pc.ControlDarkMode(psMode, Me, BaseMiddleColor, BaseMiddleColor2, BaseLightColor)
 
@@ -178,8 +179,8 @@ err1:
         Dim wdRtf As New RichTextBox
         Dim maeRtf As New RichTextBox
         Dim msg As String
-        Dim fName As String = GetSetting("TRZR_Diary.NP", "StartUp", "fontName1", "ＭＳ Ｐゴシック")
-        Dim fSize As String = CInt(GetSetting("TRZR_Diary.NP", "StartUp", "fontSize1", "10"))
+        Dim fName As String = GetSetting("TALNOREL_Diary.NP", "StartUp", "fontName1", "ＭＳ Ｐゴシック")
+        Dim fSize As String = CInt(GetSetting("TALNOREL_Diary.NP", "StartUp", "fontSize1", "10"))
 
         '*** 本処理部分
         Dim cnt As Integer = 0
@@ -192,7 +193,7 @@ err1:
                 Try
                     '対象の年月のディレクトリが存在しているか
                     'なければ作成
-                    Dim tFolder As String = TRZR_Path & System.IO.Path.GetFileName(fileName).Substring(0, 6)
+                    Dim tFolder As String = TALNOREL_Path & System.IO.Path.GetFileName(fileName).Substring(0, 6)
                     If Not System.IO.Directory.Exists(tFolder) Then
                         'TRZR_Pathフォルダが存在しない場合
                         System.IO.Directory.CreateDirectory(tFolder)
@@ -300,3 +301,4 @@ err1:
         frmHelp.Show(Me)
     End Sub
 End Class
+End Namespace

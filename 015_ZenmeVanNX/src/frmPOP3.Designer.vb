@@ -1,3 +1,4 @@
+Namespace ZenmeVan.NX
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Class frmPOP3
     Inherits System.Windows.Forms.Form
@@ -474,3 +475,4 @@ Partial Class frmPOP3
     Friend WithEvents Label8 As System.Windows.Forms.Label
     Friend WithEvents HelpBtn As System.Windows.Forms.PictureBox
 End Class
+End Namespace

@@ -2,6 +2,7 @@ Imports System.IO
 Imports System.Text
 Imports System.Runtime.InteropServices
 Imports LorraRia
+Namespace ZenmeVan.NX
 
 Public Class frmPOP3
     Dim OutFolderPath As String
@@ -62,7 +63,7 @@ Public Class frmPOP3
         End With
 
         'ダークモード確認
-        Dim mDarkMode As Boolean = CBool(GetSetting("TRZR_Diary.NP", "StartUp", "DarkMode", "False"))
+        Dim mDarkMode As Boolean = CBool(GetSetting("TALNOREL_Diary.NP", "StartUp", "DarkMode", "False"))
 
         'テーマカラー処理
         With New DarkMode
@@ -71,12 +72,12 @@ Public Class frmPOP3
         End With
 
         '前回の設定
-        HostName = GetSetting("TRZR_Diary.NP", "POP3", "HostName", "")
-        UserName = GetSetting("TRZR_Diary.NP", "POP3", "UserName", "")
-        Password = GetSetting("TRZR_Diary.NP", "POP3", "Password", "")
-        PortNo = GetSetting("TRZR_Diary.NP", "POP3", "PortNo", "995")
-        mDeleteFlag = CBool(GetSetting("TRZR_Diary.NP", "POP3", "mDeleteFlag", False))
-        SubjectFlag = CBool(GetSetting("TRZR_Diary.NP", "POP3", "SubjectFlag", False))
+        HostName = GetSetting("TALNOREL_Diary.NP", "POP3", "HostName", "")
+        UserName = GetSetting("TALNOREL_Diary.NP", "POP3", "UserName", "")
+        Password = GetSetting("TALNOREL_Diary.NP", "POP3", "Password", "")
+        PortNo = GetSetting("TALNOREL_Diary.NP", "POP3", "PortNo", "995")
+        mDeleteFlag = CBool(GetSetting("TALNOREL_Diary.NP", "POP3", "mDeleteFlag", False))
+        SubjectFlag = CBool(GetSetting("TALNOREL_Diary.NP", "POP3", "SubjectFlag", False))
 
         TextBox1.Text = HostName
         TextBox2.Text = UserName
@@ -156,12 +157,12 @@ Public Class frmPOP3
     Private Sub frmPOP3_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
 
         '設定保存
-        SaveSetting("TRZR_Diary.NP", "POP3", "HostName", HostName)
-        SaveSetting("TRZR_Diary.NP", "POP3", "UserName", UserName)
-        SaveSetting("TRZR_Diary.NP", "POP3", "Password", Password)
-        SaveSetting("TRZR_Diary.NP", "POP3", "PortNo", PortNo)
-        SaveSetting("TRZR_Diary.NP", "POP3", "mDeleteFlag", mDeleteFlag.ToString)
-        SaveSetting("TRZR_Diary.NP", "POP3", "SubjectFlag", SubjectFlag.ToString)
+        SaveSetting("TALNOREL_Diary.NP", "POP3", "HostName", HostName)
+        SaveSetting("TALNOREL_Diary.NP", "POP3", "UserName", UserName)
+        SaveSetting("TALNOREL_Diary.NP", "POP3", "Password", Password)
+        SaveSetting("TALNOREL_Diary.NP", "POP3", "PortNo", PortNo)
+        SaveSetting("TALNOREL_Diary.NP", "POP3", "mDeleteFlag", mDeleteFlag.ToString)
+        SaveSetting("TALNOREL_Diary.NP", "POP3", "SubjectFlag", SubjectFlag.ToString)
 
         'ヘルプウィンドウがすでに開かれている場合はそれを閉じる
         For Each frmChild As Form In Application.OpenForms
@@ -531,7 +532,7 @@ Public Class frmPOP3
                 ' Strips the separators from the date column and keeps six characters. A
                 ' year-first date such as yyyy/MM/dd therefore gives a yyyyMM folder; other
                 ' culture date formats give a different folder name.
-                StrWrkF1 = TRZR_Path & DataGridView1(1, wCt).Value.ToString.Replace("/", "").Replace("-", "").Substring(0, 6)
+                StrWrkF1 = TALNOREL_Path & DataGridView1(1, wCt).Value.ToString.Replace("/", "").Replace("-", "").Substring(0, 6)
 
                 If System.IO.Directory.Exists(StrWrkF1) = False Then
                     System.IO.Directory.CreateDirectory(StrWrkF1)
@@ -622,3 +623,4 @@ Public Class frmPOP3
     End Sub
 
 End Class
+End Namespace

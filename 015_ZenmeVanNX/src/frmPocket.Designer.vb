@@ -1,3 +1,4 @@
+Namespace ZenmeVan.NX
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Class frmPocket
     Inherits System.Windows.Forms.Form
@@ -267,3 +268,4 @@ Partial Class frmPocket
     Friend WithEvents tsHelp As System.Windows.Forms.ToolStripButton
     Friend WithEvents ToolStripLabel1 As System.Windows.Forms.ToolStripLabel
 End Class
+End Namespace

@@ -1,6 +1,7 @@
 Option Explicit On
 
 Imports LorraRia
+Namespace ZenmeVan.NX
 
 Public Class frmPocket
 
@@ -323,3 +324,4 @@ Public Class frmPocket
     End Sub
 
 End Class
+End Namespace

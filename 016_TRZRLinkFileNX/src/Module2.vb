@@ -2,6 +2,7 @@ Option Explicit On
 
 Imports System.IO
 Imports System.Runtime.InteropServices
+Namespace TRZR_LinkFile.NX
 
 Module Module2
 
@@ -23,10 +24,10 @@ Module Module2
 
     Public Sub registrySub()
 
-        TRZR_Path = GetSetting("TRZR_Diary.NP", "StartUp", "PATH", "") '徒然のパス
+        TRZR_Path = GetSetting("TALNOREL_Diary.NP", "StartUp", "PATH", "") '徒然のパス
         ' The setting holds a Win32 color in BGR order. CInt accepts the "&H" hex text, and a
         ' non-numeric value throws here.
-        MainBgColor = ColorTranslator.FromWin32(CInt(GetSetting("TRZR_Diary.NP", "design", "MainBgColor", "&H888888"))) '背景色
+        MainBgColor = ColorTranslator.FromWin32(CInt(GetSetting("TALNOREL_Diary.NP", "design", "MainBgColor", "&H888888"))) '背景色
 
     End Sub
 
@@ -92,3 +93,4 @@ Module Module2
 
     End Sub
 End Module
+End Namespace

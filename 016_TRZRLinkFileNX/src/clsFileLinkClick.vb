@@ -5,6 +5,7 @@ Imports Microsoft.VisualBasic.FileIO
 Imports System.Windows.Forms
 
 Imports LordaDor.NX
+Namespace TRZR_LinkFile.NX
 
 Public Class clsFileLinkClick
 
@@ -47,3 +48,4 @@ Public Class clsFileLinkClick
     End Sub
 
 End Class
+End Namespace

@@ -2,6 +2,7 @@ Option Explicit On
 
 Imports System.Data.OleDb
 Imports System.IO.StreamReader
+Namespace TRZR_LinkFile.NX
 
 Public Class clsFileLinkIconSet
 
@@ -35,3 +36,4 @@ Public Class clsFileLinkIconSet
     End Sub
 
 End Class
+End Namespace

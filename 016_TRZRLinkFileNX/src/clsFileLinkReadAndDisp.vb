@@ -4,6 +4,7 @@ Option Explicit On
 Imports System.IO.File
 Imports System.IO.StreamReader
 Imports System.Text.Encoding
+Namespace TRZR_LinkFile.NX
 
 Public Class clsFileLinkReadAndDisp
 
@@ -60,3 +61,4 @@ Public Class clsFileLinkReadAndDisp
     End Sub
 
 End Class
+End Namespace

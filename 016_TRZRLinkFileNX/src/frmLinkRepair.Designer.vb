@@ -1,3 +1,4 @@
+Namespace TRZR_LinkFile.NX
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()>
 Partial Class frmLinkRepair
     Inherits System.Windows.Forms.Form
@@ -518,3 +519,4 @@ Partial Class frmLinkRepair
     Friend WithEvents tsLabel1 As ToolStripLabel
     Friend WithEvents ToolStripLabel1 As ToolStripLabel
 End Class
+End Namespace

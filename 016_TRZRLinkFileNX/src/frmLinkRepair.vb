@@ -2,6 +2,7 @@ Imports Microsoft.Win32
 Imports System.IO
 Imports System.Text
 Imports LorraRia
+Namespace TRZR_LinkFile.NX
 Public Class frmLinkRepair
     Dim loadSw As Boolean
     Dim YymmddSave As String
@@ -39,7 +40,7 @@ Public Class frmLinkRepair
     Private Sub frmLinkRepair_Load(sender As Object, e As EventArgs) Handles MyBase.Load
 
         ' ダークモードのチェック
-        DarkMode = GetSetting(appName:="TRZR_Diary.NP", Section:="StartUp", Key:="DarkMode", Default:="False")
+        DarkMode = GetSetting(appName:="TALNOREL_Diary.NP", Section:="StartUp", Key:="DarkMode", Default:="False")
 
         ' コントロールの初期設定のカラー変更
         Dim d As New DarkMode
@@ -56,10 +57,10 @@ Public Class frmLinkRepair
         ' clear the grid selection.
         loadSw = False
         ' 初期表示でウィンドウの大きさを元に戻す
-        Me.Width = GetSetting(appName:="TRZR_Diary.NP", Section:="FileLinkRepair", Key:="meWidth", Default:=Me.Width)
-        Me.Height = GetSetting(appName:="TRZR_Diary.NP", Section:="FileLinkRepair", Key:="meHeight", Default:=Me.Height)
-        Me.Top = GetSetting(appName:="TRZR_Diary.NP", Section:="FileLinkRepair", Key:="meTop", Default:=Me.Top)
-        Me.Left = GetSetting(appName:="TRZR_Diary.NP", Section:="FileLinkRepair", Key:="meLeft", Default:=Me.Left)
+        Me.Width = GetSetting(appName:="TALNOREL_Diary.NP", Section:="FileLinkRepair", Key:="meWidth", Default:=Me.Width)
+        Me.Height = GetSetting(appName:="TALNOREL_Diary.NP", Section:="FileLinkRepair", Key:="meHeight", Default:=Me.Height)
+        Me.Top = GetSetting(appName:="TALNOREL_Diary.NP", Section:="FileLinkRepair", Key:="meTop", Default:=Me.Top)
+        Me.Left = GetSetting(appName:="TALNOREL_Diary.NP", Section:="FileLinkRepair", Key:="meLeft", Default:=Me.Left)
 
         DataGridViewInitSub()
 
@@ -195,14 +196,14 @@ Public Class frmLinkRepair
 
         End If
         ' ウィンドウ位置の記憶
-        SaveSetting(appName:="TRZR_Diary.NP", Section:="FileLinkRepair", Key:="meWidth", Setting:=Me.Width)
-        SaveSetting(appName:="TRZR_Diary.NP", Section:="FileLinkRepair", Key:="meHeight", Setting:=Me.Height)
-        SaveSetting(appName:="TRZR_Diary.NP", Section:="FileLinkRepair", Key:="meTop", Setting:=Me.Top)
-        SaveSetting(appName:="TRZR_Diary.NP", Section:="FileLinkRepair", Key:="meLeft", Setting:=Me.Left)
+        SaveSetting(appName:="TALNOREL_Diary.NP", Section:="FileLinkRepair", Key:="meWidth", Setting:=Me.Width)
+        SaveSetting(appName:="TALNOREL_Diary.NP", Section:="FileLinkRepair", Key:="meHeight", Setting:=Me.Height)
+        SaveSetting(appName:="TALNOREL_Diary.NP", Section:="FileLinkRepair", Key:="meTop", Setting:=Me.Top)
+        SaveSetting(appName:="TALNOREL_Diary.NP", Section:="FileLinkRepair", Key:="meLeft", Setting:=Me.Left)
         ' SaveSetting stores its values under this key, so the same key is opened for writing.
         ' DeleteValue with False does not throw when the value is absent.
         Dim RegKey As RegistryKey = Registry.CurrentUser.OpenSubKey(
-             "Software\VB and VBA Program Settings\TRZR_Diary.NP\FileLinkRepair", True)
+             "Software\VB and VBA Program Settings\TALNOREL_Diary.NP\FileLinkRepair", True)
         '引数のTrueは書き込み権限でレジストリキーを開く
         If Not RegKey Is Nothing Then
             '次の行でレジストリ項目を削除する
@@ -724,7 +725,7 @@ Public Class frmLinkRepair
     '**************************************** 
     Private Sub lookBtn_Click(sender As Object, e As EventArgs) Handles lookBtn.Click
 
-        Dim xini As Object = GetSetting(appName:="TRZR_Diary.NP", Section:="FileLinkRepair", Key:="fileLinkIniFolderPath", Default:=System.Environment.SpecialFolder.MyComputer)
+        Dim xini As Object = GetSetting(appName:="TALNOREL_Diary.NP", Section:="FileLinkRepair", Key:="fileLinkIniFolderPath", Default:=System.Environment.SpecialFolder.MyComputer)
 
         ' A folder dialog serves bulk repair and folder entries, while file entries get a file
         ' dialog. Only the folder choice is remembered for next time.
@@ -745,7 +746,7 @@ Public Class frmLinkRepair
                     ToolTip1.SetToolTip(Label2, Label2.Text)
 
                     ' フォルダ名をサンドボックスに退避する　（次回処理に反映する）
-                    SaveSetting(appName:="TRZR_Diary.NP", Section:="FileLinkRepair",
+                    SaveSetting(appName:="TALNOREL_Diary.NP", Section:="FileLinkRepair",
                                     Key:="fileLinkIniFolderPath", Setting:=fbd1.SelectedPath)
 
                 End If
@@ -838,3 +839,4 @@ Public Class frmLinkRepair
         e.ToolTipSize = New Size(500, 50)
     End Sub
 End Class
+End Namespace

@@ -1,3 +1,4 @@
+Namespace TRZR_LinkFile.NX
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Class frmLinkSearch
     Inherits System.Windows.Forms.Form
@@ -547,3 +548,4 @@ Partial Class frmLinkSearch
     Friend WithEvents ToolStripSeparator1 As ToolStripSeparator
     Friend WithEvents TsHelp As ToolStripButton
 End Class
+End Namespace

@@ -3,6 +3,7 @@ Imports System.ComponentModel
 Imports System.Globalization
 Imports System.IO.Path
 Imports LorraRia
+Namespace TRZR_LinkFile.NX
 
 Public Class frmLinkSearch
     Dim LoadSw As Boolean
@@ -29,7 +30,7 @@ Public Class frmLinkSearch
     End Sub
     Private Sub FrmLinkSearch_Load(sender As Object, e As EventArgs) Handles Me.Load
 
-        DarkMode = GetSetting("TRZR_Diary.NP", "StartUp", "DarkMode", "False")
+        DarkMode = GetSetting("TALNOREL_Diary.NP", "StartUp", "DarkMode", "False")
 
         'ダークモードならコントロールカラーの設定
         Dim clsDarkMode As New LorraRia.DarkMode
@@ -44,11 +45,11 @@ Public Class frmLinkSearch
         ' than by the CheckBox handler.
         LoadSw = False  'Forms.Loadイベントの終了を示す＝以降は各コントロールのチェックイベントが可能
 
-        WindowState = CType(GetSetting("TRZR_Diary.NP", "FileLinkSearch", "meWindowState", WindowState), FormWindowState)
-        Width = GetSetting("TRZR_Diary.NP", "FileLinkSearch", "meWidth", Width)
-        Height = GetSetting("TRZR_Diary.NP", "FileLinkSearch", "meHeight", Height)
-        Top = GetSetting("TRZR_Diary.NP", "FileLinkSearch", "meTop", Top)
-        Left = GetSetting("TRZR_Diary.NP", "FileLinkSearch", "meLeft", Left)
+        WindowState = CType(GetSetting("TALNOREL_Diary.NP", "FileLinkSearch", "meWindowState", WindowState), FormWindowState)
+        Width = GetSetting("TALNOREL_Diary.NP", "FileLinkSearch", "meWidth", Width)
+        Height = GetSetting("TALNOREL_Diary.NP", "FileLinkSearch", "meHeight", Height)
+        Top = GetSetting("TALNOREL_Diary.NP", "FileLinkSearch", "meTop", Top)
+        Left = GetSetting("TALNOREL_Diary.NP", "FileLinkSearch", "meLeft", Left)
 
         CheckBox1.CheckState = CheckState.Checked
 
@@ -113,11 +114,11 @@ Public Class frmLinkSearch
 
     End Sub
     Private Sub FrmLinkSearch_Closing(sender As Object, e As CancelEventArgs) Handles Me.Closing
-        SaveSetting("TRZR_Diary.NP", "FileLinkSearch", "meWindowState", CStr(WindowState))
-        SaveSetting("TRZR_Diary.NP", "FileLinkSearch", "meWidth", CStr(Width))
-        SaveSetting("TRZR_Diary.NP", "FileLinkSearch", "meHeight", CStr(Height))
-        SaveSetting("TRZR_Diary.NP", "FileLinkSearch", "meTop", CStr(Top))
-        SaveSetting("TRZR_Diary.NP", "FileLinkSearch", "meLeft", CStr(Left))
+        SaveSetting("TALNOREL_Diary.NP", "FileLinkSearch", "meWindowState", CStr(WindowState))
+        SaveSetting("TALNOREL_Diary.NP", "FileLinkSearch", "meWidth", CStr(Width))
+        SaveSetting("TALNOREL_Diary.NP", "FileLinkSearch", "meHeight", CStr(Height))
+        SaveSetting("TALNOREL_Diary.NP", "FileLinkSearch", "meTop", CStr(Top))
+        SaveSetting("TALNOREL_Diary.NP", "FileLinkSearch", "meLeft", CStr(Left))
 
         '各フォームとの連動性によるフォームの終了動作
         For Each currentForm As Form In Application.OpenForms
@@ -463,3 +464,4 @@ Public Class frmLinkSearch
 
     End Sub
 End Class
+End Namespace

@@ -1,3 +1,4 @@
+Namespace VelbeVan.NX
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Class frmOneTouchFont
     Inherits System.Windows.Forms.Form
@@ -338,3 +339,4 @@ Partial Class frmOneTouchFont
     Friend WithEvents tsHelp As ToolStripButton
     Friend WithEvents ToolStripLabel1 As ToolStripLabel
 End Class
+End Namespace

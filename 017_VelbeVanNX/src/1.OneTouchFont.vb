@@ -1,6 +1,7 @@
 Option Explicit On
 Imports System.Drawing
 Imports System.Drawing.Color
+Namespace VelbeVan.NX
 
 Public Class frmOneTouchFont
     ''' <summary>
@@ -31,17 +32,17 @@ Public Class frmOneTouchFont
         CommonRegistrySub()
         CommonInitializeSub(Me)
         ' On first run the current position is kept as the default.
-        Me.Left = GetSetting("TRZR_Diary.NP",
+        Me.Left = GetSetting("TALNOREL_Diary.NP",
                                  "OneTouchFont",
                                  "MeLeft",
                                  Me.Left)
-        Me.Top = GetSetting("TRZR_Diary.NP",
+        Me.Top = GetSetting("TALNOREL_Diary.NP",
                             "OneTouchFont",
                             "MeTop",
                             Me.Top)
         ControlArrayCreateSub()
 
-        DarkMode = GetSetting("TRZR_Diary.NP", "StartUp", "DarkMode", "False")
+        DarkMode = GetSetting("TALNOREL_Diary.NP", "StartUp", "DarkMode", "False")
         Dim DarkModeClass As New LorraRia.DarkMode
         DarkModeClass.ControlDarkMode(DarkMode, Me, BaseMiddleColor, BaseMiddleColor2, BaseLightColor)
         ' Reset after the theme call so that White reliably means off before the stored flags turn
@@ -63,7 +64,7 @@ Public Class frmOneTouchFont
                         BaseLightColor)
 
         '徒然Diary.NXフォント保存
-        Dim Font1 As String() = GetSetting("TRZR_Diary.NP",
+        Dim Font1 As String() = GetSetting("TALNOREL_Diary.NP",
                                            "OneTouchFont",
                                            "Font1",
                                            fontName1 & "/" & fontSize1 & "/0/0/0/0/" & ColorTranslator.ToWin32(black)).Split("/")
@@ -73,7 +74,7 @@ Public Class frmOneTouchFont
             FontData(0, i) = Font1(i)
         Next i
 
-        Dim Font2 As String() = GetSetting("TRZR_Diary.NP",
+        Dim Font2 As String() = GetSetting("TALNOREL_Diary.NP",
                                            "OneTouchFont",
                                            "Font2",
                                            fontName1 & "/" & fontSize1 & "/0/0/0/0/" & ColorTranslator.ToWin32(black)).Split("/")
@@ -81,7 +82,7 @@ Public Class frmOneTouchFont
             FontData(1, i) = Font2(i)
         Next i
 
-        Dim Font3 As String() = GetSetting("TRZR_Diary.NP",
+        Dim Font3 As String() = GetSetting("TALNOREL_Diary.NP",
                                            "OneTouchFont",
                                            "Font3",
                                            fontName1 & "/" & fontSize1 & "/0/0/0/0/" & ColorTranslator.ToWin32(black)).Split("/")
@@ -240,7 +241,7 @@ Public Class frmOneTouchFont
                     End If
                     Item += ColorTranslator.ToWin32(ColorBtn(i).BackColor).ToString
                     ' The keys Font1 to Font3 must match the ones read in Load.
-                    SaveSetting("TRZR_Diary.NP", "OneTouchFont", "Font" & (i + 1).ToString, Item)
+                    SaveSetting("TALNOREL_Diary.NP", "OneTouchFont", "Font" & (i + 1).ToString, Item)
                 Next i
                 ' tsSave.Enabled doubles as the unsaved-changes flag. It is cleared before Close
                 ' so that FormClosing skips the discard prompt.
@@ -270,11 +271,11 @@ Public Class frmOneTouchFont
             End If
         End If
 
-        SaveSetting("TRZR_Diary.NP",
+        SaveSetting("TALNOREL_Diary.NP",
                     "OneTouchFont",
                     "MeLeft",
                     Me.Left)
-        SaveSetting("TRZR_Diary.NP",
+        SaveSetting("TALNOREL_Diary.NP",
                     "OneTouchFont",
                     "MeTop",
                     Me.Top)
@@ -596,3 +597,4 @@ Public Class frmOneTouchFont
         e.ToolTipSize = New Size(500, 50)
     End Sub
 End Class
+End Namespace

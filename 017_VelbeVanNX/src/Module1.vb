@@ -1,4 +1,5 @@
 Imports LorraRia
+Namespace VelbeVan.NX
 Module Module1
     Public MainBgColor As Color
     Public BaseColor As Color
@@ -60,3 +61,4 @@ Module Module1
         Return New Size(ss(0), ss(1))
     End Function
 End Module
+End Namespace

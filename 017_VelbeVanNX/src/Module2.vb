@@ -1,3 +1,4 @@
+Namespace VelbeVan.NX
 Module Module2
     ''' <summary>
     ''' These are shared by all forms and stay Nothing until some code assigns them.
@@ -8,3 +9,4 @@ Module Module2
     Public hoseiXmlText As System.Xml.XmlText
     Public updateSw As Boolean
 End Module
+End Namespace

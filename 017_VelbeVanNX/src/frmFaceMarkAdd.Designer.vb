@@ -1,3 +1,4 @@
+Namespace VelbeVan.NX
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Class frmFaceMarkAdd
     Inherits System.Windows.Forms.Form
@@ -232,3 +233,4 @@ Partial Class frmFaceMarkAdd
     Friend WithEvents tsHelp As System.Windows.Forms.ToolStripButton
     Friend WithEvents FlowLayoutPanel1 As System.Windows.Forms.FlowLayoutPanel
 End Class
+End Namespace

@@ -1,6 +1,7 @@
 Imports System.IO
 Imports System.Xml
 Imports System.Text
+Namespace VelbeVan.NX
 
 ''' <summary>
 ''' Floating emoticon panel. Each entry is a Panel holding a reading label on top and the emoticon
@@ -60,7 +61,7 @@ Public Class frmFaceMarkAdd
                                 Handles MyBase.Load
 
         ' ダークモードかどうかの判定
-        DarkMode = GetSetting("TRZR_Diary.NP", "StartUp", "DarkMode", "False")
+        DarkMode = GetSetting("TALNOREL_Diary.NP", "StartUp", "DarkMode", "False")
         ' Dark mode is applied before the saved window bounds are restored.
         Dim DM As New LorraRia.DarkMode
         DM.ControlDarkMode(DarkMode, Me, BaseMiddleColor, BaseMiddleColor2, BaseLightColor)
@@ -428,7 +429,7 @@ Public Class frmFaceMarkAdd
                     tsLabel1.Text = "登録数:" & FlowLayoutPanel1.Controls.Count & "件"
                     tsLabel1.ForeColor = IIf(DarkMode = True, Color.White, Color.Black)
                     '
-                    If GetSetting("TRZR_Diary.NP", "StartUp", "ClipBoardClear", "") Then
+                    If GetSetting("TALNOREL_Diary.NP", "StartUp", "ClipBoardClear", "") Then
                         ' Clears the clipboard only when the user setting ClipBoardClear is on.
                         Clipboard.Clear()
                     End If
@@ -1116,17 +1117,17 @@ Public Class frmFaceMarkAdd
             Case "Get"
                 '
                 ' データベース パス設定を取得する
-                Left = GetSetting("TRZR_Diary.NP", "FaceMarkAdd", "LeftPos", Left)
-                Top = GetSetting("TRZR_Diary.NP", "FaceMarkAdd", "TopPos", Top)
-                Height = GetSetting("TRZR_Diary.NP", "FaceMarkAdd", "meHeight", Height)
-                Width = GetSetting("TRZR_Diary.NP", "FaceMarkAdd", "meWidth", Width)
+                Left = GetSetting("TALNOREL_Diary.NP", "FaceMarkAdd", "LeftPos", Left)
+                Top = GetSetting("TALNOREL_Diary.NP", "FaceMarkAdd", "TopPos", Top)
+                Height = GetSetting("TALNOREL_Diary.NP", "FaceMarkAdd", "meHeight", Height)
+                Width = GetSetting("TALNOREL_Diary.NP", "FaceMarkAdd", "meWidth", Width)
 
             Case "Save"
 
-                SaveSetting("TRZR_Diary.NP", "FaceMarkAdd", "LeftPos", Left)
-                SaveSetting("TRZR_Diary.NP", "FaceMarkAdd", "TopPos", Top)
-                SaveSetting("TRZR_Diary.NP", "FaceMarkAdd", "meHeight", Height)
-                SaveSetting("TRZR_Diary.NP", "FaceMarkAdd", "meWidth", Width)
+                SaveSetting("TALNOREL_Diary.NP", "FaceMarkAdd", "LeftPos", Left)
+                SaveSetting("TALNOREL_Diary.NP", "FaceMarkAdd", "TopPos", Top)
+                SaveSetting("TALNOREL_Diary.NP", "FaceMarkAdd", "meHeight", Height)
+                SaveSetting("TALNOREL_Diary.NP", "FaceMarkAdd", "meWidth", Width)
 
         End Select
         '
@@ -1134,7 +1135,7 @@ Public Class frmFaceMarkAdd
         Dim regkey As Microsoft.Win32.RegistryKey
         ' This is where SaveSetting keeps its values. It runs on both Get and Save, and
         ' DeleteValue with False does not fail when a value is already gone.
-        regkey = Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\VB and VBA Program Settings\TRZR_Diary.NP\FaceMarkAdd", True)
+        regkey = Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\VB and VBA Program Settings\TALNOREL_Diary.NP\FaceMarkAdd", True)
         If Not (regkey Is Nothing) Then
             regkey.DeleteValue("HelpVisible", False)
             regkey.DeleteValue("GroupBoxBottom", False)
@@ -1183,3 +1184,4 @@ Public Class frmFaceMarkAdd
     End Sub
 
 End Class
+End Namespace

@@ -1,3 +1,4 @@
+Namespace VelbeVan.NX
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Class frmFaceMarkInput
     Inherits System.Windows.Forms.Form
@@ -196,3 +197,4 @@ Partial Class frmFaceMarkInput
     Friend WithEvents ColorBtn4 As System.Windows.Forms.Button
     Friend WithEvents ToolTip1 As System.Windows.Forms.ToolTip
 End Class
+End Namespace

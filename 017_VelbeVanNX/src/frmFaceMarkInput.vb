@@ -1,4 +1,5 @@
 Imports LorraRia
+Namespace VelbeVan.NX
 
 Public Class frmFaceMarkInput
     Dim LoadSw As Boolean = False
@@ -178,3 +179,4 @@ Public Class frmFaceMarkInput
         End If
     End Sub
 End Class
+End Namespace

@@ -1,3 +1,4 @@
+Namespace VelbeVan.NX
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Class frmIwaiHosei
     Inherits System.Windows.Forms.Form
@@ -264,3 +265,4 @@ Partial Class frmIwaiHosei
     Friend WithEvents tsHelp As ToolStripButton
     Friend WithEvents ToolStripLabel1 As ToolStripLabel
 End Class
+End Namespace

@@ -3,6 +3,7 @@ Imports System.Drawing.FontFamily
 Imports System.Windows.Forms.DataGridView
 Imports System.Xml
 Imports LorraRia
+Namespace VelbeVan.NX
 
 ''' <summary>
 ''' Dialog that shows twelve month grids for one chosen year, colours official holidays green and
@@ -39,7 +40,7 @@ Public Class frmIwaiHosei
         updateSw = False
 
         ' DarkMode状態の取得
-        DarkMode = CBool(GetSetting("TRZR_Diary.NP", "StartUp", "DarkMode", "False"))
+        DarkMode = CBool(GetSetting("TALNOREL_Diary.NP", "StartUp", "DarkMode", "False"))
 
         Dim darkModeCtl As New LorraRia.DarkMode
         darkModeCtl.ControlDarkMode(DarkMode, Me, BaseMiddleColor, BaseMiddleColor2, BaseLightColor)
@@ -742,3 +743,4 @@ Public Class frmIwaiHosei
     End Sub
 
 End Class
+End Namespace

@@ -1,3 +1,4 @@
+Namespace VelbeVan.NX
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Class frmIwaiInput
     Inherits System.Windows.Forms.Form
@@ -165,3 +166,4 @@ Partial Class frmIwaiInput
     Friend WithEvents tsSave As ToolStripButton
     Friend WithEvents ToolStripLabel1 As ToolStripLabel
 End Class
+End Namespace

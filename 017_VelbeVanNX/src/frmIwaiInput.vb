@@ -1,3 +1,4 @@
+Namespace VelbeVan.NX
 Public Class frmIwaiInput
     Dim Loadsw As Boolean = False
     Dim YYMMDD As String
@@ -191,3 +192,4 @@ Public Class frmIwaiInput
 
 
     End Class
+End Namespace

@@ -1,3 +1,4 @@
+Namespace VelbeVan.NX
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Class frmPhotoKeyWordAdd
     Inherits System.Windows.Forms.Form
@@ -260,3 +261,4 @@ Partial Class frmPhotoKeyWordAdd
     Friend WithEvents tsHelp As System.Windows.Forms.ToolStripButton
     Friend WithEvents FlowLayoutPanel1 As System.Windows.Forms.FlowLayoutPanel
 End Class
+End Namespace

@@ -3,6 +3,7 @@ Option Explicit On
 Imports Microsoft.Win32
 Imports System.Xml
 Imports LorraRia
+Namespace VelbeVan.NX
 
 Public Class frmPhotoKeyWordAdd
 
@@ -62,7 +63,7 @@ Public Class frmPhotoKeyWordAdd
         Call CommonInitializeSub(Me)
         '初期処理
 
-        DarkMode = CBool(GetSetting("TRZR_Diary.NP", "StartUp", "DarkMode", "False"))
+        DarkMode = CBool(GetSetting("TALNOREL_Diary.NP", "StartUp", "DarkMode", "False"))
 
         Dim DarkModeClass As New DarkMode
         DarkModeClass.ControlDarkMode(DarkMode, Me, BaseMiddleColor, BaseMiddleColor2, BaseLightColor)
@@ -262,7 +263,7 @@ Public Class frmPhotoKeyWordAdd
                     tsLabel1.ForeColor = IIf(DarkMode, Color.White, Color.Black)
                     ' The clipboard is emptied only when that setting is on and the pasted keyword
                     ' was accepted.
-                    If CBool(GetSetting("TRZR_Diary.NP", "StartUp", "ClipBoardClear", "False")) Then
+                    If CBool(GetSetting("TALNOREL_Diary.NP", "StartUp", "ClipBoardClear", "False")) Then
                         Clipboard.Clear()
                     End If
                 End If
@@ -310,7 +311,7 @@ Public Class frmPhotoKeyWordAdd
 
         Dim ErrorMsg As String
 
-        PhotoKeywordXmlFile = GetSetting("TRZR_Diary.NP", "PhotoKeyword", "xmlFilePath", "")
+        PhotoKeywordXmlFile = GetSetting("TALNOREL_Diary.NP", "PhotoKeyword", "xmlFilePath", "")
 
         ' The panel is cleared first so reading again does not duplicate labels.
         FlowLayoutPanel1.Controls.Clear()
@@ -698,7 +699,7 @@ Public Class frmPhotoKeyWordAdd
         Dim RegData As RegistryKey
         ' Passing False to DeleteValue means a missing value is ignored. If the key itself is
         ' absent nothing is done.
-        RegData = Registry.CurrentUser.OpenSubKey("Software\VB and VBA Program Settings\TRZR_Diary.NP\PhotoKeyword", True)
+        RegData = Registry.CurrentUser.OpenSubKey("Software\VB and VBA Program Settings\TALNOREL_Diary.NP\PhotoKeyword", True)
         If Not RegData Is Nothing Then
             'ウィンドウサイズ情報
             RegData.DeleteValue("LeftPos", False)
@@ -709,7 +710,7 @@ Public Class frmPhotoKeyWordAdd
             RegData.Close()
         End If
 
-        RegData = Registry.CurrentUser.OpenSubKey("Software\VB and VBA Program Settings\TRZR_Diary.NP\PhotoKeyword", True)
+        RegData = Registry.CurrentUser.OpenSubKey("Software\VB and VBA Program Settings\TALNOREL_Diary.NP\PhotoKeyword", True)
         If Not RegData Is Nothing Then
             'ミニヘルプ表示状況
             RegData.DeleteValue("HelpVisible", False)
@@ -747,3 +748,4 @@ Public Class frmPhotoKeyWordAdd
 
     End Sub
 End Class
+End Namespace

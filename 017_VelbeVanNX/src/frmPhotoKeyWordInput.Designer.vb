@@ -1,3 +1,4 @@
+Namespace VelbeVan.NX
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Class frmPhotoKeyWordInput
     Inherits System.Windows.Forms.Form
@@ -107,3 +108,4 @@ Partial Class frmPhotoKeyWordInput
     Friend WithEvents CloseBtn As Button
     Friend WithEvents ToolTip1 As ToolTip
 End Class
+End Namespace

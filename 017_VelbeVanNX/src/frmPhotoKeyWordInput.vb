@@ -2,6 +2,7 @@ Option Explicit On
 Option Strict On
 
 Imports LorraRia
+Namespace VelbeVan.NX
 
 Public Class frmPhotoKeyWordInput
     Private LoadSw As Boolean = False
@@ -125,3 +126,4 @@ Public Class frmPhotoKeyWordInput
 
 
 End Class
+End Namespace

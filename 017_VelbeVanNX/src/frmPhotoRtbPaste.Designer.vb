@@ -1,3 +1,4 @@
+Namespace VelbeVan.NX
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()>
 Partial Class frmPhotoRtbPaste
     Inherits System.Windows.Forms.Form
@@ -333,3 +334,4 @@ Partial Class frmPhotoRtbPaste
     Friend WithEvents ToolStripSeparator3 As ToolStripSeparator
     Friend WithEvents TsHelp As ToolStripButton
 End Class
+End Namespace

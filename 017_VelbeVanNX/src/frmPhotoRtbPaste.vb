@@ -5,6 +5,7 @@ Imports LorraRia
 Imports PelreNix.NX
 Imports BrineDor.NX
 Imports TRZR_Help.NX
+Namespace VelbeVan.NX
 
 Public Class frmPhotoRtbPaste
     Dim LoadSw As Boolean = False
@@ -66,7 +67,7 @@ Public Class frmPhotoRtbPaste
     End Sub
 
     Private Sub Form1_Load(sender As Object, e As EventArgs) Handles Me.Load
-        DarkMode = CBool(GetSetting("TRZR_Diary.NP", "StartUp", "DarkMode", "False"))
+        DarkMode = CBool(GetSetting("TALNOREL_Diary.NP", "StartUp", "DarkMode", "False"))
 
         Call (New LorraRia.DarkMode).ControlDarkMode(DarkMode, Me, BaseMiddleColor, BaseMiddleColor2, BaseLightColor)
 
@@ -113,7 +114,7 @@ Public Class frmPhotoRtbPaste
             ' This is the key GetSetting and SaveSetting use. This dialog's settings are removed
             ' on every close, and any registry error is ignored.
             Dim regkey As RegistryKey = Registry.CurrentUser.OpenSubKey _
-            ("Software\VB And VBA Program Settings\TRZR_Diary.NP\PhotoRtbPaste", True)
+            ("Software\VB And VBA Program Settings\TALNOREL_Diary.NP\PhotoRtbPaste", True)
             If regkey IsNot Nothing Then
                 regkey.DeleteValue("windowLocation", False)
                 regkey.DeleteValue("windowStatus", False)
@@ -121,7 +122,7 @@ Public Class frmPhotoRtbPaste
             End If
 
             Dim regkey2 As RegistryKey = Registry.CurrentUser.OpenSubKey _
-                ("Software\VB And VBA Program Settings\TRZR_Diary.NP", True)
+                ("Software\VB And VBA Program Settings\TALNOREL_Diary.NP", True)
             If Not regkey2 Is Nothing Then
                 regkey2.DeleteSubKey("PhotoRtbPaste", False)
                 regkey2.Close()
@@ -427,3 +428,4 @@ Public Class frmPhotoRtbPaste
     End Sub
 
 End Class
+End Namespace

@@ -1,5 +1,6 @@
 Imports System.Windows.Forms
 Imports LorraRia
+Namespace QuaroRo.NX
 
 Module MdPictureBox1
     ''' <summary>
@@ -60,3 +61,4 @@ Module MdPictureBox1
     End Sub
 
 End Module
+End Namespace

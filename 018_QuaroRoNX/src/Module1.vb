@@ -1,4 +1,5 @@
 Imports LorraRia
+Namespace QuaroRo.NX
 
 Module Module1
     Public fmSearchView As frmSearchView
@@ -129,3 +130,4 @@ Module Module1
     End Sub
 
 End Module
+End Namespace

@@ -1,3 +1,4 @@
+Namespace QuaroRo.NX
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Class frmNormalView
     Inherits System.Windows.Forms.Form
@@ -573,3 +574,4 @@ Partial Class frmNormalView
     Friend WithEvents ToolStripSeparator2 As ToolStripSeparator
     Friend WithEvents tsHelp As ToolStripButton
 End Class
+End Namespace

@@ -3,6 +3,7 @@ Imports System.IO
 Imports Microsoft.Win32
 Imports LorraRia
 Imports BelraRa.NX
+Namespace QuaroRo.NX
 
 Public Class frmNormalView
 
@@ -1242,3 +1243,4 @@ Public Class frmNormalView
 #End Region
 
 End Class
+End Namespace

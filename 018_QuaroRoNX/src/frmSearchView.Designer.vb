@@ -1,3 +1,4 @@
+Namespace QuaroRo.NX
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Class frmSearchView
     Inherits System.Windows.Forms.Form
@@ -617,3 +618,4 @@ Partial Class frmSearchView
     Friend WithEvents ToolStripSeparator3 As System.Windows.Forms.ToolStripSeparator
     Friend WithEvents tsHelp As System.Windows.Forms.ToolStripButton
 End Class
+End Namespace

@@ -4,6 +4,7 @@ Imports LorraRia
 Imports LordaDor.NX
 Imports BelraRa.NX
 Imports Microsoft.VisualBasic
+Namespace QuaroRo.NX
 Public Class frmSearchView
 
     Dim LoadSw As Boolean = False
@@ -42,7 +43,7 @@ Public Class frmSearchView
     End Sub
 
     Private Sub frmSearchView_Load(sender As Object, e As EventArgs) Handles Me.Load
-        DarkMode = GetSetting("TRZR_Diary.NP", "StartUp", "DarkMode", "False")
+        DarkMode = GetSetting("TALNOREL_Diary.NP", "StartUp", "DarkMode", "False")
         Dim DMdl As New DarkMode
         DMdl.ControlDarkMode(DarkMode, Me, BaseMiddleColor, BaseMiddleColor2, BaseLightColor)
         fmSearchView = Me
@@ -91,11 +92,11 @@ Public Class frmSearchView
     End Sub
 
     Private Sub frmSearchView_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
-        SaveSetting("TRZR_Diary.NP", "SearchView", "WindowState", CInt(Me.WindowState))
-        SaveSetting("TRZR_Diary.NP", "SearchView", "Width", Me.Width)
-        SaveSetting("TRZR_Diary.NP", "SearchView", "Height", Me.Height)
-        SaveSetting("TRZR_Diary.NP", "SearchView", "Top", Me.Top)
-        SaveSetting("TRZR_Diary.NP", "SearchView", "Left", Me.Left)
+        SaveSetting("TALNOREL_Diary.NP", "SearchView", "WindowState", CInt(Me.WindowState))
+        SaveSetting("TALNOREL_Diary.NP", "SearchView", "Width", Me.Width)
+        SaveSetting("TALNOREL_Diary.NP", "SearchView", "Height", Me.Height)
+        SaveSetting("TALNOREL_Diary.NP", "SearchView", "Top", Me.Top)
+        SaveSetting("TALNOREL_Diary.NP", "SearchView", "Left", Me.Left)
         ' Closes the help window opened from tsHelp with this form as owner.
         For Each frm2 As Form In Application.OpenForms
             If frm2.Name = "frmHelp" Then
@@ -106,16 +107,16 @@ Public Class frmSearchView
     End Sub
 
     Public Sub RegistryGetSub2()
-        Me.WindowState = GetSetting("TRZR_Diary.NP", "SearchView", "WindowState", "0")
-        Me.Width = GetSetting("TRZR_Diary.NP", "SearchView", "Width", Me.Width)
-        Me.Height = GetSetting("TRZR_Diary.NP", "SearchView", "Height", Me.Height)
-        Me.Top = GetSetting("TRZR_Diary.NP", "SearchView", "Top", Me.Top)
-        Me.Left = GetSetting("TRZR_Diary.NP", "SearchView", "Left", Me.Left)
-        PicDispMaxKensu = GetSetting("TRZR_Diary.NP", "SearchView", "PicDispMaxKensu", "100")
-        TaisyoHani = GetSetting("TRZR_Diary.NP", "SearchView", "TaisyoHani", "0")
-        firstYear = GetSetting("TRZR_Diary.NP", "SearchView", "firstYear", Today.ToString("yyyy"))
-        firstMonth = GetSetting("TRZR_Diary.NP", "SearchView", "firstMonth", Today.ToString("MM"))
-        HojiKikan = GetSetting("TRZR_Diary.NP", "SearchView", "HojiKikan", "1年間")
+        Me.WindowState = GetSetting("TALNOREL_Diary.NP", "SearchView", "WindowState", "0")
+        Me.Width = GetSetting("TALNOREL_Diary.NP", "SearchView", "Width", Me.Width)
+        Me.Height = GetSetting("TALNOREL_Diary.NP", "SearchView", "Height", Me.Height)
+        Me.Top = GetSetting("TALNOREL_Diary.NP", "SearchView", "Top", Me.Top)
+        Me.Left = GetSetting("TALNOREL_Diary.NP", "SearchView", "Left", Me.Left)
+        PicDispMaxKensu = GetSetting("TALNOREL_Diary.NP", "SearchView", "PicDispMaxKensu", "100")
+        TaisyoHani = GetSetting("TALNOREL_Diary.NP", "SearchView", "TaisyoHani", "0")
+        firstYear = GetSetting("TALNOREL_Diary.NP", "SearchView", "firstYear", Today.ToString("yyyy"))
+        firstMonth = GetSetting("TALNOREL_Diary.NP", "SearchView", "firstMonth", Today.ToString("MM"))
+        HojiKikan = GetSetting("TALNOREL_Diary.NP", "SearchView", "HojiKikan", "1年間")
     End Sub
 
     ''' <summary>
@@ -265,10 +266,10 @@ Public Class frmSearchView
     End Sub
     Private Sub doDispSub()
 
-        SaveSetting("TRZR_Diary.NP", "SearchView", "TaisyoHani", TaisyoHani)
-        SaveSetting("TRZR_Diary.NP", "SearchView", "firstYear", firstYear)
-        SaveSetting("TRZR_Diary.NP", "SearchView", "firstMonth", firstMonth)
-        SaveSetting("TRZR_Diary.NP", "SearchView", "HojiKikan", HojiKikan)
+        SaveSetting("TALNOREL_Diary.NP", "SearchView", "TaisyoHani", TaisyoHani)
+        SaveSetting("TALNOREL_Diary.NP", "SearchView", "firstYear", firstYear)
+        SaveSetting("TALNOREL_Diary.NP", "SearchView", "firstMonth", firstMonth)
+        SaveSetting("TALNOREL_Diary.NP", "SearchView", "HojiKikan", HojiKikan)
 
         PictureBox2.Visible = True
         PictureBox2.Enabled = True
@@ -343,10 +344,10 @@ Public Class frmSearchView
     Private Sub lblDate_LinkClicked(ByVal sender As Object, ByVal e As System.EventArgs)
         Dim lbl As LinkLabel = CType(sender, LinkLabel)
         ' The label text is "yyyy/MM/dd(曜)", and its first 10 characters are the date. The diary
-        ' day is looked up as TRZR_Path\yyyyMM\yyyyMMdd.dat or .rtf.
+        ' day is looked up as TALNOREL_Path\yyyyMM\yyyyMMdd.dat or .rtf.
         Dim PopupDate As Date = CDate(Microsoft.VisualBasic.Left(lbl.Text, 10)).ToString("yyyy/MM/dd")
-        Dim TRZR_File As String = TRZR_Path & PopupDate.ToString("yyyyMM") & "\" & PopupDate.ToString("yyyyMMdd") & ".dat"
-        Dim RTF_File As String = TRZR_Path & PopupDate.ToString("yyyyMM") & "\" & PopupDate.ToString("yyyyMMdd") & ".rtf"
+        Dim TRZR_File As String = TALNOREL_Path & PopupDate.ToString("yyyyMM") & "\" & PopupDate.ToString("yyyyMMdd") & ".dat"
+        Dim RTF_File As String = TALNOREL_Path & PopupDate.ToString("yyyyMM") & "\" & PopupDate.ToString("yyyyMMdd") & ".rtf"
         If IO.File.Exists(TRZR_File) Or IO.File.Exists(RTF_File) Then
             ' A DateTime cannot be null, so Nothing here is its default value and marks "no popup
             ' open".
@@ -445,7 +446,7 @@ Public Class frmSearchView
         End If
 
         ' Recent search terms are stored as one tab-separated string, most recent first.
-        SString = GetSetting("TRZR_Diary.NP", "SearchView", "SString", "")
+        SString = GetSetting("TALNOREL_Diary.NP", "SearchView", "SString", "")
         ComboBox2.Items.Clear()
         If SString <> "" Then
             stringTbl = Split(SString, vbTab)
@@ -562,7 +563,7 @@ Public Class frmSearchView
         ' Clearing and refilling Items can change Text, so the entered search text is held and put
         ' back.
         Dim x As String = ComboBox2.Text
-        SString = GetSetting("TRZR_Diary.NP", "SearchView", "SString", "")
+        SString = GetSetting("TALNOREL_Diary.NP", "SearchView", "SString", "")
         ComboBox2.Items.Clear()
         If SString <> "" Then
             stringTbl = Split(SString, vbTab)
@@ -712,7 +713,7 @@ Public Class frmSearchView
                 ReDim Preserve stringTbl(19)
             End If
         End If
-        SaveSetting("TRZR_Diary.NP", "SearchView", "SString", String.Join(vbTab, stringTbl))
+        SaveSetting("TALNOREL_Diary.NP", "SearchView", "SString", String.Join(vbTab, stringTbl))
     End Sub
 
     ''' <summary>
@@ -808,3 +809,4 @@ Public Class frmSearchView
         e.ToolTipSize = New Size(500, 50)
     End Sub
 End Class
+End Namespace

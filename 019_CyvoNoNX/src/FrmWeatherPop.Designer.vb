@@ -1,3 +1,4 @@
+Namespace CyvoNo.NX
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Class FrmWeatherPop
     Inherits System.Windows.Forms.Form
@@ -656,3 +657,4 @@ Partial Class FrmWeatherPop
     Friend WithEvents Label5 As Label
     Friend WithEvents TsHome As ToolStripButton
 End Class
+End Namespace

@@ -1,3 +1,4 @@
+Namespace CyvoNo.NX
 Public Class FrmWeatherPop
     Dim HomeDate As Date
     Dim CurDate As Date
@@ -243,3 +244,4 @@ Public Class FrmWeatherPop
         e.ToolTipSize = New Size(500, 50)
     End Sub
 End Class
+End Namespace

@@ -1,3 +1,4 @@
+Namespace CyvoNo.NX
 Module Md気象状況
     Public cWeatherFileRec As cWeatherFileRecTemplate       'レコード構造体 =============================
     ''' <summary>
@@ -70,3 +71,4 @@ Module Md気象状況
     End Sub
 
 End Module
+End Namespace

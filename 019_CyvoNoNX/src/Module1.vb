@@ -1,4 +1,5 @@
 Imports System.IO
+Namespace CyvoNo.NX
 
 ''' <summary>
 ''' Settings and paths shared by the forms; RegistryGetSub, then CommonSub, then DataImportsub fill
@@ -239,3 +240,4 @@ Module Module1
     End Sub
 
 End Module
+End Namespace

@@ -1,4 +1,5 @@
 Imports System.Runtime.InteropServices
+Namespace CyvoNo.NX
 
 Module Module2
 
@@ -37,3 +38,4 @@ Module Module2
     End Sub
 
 End Module
+End Namespace

@@ -1,3 +1,4 @@
+Namespace CyvoNo.NX
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Class frmExport
     Inherits System.Windows.Forms.Form
@@ -191,3 +192,4 @@ Partial Class frmExport
     Friend WithEvents EditorBtn As System.Windows.Forms.Button
     Friend WithEvents StartBtn As System.Windows.Forms.Button
 End Class
+End Namespace

@@ -6,6 +6,7 @@ Imports System.Windows.Forms
 Imports LorraRia
 Imports CyvoNo.NX.Module1
 Imports CyvoNo.NX.Md気象状況
+Namespace CyvoNo.NX
 Public Class frmExport
     Private fileName As String
     Private resultSw As Boolean
@@ -29,7 +30,7 @@ Public Class frmExport
     Private Sub frmExportLoad(eventSender As Object, eventArgs As EventArgs) Handles MyBase.Load
         'ダークモード
         Dim dmode As DarkMode
-        DarkMode = GetSetting("TRZR_Diary.NP", "StartUp", "DarkMode", "False")
+        DarkMode = GetSetting("TALNOREL_Diary.NP", "StartUp", "DarkMode", "False")
         dmode = New DarkMode()
         Call dmode.ControlDarkMode(DarkMode, Me, BaseMiddleColor, BaseMiddleColor2, BaseLightColor)
         fmExport = Me
@@ -283,3 +284,4 @@ Public Class frmExport
     End Sub
 
 End Class
+End Namespace

@@ -1,3 +1,4 @@
+Namespace CyvoNo.NX
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Class frmGraph
     Inherits System.Windows.Forms.Form
@@ -750,3 +751,4 @@ Partial Class frmGraph
     Friend WithEvents ToolStripSeparator2 As ToolStripSeparator
     Friend WithEvents tsHelp As ToolStripButton
 End Class
+End Namespace

@@ -2,6 +2,7 @@ Option Explicit On
 
 Imports System.ComponentModel
 Imports System.Drawing.Printing
+Namespace CyvoNo.NX
 
 Public Class frmGraph
 
@@ -1290,3 +1291,4 @@ Public Class frmGraph
 
 
 End Class
+End Namespace

@@ -1,3 +1,4 @@
+Namespace CyvoNo.NX
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Class frmList
     Inherits System.Windows.Forms.Form
@@ -389,3 +390,4 @@ Partial Class frmList
     Friend WithEvents ToolStripSeparator5 As System.Windows.Forms.ToolStripSeparator
     Friend WithEvents tsHelp As System.Windows.Forms.ToolStripButton
 End Class
+End Namespace

@@ -1,4 +1,5 @@
 Imports System.ComponentModel
+Namespace CyvoNo.NX
 
 Public Class frmList
     ''' <summary>
@@ -826,3 +827,4 @@ Public Class frmList
     End Sub
 
 End Class
+End Namespace

@@ -1,3 +1,4 @@
+Namespace CyvoNo.NX
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()>
 Partial Class frmTool
     Inherits System.Windows.Forms.Form
@@ -180,3 +181,4 @@ Partial Class frmTool
     Friend WithEvents SaveBtn As System.Windows.Forms.Button
     Friend WithEvents CloseBtn As System.Windows.Forms.Button
 End Class
+End Namespace

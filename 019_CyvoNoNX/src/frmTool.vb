@@ -1,3 +1,4 @@
+Namespace CyvoNo.NX
 Public Class frmTool
     ''' <summary>
     ''' Stays False until Load finishes, so setting the check and options while loading does not
@@ -38,7 +39,7 @@ Public Class frmTool
         ' This is the key SaveSetting uses for section cWeather1. The two colour values are
         ' removed on every close attempt, before the prompt, so a cancelled close still loses
         ' them.
-        Dim regKey As Microsoft.Win32.RegistryKey = Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\VB and VBA Program Settings\TRZR_Diary.NP\cWeather1", True)
+        Dim regKey As Microsoft.Win32.RegistryKey = Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\VB and VBA Program Settings\TALNOREL_Diary.NP\cWeather1", True)
         If regKey IsNot Nothing Then
             regKey.DeleteValue("bgColor1", False)
             regKey.DeleteValue("foreColor1", False)
@@ -89,15 +90,15 @@ Public Class frmTool
     End Sub
 
     Private Sub TekiyoSub()
-        SaveSetting("TRZR_Diary.NP", "cWeather1", "Popup1", CStr(CInt(Check2.CheckState)))
+        SaveSetting("TALNOREL_Diary.NP", "cWeather1", "Popup1", CStr(CInt(Check2.CheckState)))
         If Option1.Checked Then
-            SaveSetting("TRZR_Diary.NP", "cWeather1", "sPosition", "0")
+            SaveSetting("TALNOREL_Diary.NP", "cWeather1", "sPosition", "0")
         End If
         If Option2.Checked Then
-            SaveSetting("TRZR_Diary.NP", "cWeather1", "sPosition", "1")
+            SaveSetting("TALNOREL_Diary.NP", "cWeather1", "sPosition", "1")
         End If
         If Option3.Checked Then
-            SaveSetting("TRZR_Diary.NP", "cWeather1", "sPosition", "2")
+            SaveSetting("TALNOREL_Diary.NP", "cWeather1", "sPosition", "2")
         End If
         RegistryGetSub()
         SaveBtn.Enabled = False
@@ -115,3 +116,4 @@ Public Class frmTool
         ToolTip1.SetToolTip(Check2, "日記をポップアップ表示できるようにする")
     End Sub
 End Class
+End Namespace

@@ -1,4 +1,5 @@
 Imports System.Drawing.Drawing2D
+Namespace DalmeVo.NX
 
 Module Module1
 
@@ -143,3 +144,4 @@ Module Module1
         End Try
     End Sub
 End Module
+End Namespace

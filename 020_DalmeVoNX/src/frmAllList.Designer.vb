@@ -1,3 +1,4 @@
+Namespace DalmeVo.NX
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Class frmAllList
     Inherits System.Windows.Forms.Form
@@ -136,3 +137,4 @@ Partial Class frmAllList
     Public WithEvents DataGridView1 As DataGridView
     Friend WithEvents ToolTip1 As ToolTip
 End Class
+End Namespace

@@ -1,5 +1,6 @@
 Imports System.ComponentModel
 Imports LorraRia
+Namespace DalmeVo.NX
 
 ''' <summary>
 ''' Side list of every saved entry by month and day. Each day's entries fill consecutive rows, and
@@ -343,3 +344,4 @@ Public Class frmAllList
     End Sub
 
 End Class
+End Namespace

@@ -1,3 +1,4 @@
+Namespace DalmeVo.NX
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Class frmInput
     Inherits System.Windows.Forms.Form
@@ -539,3 +540,4 @@ Partial Class frmInput
     Friend WithEvents ToolStripLabel1 As System.Windows.Forms.ToolStripLabel
     Friend WithEvents ToolTip2 As System.Windows.Forms.ToolTip
 End Class
+End Namespace

@@ -2,6 +2,7 @@ Option Explicit On
 
 Imports LorraRia
 Imports TRZR_Help.NX
+Namespace DalmeVo.NX
 
 Public Class frmInput
 
@@ -312,3 +313,4 @@ Public Class frmInput
 #End Region
 
 End Class
+End Namespace

@@ -1,3 +1,4 @@
+Namespace DalmeVo.NX
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()>
 Partial Class frmMain
     Inherits System.Windows.Forms.Form
@@ -380,3 +381,4 @@ Partial Class frmMain
     Friend WithEvents tsHelp As ToolStripButton
     Friend WithEvents ToolStripLabel1 As ToolStripLabel
 End Class
+End Namespace

@@ -1,6 +1,7 @@
 Imports System.ComponentModel
 Imports System.Xml
 Imports LorraRia
+Namespace DalmeVo.NX
 
 Public Class frmMain
     Public WriteOnly Property KinenbiXMLPath() As String
@@ -591,3 +592,4 @@ Public Class frmMain
     End Sub
 
 End Class
+End Namespace

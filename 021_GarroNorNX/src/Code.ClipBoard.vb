@@ -1,3 +1,4 @@
+Namespace GarroNor.NX
 Module MdClipboard
     ''' <summary>
     ''' Only plain text counts as present. If the clipboard cannot be read, an error box is shown
@@ -31,3 +32,4 @@ Module MdClipboard
     End Function
 
 End Module
+End Namespace

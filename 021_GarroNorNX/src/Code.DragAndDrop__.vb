@@ -1,3 +1,4 @@
+Namespace GarroNor.NX
 Module MdDragAndDrop操作
     Public dragDGView As DataGridView
     Public dragBox As Rectangle
@@ -110,3 +111,4 @@ Module MdDragAndDrop操作
     End Sub
 
 End Module
+End Namespace

@@ -1,4 +1,5 @@
 Imports LorraRia
+Namespace GarroNor.NX
 
 Module MdSmallCalendar
     Private WithEvents SmallDGView1 As DataGridView
@@ -412,3 +413,4 @@ Module MdSmallCalendar
     End Sub
 
 End Module
+End Namespace

@@ -1,5 +1,6 @@
 Imports System.IO
 Imports System.Text
+Namespace GarroNor.NX
 
 Module Md暗号化複合化
 
@@ -77,3 +78,4 @@ Module Md暗号化複合化
     End Sub
 
 End Module
+End Namespace

@@ -1,4 +1,5 @@
 Imports LorraRia.Module1
+Namespace GarroNor.NX
 
 Module Mdセルへの直接入力
     Public oldCellText As String
@@ -129,3 +130,4 @@ Module Mdセルへの直接入力
         End Sub
 
 End Module
+End Namespace

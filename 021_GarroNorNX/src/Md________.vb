@@ -1,5 +1,6 @@
 Imports System.IO
 Imports System.Text
+Namespace GarroNor.NX
 
 
 Module MdスケジュールReadWrite
@@ -343,3 +344,4 @@ Module MdスケジュールReadWrite
     End Sub
 
 End Module
+End Namespace

@@ -3,6 +3,7 @@ Imports LorraRia.Module1
 Imports System.Runtime.InteropServices    ' SendMessage, FindWindow
 Imports System.Text
 Imports System.Drawing.Drawing2D
+Namespace GarroNor.NX
 Module Module1
 
 #Region "外部API定義"
@@ -375,3 +376,4 @@ Module Module1
         End Try
     End Sub
 End Module
+End Namespace

@@ -1,3 +1,4 @@
+Namespace GarroNor.NX
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Class frmConfiguration
     Inherits System.Windows.Forms.Form
@@ -584,3 +585,4 @@ Partial Class frmConfiguration
     Friend WithEvents ToolTip2 As System.Windows.Forms.ToolTip
     Friend WithEvents ToolStripLabel1 As System.Windows.Forms.ToolStripLabel
 End Class
+End Namespace

@@ -6,6 +6,7 @@ Imports LorraRia.Ini
 Imports LorraRia.DarkMode
 Imports System.Drawing.Drawing2D
 #End Region
+Namespace GarroNor.NX
 
 
 
@@ -339,3 +340,4 @@ Friend Class frmConfiguration
 
 
 End Class
+End Namespace

@@ -1,3 +1,4 @@
+Namespace GarroNor.NX
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Class frmHolidayMain
     Inherits System.Windows.Forms.Form
@@ -236,3 +237,4 @@ Partial Class frmHolidayMain
     Friend WithEvents ToolStripLabel1 As System.Windows.Forms.ToolStripLabel
     Friend WithEvents ToolTip2 As System.Windows.Forms.ToolTip
 End Class
+End Namespace

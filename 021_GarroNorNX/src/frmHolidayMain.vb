@@ -1,4 +1,5 @@
 Imports System.Xml
+Namespace GarroNor.NX
 
 Friend Class frmHolidayMain
 
@@ -415,3 +416,4 @@ Friend Class frmHolidayMain
     End Sub
 
 End Class
+End Namespace

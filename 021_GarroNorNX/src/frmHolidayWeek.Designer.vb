@@ -1,3 +1,4 @@
+Namespace GarroNor.NX
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Class frmHolidayWeek
     Inherits System.Windows.Forms.Form
@@ -216,3 +217,4 @@ Partial Class frmHolidayWeek
     Friend WithEvents ToolStripLabel1 As System.Windows.Forms.ToolStripLabel
     Friend WithEvents ToolTip1 As System.Windows.Forms.ToolTip
 End Class
+End Namespace

@@ -1,6 +1,7 @@
 Imports LorraRia
 Imports System.Xml
 Imports System.Drawing.Drawing2D
+Namespace GarroNor.NX
 
 
 Partial Friend Class frmHolidayWeek
@@ -178,3 +179,4 @@ Partial Friend Class frmHolidayWeek
         End Set
     End Property
 End Class
+End Namespace

@@ -1,4 +1,5 @@
 Imports LorraRia
+Namespace GarroNor.NX
 
 Partial Public Class frmTimeView
     Inherits System.Windows.Forms.Form
@@ -254,3 +255,4 @@ Partial Public Class frmTimeView
 #End Region
 
 End Class
+End Namespace

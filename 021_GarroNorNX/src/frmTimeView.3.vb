@@ -6,6 +6,7 @@ Imports LorraRia
 Imports LorraRia.BasicFunctionNX
 Imports TALNOREL_Help.NX
 Imports VB = Microsoft.VisualBasic
+Namespace GarroNor.NX
 Partial Public Class frmTimeView
     Inherits System.Windows.Forms.Form
 
@@ -499,3 +500,4 @@ Partial Public Class frmTimeView
 
 
 End Class
+End Namespace

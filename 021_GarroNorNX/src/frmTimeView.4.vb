@@ -1,3 +1,4 @@
+Namespace GarroNor.NX
 Partial Public Class frmTimeView
     Inherits System.Windows.Forms.Form
 
@@ -738,3 +739,4 @@ Partial Public Class frmTimeView
 
 
 End Class
+End Namespace

@@ -1,4 +1,5 @@
 Imports LorraRia
+Namespace GarroNor.NX
 Partial Public Class frmTimeView
     Inherits System.Windows.Forms.Form
 
@@ -489,3 +490,4 @@ Partial Public Class frmTimeView
     End Sub
 
 End Class
+End Namespace

@@ -1,4 +1,5 @@
 Option Explicit On
+Namespace GarroNor.NX
 
 Partial Public Class frmTimeView
     Inherits System.Windows.Forms.Form
@@ -575,3 +576,4 @@ Partial Public Class frmTimeView
         Clipboard.SetDataObject(sWork, False)
     End Sub
 End Class
+End Namespace

@@ -1,4 +1,5 @@
 Imports LorraRia
+Namespace GarroNor.NX
 
 Partial Public Class frmTimeView
     Inherits System.Windows.Forms.Form
@@ -227,3 +228,4 @@ Partial Public Class frmTimeView
 #End Region
 
 End Class
+End Namespace

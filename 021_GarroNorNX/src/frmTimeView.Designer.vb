@@ -1,3 +1,4 @@
+Namespace GarroNor.NX
 Partial Class frmTimeView
     Inherits System.Windows.Forms.Form
 
@@ -918,3 +919,4 @@ Partial Class frmTimeView
     End Sub
 
 End Class
+End Namespace

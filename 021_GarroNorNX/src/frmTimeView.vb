@@ -2,6 +2,7 @@ Imports System.Windows.Forms.DataGridView
 Imports LorraRia
 Imports System.IO
 Imports GarroNor.NXClass
+Namespace GarroNor.NX
 
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Public Class frmTimeView
@@ -149,3 +150,4 @@ Partial Public Class frmTimeView
     End Sub
 
 End Class
+End Namespace

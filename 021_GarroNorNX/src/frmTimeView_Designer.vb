@@ -1,3 +1,4 @@
+Namespace GarroNor.NX
 Partial Class frmTimeView
     Inherits System.Windows.Forms.Form
 
@@ -11,3 +12,4 @@ Partial Class frmTimeView
     ''' </summary>
     Public WithEvents Label4 As System.Windows.Forms.Label
 End Class
+End Namespace

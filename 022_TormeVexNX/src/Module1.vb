@@ -1,6 +1,7 @@
 Imports LorraRia
 Imports System.Security.Cryptography
 Imports System.Text
+Namespace TormeVex.NX
 
 Module Module1
     Public TALNOREL_Path As String
@@ -256,3 +257,4 @@ Module Module2
 
     End Sub
 End Module
+End Namespace

@@ -5,6 +5,7 @@ Imports System.Text
 Imports LorraRia
 Imports LorraRia.Gradation
 Imports LorraRia.DarkMode
+Namespace TormeVex.NX
 
 Public Class frmExport
 #Region "init"
@@ -221,3 +222,4 @@ Public Class frmExport
 #End Region
 
 End Class
+End Namespace

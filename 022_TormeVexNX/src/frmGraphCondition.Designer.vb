@@ -1,3 +1,4 @@
+Namespace TormeVex.NX
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Class frmGraphCondition
     Inherits System.Windows.Forms.Form
@@ -1223,3 +1224,4 @@ Partial Class frmGraphCondition
     Friend WithEvents tsSave As System.Windows.Forms.ToolStripButton
     Friend WithEvents ToolStripLabel1 As System.Windows.Forms.ToolStripLabel
 End Class
+End Namespace

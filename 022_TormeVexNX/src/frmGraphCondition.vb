@@ -3,6 +3,7 @@ Option Explicit On
 Imports LordaDor.NX
 Imports LorraRia
 Imports TALNOREL_Help.NX
+Namespace TormeVex.NX
 
 
 Public Class frmGraphCondition
@@ -603,3 +604,4 @@ Public Class frmGraphCondition
         e.ToolTipSize = New Size(500, 50)
     End Sub
 End Class
+End Namespace

@@ -1,3 +1,4 @@
+Namespace TormeVex.NX
 Partial Class frmMain
     Inherits System.Windows.Forms.Form
 
@@ -56,3 +57,4 @@ Partial Class frmMain
     Public WithEvents Panel2 As Panel
     Public WithEvents Label6 As Label
 End Class
+End Namespace

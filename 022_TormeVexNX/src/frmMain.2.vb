@@ -8,6 +8,7 @@ Imports System.Drawing.Printing
 
 Imports TRZR_PhotoPrnt.NX
 Imports LordaDor.NX
+Namespace TormeVex.NX
 
 
 Partial Public Class frmMain
@@ -77,10 +78,10 @@ Partial Public Class frmMain
 
         ' The current designer value is the default, so the first run keeps the designed bounds.
         ' The registry string is converted implicitly to an integer.
-        Left = GetSetting("TRZR_Diary.NP", "health", "Left", Left)
-        Top = GetSetting("TRZR_Diary.NP", "health", "Top", Top)
-        Width = GetSetting("TRZR_Diary.NP", "health", "Width", Width)
-        Height = GetSetting("TRZR_Diary.NP", "health", "Height", Height)
+        Left = GetSetting("TALNOREL_Diary.NP", "health", "Left", Left)
+        Top = GetSetting("TALNOREL_Diary.NP", "health", "Top", Top)
+        Width = GetSetting("TALNOREL_Diary.NP", "health", "Width", Width)
+        Height = GetSetting("TALNOREL_Diary.NP", "health", "Height", Height)
 
         Call RegistrySub1()
         Call RegistrySub3()
@@ -97,7 +98,7 @@ Partial Public Class frmMain
 
         ' This is stored as the text "False" or "True" and converted to Boolean, so it is off when
         ' no value is saved.
-        DarkMode = CType(GetSetting("TRZR_Diary.NP", "StartUp", "DarkMode", "False"), Boolean)
+        DarkMode = CType(GetSetting("TALNOREL_Diary.NP", "StartUp", "DarkMode", "False"), Boolean)
 
         'ダークモード設定
         Dim Mode As New DarkMode
@@ -120,7 +121,7 @@ Partial Public Class frmMain
         Label100.BackColor = Color.Red
         Label13.BackColor = Color.Silver
 
-        HealthFolder = TRZR_Path & "HealthFolder"
+        HealthFolder = TALNOREL_Path & "HealthFolder"
         healthCryptKey = "YOUR_HEALTH_CRYPT_KEY"
 
         Label1_0.Size = New Point(60, 15)
@@ -182,7 +183,7 @@ Partial Public Class frmMain
     End Sub
     Private Sub FrmMain_Shown(ByVal sender As Object, ByVal e As EventArgs) Handles Me.Shown
         'ユーザーフォルダ
-        If Not System.IO.Directory.Exists(TRZR_Path) Then
+        If Not System.IO.Directory.Exists(TALNOREL_Path) Then
 
             MsgBox("徒然Diaryのルートフォルダが存在しません", MsgBoxStyle.Critical, "徒然Diary.NX")
             Close()
@@ -284,3 +285,4 @@ Partial Public Class frmMain
 
     End Sub
 End Class
+End Namespace

@@ -5,6 +5,7 @@ Imports System.ComponentModel
 Imports LordaDor.NX
 Imports TALNOREL_PhotoPrint.NX
 Imports TALNOREL_Help.NX
+Namespace TormeVex.NX
 
 Partial Public Class frmMain
     Inherits System.Windows.Forms.Form
@@ -714,3 +715,4 @@ Partial Public Class frmMain
 
 
 End Class
+End Namespace

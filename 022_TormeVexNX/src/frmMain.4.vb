@@ -1,4 +1,5 @@
 Imports System.IO
+Namespace TormeVex.NX
 
 Partial Public Class frmMain
     Inherits System.Windows.Forms.Form
@@ -407,3 +408,4 @@ Partial Public Class frmMain
     End Sub
 
 End Class
+End Namespace

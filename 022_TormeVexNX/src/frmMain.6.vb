@@ -1,3 +1,4 @@
+Namespace TormeVex.NX
 Partial Public Class frmMain
     Inherits System.Windows.Forms.Form
 
@@ -264,3 +265,4 @@ Partial Public Class frmMain
     End Sub
 
 End Class
+End Namespace

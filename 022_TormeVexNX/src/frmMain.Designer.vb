@@ -1,3 +1,4 @@
+Namespace TormeVex.NX
 Partial Class frmMain
 	Inherits System.Windows.Forms.Form
 
@@ -1037,3 +1038,4 @@ Partial Class frmMain
 	End Sub
 #End Region
 End Class
+End Namespace

@@ -1,4 +1,5 @@
 Imports LorraRia
+Namespace TormeVex.NX
 
 Partial Public Class frmMain
     Inherits System.Windows.Forms.Form
@@ -37,3 +38,4 @@ Partial Public Class frmMain
         MyBase.Dispose(disposing)
     End Sub
 End Class
+End Namespace

@@ -1,3 +1,4 @@
+Namespace TormeVex.NX
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Class frmRanking
     Inherits System.Windows.Forms.Form
@@ -519,3 +520,4 @@ Partial Class frmRanking
     Friend WithEvents tsRun As Windows.Forms.ToolStripButton
     Friend WithEvents ToolStripLabel1 As Windows.Forms.ToolStripLabel
 End Class
+End Namespace

@@ -1,4 +1,5 @@
 Imports LorraRia
+Namespace TormeVex.NX
 
 Public Class frmRanking
     Dim loadSw As Boolean = False
@@ -501,3 +502,4 @@ Public Class frmRanking
         e.ToolTipSize = New Size(500, 50)
     End Sub
 End Class
+End Namespace

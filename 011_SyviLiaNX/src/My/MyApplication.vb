@@ -10,17 +10,17 @@ Namespace My
             Module1.BaseMiddleColor2 = d.BaseMiddleColor2Pro
             Module1.BaseLightColor = d.BaseLightColorPro
             ' End stops the app before any path below is set.
-            If Not IO.Directory.Exists(Module1.TRZR_Path) Then
+            If Not IO.Directory.Exists(Module1.TALNOREL_Path) Then
                 MsgBox("徒然Memoが動作できる環境にありません。作者にお問い合わせ下さい", MsgBoxStyle.Critical, "徒然メモ")
                 End
             End If
-            ' Paths are joined by plain concatenation, so TRZR_Path must already end with a
+            ' Paths are joined by plain concatenation, so TALNOREL_Path must already end with a
             ' separator.
-            Module1.memoFolderPath = Module1.TRZR_Path & "MemoFolder"
-            Module1.cryptWorkfile = Module1.TRZR_Path & "cryptWorkfile.rtf"
-            Md顔文字.FaceXmlFile = Module1.TRZR_Path & "faceXmlFile.xml"
-            Module1.wordXmlFile = Module1.TRZR_Path & "wordXmlFile.xml"
-            Mdアイコン画像.IconImageFolder = Module1.TRZR_Path & "IconImageFolder\"
+            Module1.memoFolderPath = Module1.TALNOREL_Path & "MemoFolder"
+            Module1.cryptWorkfile = Module1.TALNOREL_Path & "cryptWorkfile.rtf"
+            Md顔文字.FaceXmlFile = Module1.TALNOREL_Path & "faceXmlFile.xml"
+            Module1.wordXmlFile = Module1.TALNOREL_Path & "wordXmlFile.xml"
+            Mdアイコン画像.IconImageFolder = Module1.TALNOREL_Path & "IconImageFolder\"
             ' IconImageFolder must end in a backslash and be set first, since the file name is
             ' appended directly.
             Mdアイコン画像.IconImageXmlFile = Mdアイコン画像.IconImageFolder & "IconImageXmlFile.xml"

@@ -21,13 +21,16 @@ Partial Class Form1
         Me.MenuStrip1 = New System.Windows.Forms.MenuStrip()
         Me.FileMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.ExitMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.ViewMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.ToolMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.DateTimePicker1 = New System.Windows.Forms.DateTimePicker()
         Me.ToolStrip3 = New System.Windows.Forms.ToolStrip()
         Me.MenuStrip1.SuspendLayout()
         Me.SuspendLayout()
         '
         'MenuStrip1
         '
-        Me.MenuStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.FileMenuItem})
+        Me.MenuStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.FileMenuItem, Me.ViewMenuItem, Me.ToolMenuItem})
         Me.MenuStrip1.Location = New System.Drawing.Point(0, 0)
         Me.MenuStrip1.Name = "MenuStrip1"
         Me.MenuStrip1.Size = New System.Drawing.Size(800, 24)
@@ -44,6 +47,23 @@ Partial Class Form1
         Me.ExitMenuItem.Name = "ExitMenuItem"
         Me.ExitMenuItem.Text = "終了(&X)"
         '
+        'ViewMenuItem
+        '
+        Me.ViewMenuItem.Name = "ViewMenuItem"
+        Me.ViewMenuItem.Text = "表示(&V)"
+        '
+        'ToolMenuItem
+        '
+        Me.ToolMenuItem.Name = "ToolMenuItem"
+        Me.ToolMenuItem.Text = "ツール(&T)"
+        '
+        'DateTimePicker1
+        '
+        Me.DateTimePicker1.Location = New System.Drawing.Point(12, 36)
+        Me.DateTimePicker1.Name = "DateTimePicker1"
+        Me.DateTimePicker1.Size = New System.Drawing.Size(200, 19)
+        Me.DateTimePicker1.TabIndex = 2
+        '
         'ToolStrip3
         '
         Me.ToolStrip3.Dock = System.Windows.Forms.DockStyle.Right
@@ -59,6 +79,7 @@ Partial Class Form1
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 12.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
         Me.ClientSize = New System.Drawing.Size(800, 600)
+        Me.Controls.Add(Me.DateTimePicker1)
         Me.Controls.Add(Me.ToolStrip3)
         Me.Controls.Add(Me.MenuStrip1)
         Me.MainMenuStrip = Me.MenuStrip1
@@ -74,6 +95,9 @@ Partial Class Form1
     Friend WithEvents MenuStrip1 As System.Windows.Forms.MenuStrip
     Friend WithEvents FileMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents ExitMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ViewMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents DateTimePicker1 As System.Windows.Forms.DateTimePicker
     Friend WithEvents ToolStrip3 As System.Windows.Forms.ToolStrip
 End Class
 End Namespace

@@ -6,6 +6,13 @@ Public Class Form1
     Public MainBgColor As Color
     Public DarkMode As Boolean
 
+    ''' <summary>The day the window shows; the tools open on it.</summary>
+    Public ReadOnly Property CurDate As Date
+        Get
+            Return DateTimePicker1.Value.Date
+        End Get
+    End Property
+
     Private Sub Form1_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         StartUpSettingSub()
         TALNOREL_Path = GetSetting("TALNOREL_Diary.NP", "StartUp", "PATH", "")

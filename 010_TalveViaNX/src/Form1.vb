@@ -254,12 +254,14 @@ Public Class Form1
                 Dim fromList1 As New frmList1
                 fromList1.ShowDialog()
                 fromList1.Dispose()
+                Tojitsu = DateTimePicker1.Value : CurTabIndex = TabControl1.SelectedIndex   ' the dialog moved them
             Case "tsGraph1"                         'グラフ
                 DataGridView2.EndEdit()
                 DataSaveSub()
                 Dim fromGraph1 As New frmGraph1
                 fromGraph1.ShowDialog()             'DialogBoxでオープン
                 fromGraph1.Dispose()
+                Tojitsu = DateTimePicker1.Value : CurTabIndex = TabControl1.SelectedIndex   ' the dialog moved them
             Case "tsPrint"                          '印刷
                 DataGridView2.EndEdit()
                 DataSaveSub()                   '入出金データをファイルに保存

@@ -627,7 +627,7 @@ Public Class Form1
     End Sub
     'コンテキストメニューのクリックイベント-クリックした財布の名前を変更
     Private Sub csNameHenko_Click(sender As Object, e As EventArgs) Handles csNameHenko.Click
-        Dim e1 = CType(ContextMenuStrip2.SourceControl, TabControl)
+        Dim e1 = CType(If(ContextMenuStrip2.SourceControl, TabControl1), TabControl)   ' Mono leaves SourceControl empty after Show(control, point)
         ' SelTabIndex was set by the right click that opened this menu.
         Dim WalletName1 As String = e1.TabPages(SelTabIndex).Text   '財布名を取出し
         Dim WalletName2 As String  'カンマ,をピリオド.に置き換え

@@ -289,7 +289,7 @@ Public Class frmCatMainte
             Handles TreeView1.DragOver
 
         dragType = 0               'ドラッグタイプ：0=なし　1=子に追加　2=同一階層(理由)　3=同一階層(科目)
-        TreeView1.SelectedNode = Nothing
+        If Type.GetType("Mono.Runtime") Is Nothing Then TreeView1.SelectedNode = Nothing   ' under Mono this makes TreeView's own MouseMove fail during the drag
 
         'オブジェクトの種類を調べる
         If e.Data.GetDataPresent("System.Windows.Forms.TreeNode") Then

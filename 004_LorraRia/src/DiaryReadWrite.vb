@@ -35,6 +35,7 @@ Public Class DiaryReadWrite
             fNo = FreeFile()
             FileOpen(fNo, cryptWorkFile, OpenMode.Binary)
             fNo2 = FreeFile()
+            System.IO.File.Delete(fName)
             FileOpen(fNo2, fName, OpenMode.Binary)
             FileGet(fNo, b)
 
@@ -173,6 +174,7 @@ Public Class DiaryReadWrite
                 End If
                 Exit Sub
             End If
+            RTB1.SelectionLength = 0
             RTB1.SelectionStart = 0
             RTB1.SelectionLength = pos1 - 1
             RTFBuffer(0).SelectionStart = 0
@@ -187,6 +189,7 @@ Public Class DiaryReadWrite
                 Dim tabNo As Short      'それがタブコントローラーの第何タブ化を現す
                 tabNo = CShort(Mid$(RTB1.Text, pos1 + 11, 1))
                 pos2 = InStr(pos1 + 13, RTB1.Text, "=====###%%%", vbTextCompare)
+                RTB1.SelectionLength = 0
                 RTB1.SelectionStart = pos1 + 12
                 RTB1.SelectionLength = IIf(pos2 = 0, Len(RTB1.Text) - pos1 - 12, pos2 - pos1 - 13)
                 If tabNo = 9 Then     'tabNo=9はタブ名

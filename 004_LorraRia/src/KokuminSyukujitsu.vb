@@ -55,7 +55,7 @@ Public Class KokuminSyukujitsu
                     ' holiday and a substitute holiday qualifies too. Plain Sundays are never
                     ' reported as holidays, so a weekday between a holiday and a Sunday does not
                     ' qualify.
-                    Syukujitsu = "国民の祝日"
+                    Syukujitsu = "国民の休日"
                 End If
             End If
 

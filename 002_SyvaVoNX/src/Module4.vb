@@ -7,7 +7,6 @@ Namespace SyvaVo.NX
 Module Module4
 
     '=== SendMessageAPI一般 ===
-    Public Declare Function SendMessage Lib "user32" Alias "SendMessageA" (ByVal hwnd As Integer, ByVal msg As Integer, ByVal wparam As Integer, ByVal lparam As Integer) As Integer
     ''' <summary>
     ''' A VB constant may refer to WM_USER even though it is declared further down.
     ''' </summary>

@@ -27,9 +27,6 @@ Public Class CompactPath
 
     <VBFixedString(260)> Dim strPathName As String
 
-    <DllImport("shlwapi.dll", EntryPoint:="PathCompactPathA", ExactSpelling:=True, CharSet:=CharSet.Ansi, SetLastError:=True)>
-    Public Shared Function PathCompactPath(ByVal hDC As Integer, <MarshalAs(UnmanagedType.VBByRefStr)> ByRef pszPath As String, ByVal dx As Integer) As Integer
-    End Function
 
     Public Sub CompactPathStringSub()
 

@@ -7,32 +7,6 @@ Public Class SendMessageAPI
 
     Private ReturnValue As Integer
 
-    ''' <summary>
-    ''' lParam is ByRef, so the window receives a pointer to the Integer rather than its value.
-    ''' </summary>
-    <System.Runtime.InteropServices.DllImport("user32.dll",
-                                              CharSet:=System.Runtime.InteropServices.CharSet.Ansi,
-                                              SetLastError:=True,
-                                              ExactSpelling:=True,
-                                              EntryPoint:="SendMessageA")>
-    Public Shared Function SendMessage(ByVal hwnd As Integer,
-        ByVal msg As Integer,
-        ByVal wParam As Integer,
-        ByRef lParam As Integer) As Integer
-    End Function
-
-    ''' <summary>
-    ''' This overload passes a pointer to a PARAFORMAT2, so a GET message can fill in the caller's
-    ''' structure.
-    ''' </summary>
-    <System.Runtime.InteropServices.DllImport("user32",
-                                              CharSet:=System.Runtime.InteropServices.CharSet.Ansi,
-                                              SetLastError:=True,
-                                              ExactSpelling:=True,
-                                              EntryPoint:="SendMessageA")>
-    Public Shared Function SendMessage(ByVal hwnd As Integer, ByVal wMsg As Integer,
-                      ByVal wParam As Integer, ByRef lParam As PARAFORMAT2) As Integer
-    End Function
 
     ''' <summary>
     ''' This is the buffer for the three-argument SendMessageAPI. Set cbSize to

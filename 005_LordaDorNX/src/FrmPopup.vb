@@ -37,7 +37,6 @@ Partial Public Class FrmPopup
     ''' ScrollPos is passed ByRef, so the first call of each pair fills it and the second sends the
     ''' adjusted value back.
     ''' </summary>
-    Private Declare Function SendMessage Lib "user32.dll" Alias "SendMessageA" (ByVal hWnd As IntPtr, ByVal Msg As Integer, ByVal wParam As Integer, ByRef lParam As Point) As Point
     Private ScrollPos As Point
     ''' <summary>
     ''' Also the right-hand margin kept free when placing the hover preview in Panel3.

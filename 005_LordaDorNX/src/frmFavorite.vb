@@ -58,11 +58,6 @@ Public Class frmFavorite
     ''' </summary>
     Private NodeArray() As String
 
-    ''' <summary>
-    ''' SendMessageA with a Point passed by reference, used in KeyDown to read and set the rich edit
-    ''' scroll position.
-    ''' </summary>
-    Private Declare Function SendMessage Lib "user32.dll" Alias "SendMessageA" (ByVal hWnd As IntPtr, ByVal Msg As Integer, ByVal wParam As Integer, ByRef lParam As Point) As Point
 
     Public WriteOnly Property argDate As String
         Set(value As String)

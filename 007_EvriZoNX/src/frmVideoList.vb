@@ -49,8 +49,6 @@ Public Class frmVideoList
     Private Const AW_SLIDE = &H40000
     Private Const AW_BLEND = &H80000
 
-    Private Declare Function AnimateWindow Lib "user32.dll" _
-               (ByVal hWnd As IntPtr, ByVal dwTime As Integer, ByVal dwFlags As Integer) As Boolean
 
     Public picQuality As Integer = 80
 

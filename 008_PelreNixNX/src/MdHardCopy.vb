@@ -9,11 +9,6 @@ Module MdHardCopy
     Public HardCopyImage As Bitmap
 
     'BitBlt関数
-    Private Declare Function BitBlt Lib "gdi32.dll" _
-        (ByVal hdcDest As IntPtr, ByVal nXDest As Integer, ByVal nYDest As Integer, _
-        ByVal nWidth As Integer, ByVal nHeight As Integer, ByVal hdcSrc As IntPtr, _
-        ByVal nXSrc As Integer, ByVal nYSrc As Integer, _
-        ByVal dwRop As Integer) As Boolean
 
     'フォーム全体を写し取る
     Public Sub CaptureScreen(ByVal frm As System.Windows.Forms.Form)

@@ -487,10 +487,6 @@ Handles ToolTip1.Popup
     End Sub
 
     ' AnimateWindowを使う
-    Private Declare Function AnimateWindow Lib "user32.dll" _
-        (ByVal hWnd As IntPtr,
-         ByVal dwTime As Integer,
-         ByVal dwFlags As Integer) As Boolean
 
     Private Const AW_HOR_POSITIVE As Integer = &H1
     Private Const AW_HOR_NEGATIVE As Integer = &H2

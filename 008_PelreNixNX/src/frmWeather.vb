@@ -553,9 +553,6 @@ Public Class frmWeather
         e.ToolTipSize = New Size(500, 50)
     End Sub
 
-    <Runtime.InteropServices.DllImportAttribute("user32.dll", EntryPoint:="AnimateWindow", SetLastError:=True)>
-    Private Shared Function AnimateWindow(ByVal hWnd As IntPtr, ByVal dwTime As Integer, ByVal dwFlags As Integer) As Boolean
-    End Function
 
     Private Const AW_HOR_POSITIVE As Integer = &H1
     Private Const AW_HOR_NEGATIVE As Integer = &H2

@@ -5,16 +5,6 @@ Module MdPrint
     Public HardCopyImage As Bitmap
 
     'BitBlt APIを宣言
-    Private Declare Function BitBlt Lib "gdi32.dll" (
-      ByVal hdcDest As IntPtr,
-      ByVal nXDest As Integer,
-      ByVal nYDest As Integer,
-      ByVal nWidth As Integer,
-      ByVal nHeight As Integer,
-      ByVal hdcSrc As IntPtr,
-      ByVal nXSrc As Integer,
-      ByVal nYSrc As Integer,
-      ByVal dwRop As Integer) As Boolean
 
     ' **********************************************
     '   機能      : 画面をキャプチャした画像の取得

@@ -13,13 +13,6 @@ Imports System.Xml
 Namespace JaldaZa.NX
 
 Module Module1
-    ''' <summary>
-    ''' This is the ANSI entry point, so strings are converted to the system code page. The return
-    ''' value is the number of characters copied into the buffer, or 0 when nothing was copied.
-    ''' </summary>
-    Public Declare Function GetPrivateProfileString Lib "kernel32" Alias "GetPrivateProfileStringA" (ByVal lpAppName As String, ByVal lpKeyName As String,
-        ByVal lpDefault As String, ByVal lpReturnedString As String, ByVal nSize As Integer, ByVal inifilename As String) As Integer
-    Public Declare Function GetPrivateProfileSection Lib "kernel32" Alias "GetPrivateProfileSectionA" (ByVal lpAppName As String, ByVal lpReturnedString As String, ByVal nSize As Integer, ByVal lpFileName As String) As Integer
     '定数定義
     Public Enum mBoxStyle
         ''' <summary>

@@ -4,15 +4,14 @@ Module Module4
     Public Const WM_USER As Integer = &H400
     Public Const EM_SETLANGOPTIONS As Integer = (WM_USER + 120)
     Public Const EM_GETLANGOPTIONS As Integer = (WM_USER + 121)
-    Public Declare Ansi Function SendMessage Lib "user32" Alias "SendMessageA" (ByVal hwnd As Integer, ByVal msg As Integer, ByVal wparam As Integer, ByVal lparam As Integer) As Integer
     ' Sub to make hankaku spaces and alfa/numbers displayed with monospaced font
     Public Sub RTBHankakuSetSub(ByRef RTB As RichTextBox)
         Dim langOptions As Int32
-        langOptions = Module4.SendMessage(RTB.Handle, EM_GETLANGOPTIONS, 0, 0)
+        langOptions = SendMessage(RTB.Handle, EM_GETLANGOPTIONS, 0, 0)
         ' Only the dual-font bit is cleared; every other language option is written back
         ' unchanged.
         langOptions = langOptions And (Not IMF_DUALFONT)
-        Call Module4.SendMessage(RTB.Handle, EM_SETLANGOPTIONS, 0, langOptions)
+        Call SendMessage(RTB.Handle, EM_SETLANGOPTIONS, 0, langOptions)
     End Sub
     Public Sub RTBSpaceAfterSetSub(ByRef RTB As RichTextBox)
         Dim SendMessageAPI As New LorraRia.SendMessageAPI

@@ -4,9 +4,6 @@ Module Module5
     'API  and its relative
     Public HardCopyImage As Bitmap
     'BitBlt API 関数（画像コピー）
-    <DllImport("gdi32.dll", EntryPoint:="BitBlt")>
-    Private Function BitBlt(ByVal hdcDest As IntPtr, ByVal nXDest As Int32, ByVal nYDest As Int32, ByVal nWidth As Int32, ByVal nHeight As Int32, ByVal hdcSrc As IntPtr, ByVal nXSrc As Int32, ByVal nYSrc As Int32, ByVal dwRop As Int32) As Boolean
-    End Function
 
     ''' <summary>
     ''' Each call replaces HardCopyImage with a new snapshot, copied with SRCCOPY (&amp;HCC0020), a

@@ -48,7 +48,6 @@ Public Class frmWeatherInput
         End Set
     End Property
 
-    Private Declare Function AnimateWindow Lib "user32.dll" (hWnd As IntPtr, dwTime As Integer, dwFlags As Integer) As Boolean
 
     ''' <summary>
     ''' The anchor point and height passed in position the form in Load, so that the pointed tab of

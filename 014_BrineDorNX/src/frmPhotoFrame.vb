@@ -32,7 +32,6 @@ Public Class frmPhotoFrame
     Dim PFrameXmlFile As String
     Dim pfCurGroup As Integer
     Dim BackUpFolder As String
-    Private Declare Function AnimateWindow Lib "user32.dll" (ByVal hWnd As IntPtr, ByVal dwTime As Integer, ByVal dwFlags As Integer) As Boolean
     Const AW_HOR_POSITIVE As Integer = &H1
     Const AW_HOR_NEGATIVE As Integer = &H2
     Const AW_VER_POSITIVE As Integer = &H4

@@ -27,9 +27,6 @@ Public Class frmPhotoFrame2
     Private Const AW_SLIDE As Integer = &H40000
     Private Const AW_BLEND As Integer = &H80000
 
-    <DllImport("user32.dll", SetLastError:=True)>
-    Private Shared Function AnimateWindow(hWnd As IntPtr, dwTime As Integer, dwFlags As Integer) As Boolean
-    End Function
 
     Public Sub New(ByVal pathLink() As String, CurIdxLink As Integer)
         ' この呼び出しは、Windows フォーム デザイナで必要です。

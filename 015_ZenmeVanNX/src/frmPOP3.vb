@@ -12,10 +12,6 @@ Public Class frmPOP3
     Dim pTStrip3Loc As Point
     Dim pHeight As Integer
 
-    Declare Function AnimateWindow Lib "user32.dll" (
-        ByVal hWnd As IntPtr,
-        ByVal dwTime As Integer,
-        ByVal dwFlags As Integer) As Boolean
     Const AW_HOR_POSITIVE As Integer = &H1      '左から右に開く
     Const AW_HOR_NEGATIVE As Integer = &H2      '右から左に開く
     Const AW_VER_POSITIVE As Integer = &H4      '上から下に開く

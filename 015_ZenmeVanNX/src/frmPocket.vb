@@ -21,9 +21,6 @@ Public Class frmPocket
     Const AW_SLIDE As Int32 = &H40000
     Const AW_BLEND As Int32 = &H80000
 
-    <System.Runtime.InteropServices.DllImport("user32.dll", SetLastError:=True)>
-    Private Shared Function AnimateWindow(ByVal hWnd As IntPtr, ByVal dwTime As Int32, ByVal dwFlags As Int32) As Boolean
-    End Function
 
     Public Sub New(ByVal TStrip3Loc As Point, height As Integer)
 

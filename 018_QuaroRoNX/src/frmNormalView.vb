@@ -51,17 +51,6 @@ Public Class frmNormalView
 #End Region
 
 #Region "<Win32API>"
-    ''' <summary>
-    ''' This overload passes a Point by reference for the scroll-position messages. The Integer
-    ''' overload is used for the line count.
-    ''' </summary>
-    Private Declare Function SendMessage Lib "user32.dll" Alias "SendMessageA" (
-        ByVal hWnd As IntPtr, ByVal Msg As Integer, ByVal wParam As Integer,
-            ByRef lParam As Point) As Point
-
-    Private Declare Function SendMessage Lib "user32" Alias "SendMessageA" (
-                        ByVal hwnd As IntPtr, ByVal wMsg As Integer,
-                        ByVal wParam As Integer, ByVal lParam As Integer) As Integer
 #End Region
 
     Public Sub New()

@@ -6,19 +6,6 @@ Module Module2
     Public HardCopyImage As Bitmap
 
     'ハードコピー取得用
-    <DllImport("gdi32.dll", EntryPoint:="BitBlt")>
-    Private Function BitBlt(
-        ByVal hdcDest As IntPtr,
-        ByVal nXDest As Integer,
-        ByVal nYDest As Integer,
-        ByVal nWidth As Integer,
-        ByVal nHeight As Integer,
-        ByVal hdcSrc As IntPtr,
-        ByVal nXSrc As Integer,
-        ByVal nYSrc As Integer,
-        ByVal dwRop As Integer
-    ) As Boolean
-    End Function
 
     ''' <summary>
     ''' This copies what is on screen, so overlapping windows are captured too. Only the client area

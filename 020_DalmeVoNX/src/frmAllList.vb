@@ -19,8 +19,6 @@ Public Class frmAllList
     Private Const AW_ACTIVATE As Integer = 131072
     Private Const AW_SLIDE As Integer = 262144
     Private Const AW_BLEND As Integer = 524288
-    <System.Runtime.InteropServices.DllImport("user32.dll", SetLastError:=True)> Private Shared Function AnimateWindow(hWnd As IntPtr, dwTime As Integer, dwFlags As Integer) As Boolean
-    End Function
 
     Private Sub frmAllList_Load(sender As Object, e As EventArgs) Handles Me.Load
         Dim dm As New DarkMode

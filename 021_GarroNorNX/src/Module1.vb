@@ -8,14 +8,6 @@ Module Module1
 
 #Region "外部API定義"
     Public Const WM_COPYDATA As Integer = 74
-    <DllImport("user32.dll", EntryPoint:="SendMessage", CharSet:=CharSet.Auto)>
-    Private Function SendMessage(ByVal hWnd As IntPtr, ByVal Msg As Integer,
-                               ByVal wParam As IntPtr,
-                               ByRef lParam As COPYDATASTRUCT) As IntPtr
-    End Function
-    <DllImport("user32.dll", EntryPoint:="FindWindow", CharSet:=CharSet.Auto)>
-    Public Function FindWindow(ByVal lpClassName As String, ByVal lpWindowName As String) As IntPtr
-    End Function
     ''' <summary>
     ''' The field order and types must match the native COPYDATASTRUCT layout, because the structure
     ''' is passed by reference to SendMessage.

@@ -224,13 +224,6 @@ Module Module2
     'キャプチャした画像を保存しておく
     Public HardCopyImage As Bitmap
     ' 指定されたデバイスコンテキストの指定されたコピーを行う
-    Private Declare Function BitBlt Lib "gdi32.dll" _
-        (ByVal hdcDest As IntPtr, ByVal nXDest As Integer, _
-         ByVal nYDest As Integer, _
-         ByVal nWidth As Integer, ByVal nHeight As Integer, _
-         ByVal hdcSrc As IntPtr, ByVal nXSrc As Integer, _
-         ByVal nYSrc As Integer, _
-         ByVal dwRop As Integer) As Boolean
 
     Public Sub CaptureScreen(ByVal frm As Form)
 

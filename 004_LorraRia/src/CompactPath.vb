@@ -13,7 +13,7 @@ Public Class CompactPath
 
     Public Sub New(ByRef pathString As String, ByRef outarea As TextBox, ByRef frm As Form)
         Me.pathString = pathString
-        outArea = outarea
+        Me.outArea = outarea
         Me.frm = frm
     End Sub
 

@@ -406,7 +406,7 @@ Partial Public Class Form1
                 Call doKankyoSub()
 
             Case "tsHelp"
-                Dim f As New TALNOREL_Help.NX.frmHelp
+                Dim f As New TRZR_Help.NX.frmHelp
                 f.cmdLinkAddress = "Futai.htm#3005"
                 f.Show(Me)
         End Select

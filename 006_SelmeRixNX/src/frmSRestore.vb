@@ -1,7 +1,7 @@
 Imports System.ComponentModel
 Imports System.IO
 Imports LorraRia
-Imports TALNOREL_Help.NX
+Imports TRZR_Help.NX
 Namespace SelmeRix.NX
 
 Public Class frmSRestore

@@ -151,7 +151,7 @@ Public Class frmVideoSearch
             Case "tsClose"
                 Me.Close()
             Case "tsHelp"
-                Dim fHelp As New TALNOREL_Help.NX.frmHelp
+                Dim fHelp As New TRZR_Help.NX.frmHelp
                 fHelp.cmdLinkAddress = "Search.htm#0045"
                 fHelp.Show(Me)
         End Select

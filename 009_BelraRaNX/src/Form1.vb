@@ -7,7 +7,7 @@ Imports System.IO
 
 Imports LorraRia
 Imports TALNOREL_PhotoPrint.NX
-Imports TALNOREL_Help.NX
+Imports TRZR_Help.NX
 Namespace BelraRa.NX
 
 ''' <summary>
@@ -361,7 +361,7 @@ Public Class Form1
                 tsTool.Checked = False
 
             Case "tsHelp"
-                Dim frmHelp As New TALNOREL_Help.NX.frmHelp
+                Dim frmHelp As New TRZR_Help.NX.frmHelp
                 frmHelp.cmdLinkAddress = "Photo.htm#0040"
                 frmHelp.Show(Me)
 

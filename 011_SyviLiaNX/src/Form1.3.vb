@@ -1,6 +1,6 @@
 Imports System.IO
 Imports LorraRia
-Imports TALNOREL_Help.NX
+Imports TRZR_Help.NX
 Imports VelbeVan.NX
 Imports System.ComponentModel
 Namespace SyviLia.NX

@@ -2,7 +2,7 @@ Option Explicit On
 
 Imports LordaDor.NX
 Imports TALNOREL_PhotoPrint.NX
-Imports TALNOREL_Help.NX
+Imports TRZR_Help.NX
 Imports LorraRia
 Namespace JaldaZa.NX
 

@@ -159,7 +159,7 @@ Public Class frmBatchView
             Case "tsExit"
                 Me.Close()
             Case "tsHelp"
-                Dim HLP As New TALNOREL_Help.NX.frmHelp
+                Dim HLP As New TRZR_Help.NX.frmHelp
                 HLP.cmdLinkAddress = "Viewer.htm#0028"
                 HLP.Show(Me)
         End Select

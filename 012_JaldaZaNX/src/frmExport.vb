@@ -154,7 +154,7 @@ Public Class frmExport
                 tsStart.Enabled = True
                 '-------------------------------------------------------------------
             Case "tsHelp"
-                With New TALNOREL_Help.NX.frmHelp
+                With New TRZR_Help.NX.frmHelp
                     .cmdLinkAddress = "Hojo.htm#0050"
                     .Show(Me)
                 End With

@@ -120,7 +120,7 @@ Partial Public Class frmNoteView
                 frm2.Dispose()
                 Me.tsTool.Checked = False
             Case "tsHelp"
-                Dim frmHelp As New TALNOREL_Help.NX.frmHelp
+                Dim frmHelp As New TRZR_Help.NX.frmHelp
                 frmHelp.cmdLinkAddress = "Viewer.htm#0010"
                 frmHelp.Show(Me)
         End Select

@@ -441,7 +441,7 @@ Public Class frmSearch
                 doPageSetSub()
 
             Case "tsHelp"
-                Dim frmHe As New TALNOREL_Help.NX.frmHelp
+                Dim frmHe As New TRZR_Help.NX.frmHelp
                 frmHe.cmdLinkAddress = "Search.htm#0005"
                 frmHe.Show(Me)
 

@@ -374,7 +374,7 @@ Public Class frmWeatherView
                 Dim Fm As New FrmWeatherExport()
 
             Case "TsHelp"
-                With New TALNOREL_Help.NX.frmHelp
+                With New TRZR_Help.NX.frmHelp
                     .cmdLinkAddress = "Viewer.htm#2050"
                     .Show(Me)
                 End With

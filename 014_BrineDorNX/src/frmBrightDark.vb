@@ -1,5 +1,5 @@
 Imports LorraRia
-Imports TALNOREL_Help.NX
+Imports TRZR_Help.NX
 Imports System.ComponentModel
 Namespace BrineDor.NX
 

@@ -5,7 +5,7 @@ Imports System.ComponentModel
 Imports Microsoft.Win32
 Imports System.Drawing.Imaging
 Imports LorraRia
-Imports TALNOREL_Help.NX
+Imports TRZR_Help.NX
 Namespace BrineDor.NX
 
 Public Class frmDrawString

@@ -269,7 +269,7 @@ Public Class frmPfDrawString
                     SsLabel1.Text = "[Esc]閉じる"
                 End If
             Case "TsHelp"
-                Dim objForm As New TALNOREL_Help.NX.frmHelp
+                Dim objForm As New TRZR_Help.NX.frmHelp
                 objForm.cmdLinkAddress = "Benri.htm#0010"
                 objForm.Show(Me)
         End Select

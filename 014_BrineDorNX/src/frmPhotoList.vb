@@ -251,7 +251,7 @@ Public Class frmPhotoList
     End Sub
     'ヘルプボタンクリック
     Private Sub TsHelp_Click(sender As Object, e As EventArgs) Handles TsHelp.Click
-        Dim FormHelp = New TALNOREL_Help.NX.frmHelp
+        Dim FormHelp = New TRZR_Help.NX.frmHelp
         FormHelp.cmdLinkAddress = "Photo.htm#0038"  'リンク先の指定
         FormHelp.Show(Me)  'フォームの表示
 

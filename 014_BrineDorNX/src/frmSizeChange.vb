@@ -1,7 +1,7 @@
 Option Explicit On
 
 Imports LorraRia
-Imports TALNOREL_Help.NX
+Imports TRZR_Help.NX
 Namespace BrineDor.NX
 Public Class frmSizeChange
 

@@ -3,7 +3,7 @@ Option Explicit On
 Imports System.Windows.Forms
 Imports LorraRia
 Imports BrineDor.NX.Module1
-Imports TALNOREL_Help.NX
+Imports TRZR_Help.NX
 Namespace BrineDor.NX
 
 Public Class frmTrimming

@@ -170,7 +170,7 @@ Public Class frmPocket
             Case "tsInput"
                 Call goInputSub()
             Case "tsHelp"
-                Dim Hlp As New TALNOREL_Help.NX.frmHelp With {
+                Dim Hlp As New TRZR_Help.NX.frmHelp With {
                     .cmdLinkAddress = "Input.htm#0200"
                 }
                 Hlp.Show(Me)

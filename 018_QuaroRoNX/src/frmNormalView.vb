@@ -265,7 +265,7 @@ Public Class frmNormalView
                 tooldlg.ShowDialog()
                 tooldlg.Dispose()
             Case "tsHelp"
-                Dim dlg As Form = New TALNOREL_Help.NX.frmHelp With {.cmdLinkAddress = "Photo.htm#0080"}
+                Dim dlg As Form = New TRZR_Help.NX.frmHelp With {.cmdLinkAddress = "Photo.htm#0080"}
                 dlg.Show(Me)
         End Select
     End Sub

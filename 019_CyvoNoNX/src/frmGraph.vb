@@ -886,7 +886,7 @@ Public Class frmGraph
             Case "tsNextY"
                 nextBackSub(5)
             Case "tsHelp"
-                Dim frmHelp As New TALNOREL_Help.NX.frmHelp
+                Dim frmHelp As New TRZR_Help.NX.frmHelp
                 frmHelp.cmdLinkAddress = "Viewer.htm#2100"
                 frmHelp.Show(Me)
 

@@ -261,7 +261,7 @@ Public Class frmList
                 f1.Dispose()
                 tsTool.Checked = False
 
-            Case "tsHelp" : Dim f2 As TALNOREL_Help.NX.frmHelp = New TALNOREL_Help.NX.frmHelp()
+            Case "tsHelp" : Dim f2 As TRZR_Help.NX.frmHelp = New TRZR_Help.NX.frmHelp()
                 f2.cmdLinkAddress = "Viewer.htm#2100"
                 f2.Show(Me)
         End Select

@@ -145,7 +145,7 @@ Public Class frmMain
             Case "tsList"
                 AllListOpenSub()
             Case "tsHelp"
-                Dim hlp As New TALNOREL_Help.NX.frmHelp With {
+                Dim hlp As New TRZR_Help.NX.frmHelp With {
                     .cmdLinkAddress = "Hojo.htm#0010"
                 }
                 hlp.Show(Me)

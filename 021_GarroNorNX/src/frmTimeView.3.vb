@@ -4,7 +4,7 @@ Imports System.Text
 Imports System.Xml
 Imports LorraRia
 Imports LorraRia.BasicFunctionNX
-Imports TALNOREL_Help.NX
+Imports TRZR_Help.NX
 Imports VB = Microsoft.VisualBasic
 Namespace GarroNor.NX
 Partial Public Class frmTimeView

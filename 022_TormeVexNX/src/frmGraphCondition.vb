@@ -2,7 +2,7 @@ Option Explicit On
 
 Imports LordaDor.NX
 Imports LorraRia
-Imports TALNOREL_Help.NX
+Imports TRZR_Help.NX
 Namespace TormeVex.NX
 
 

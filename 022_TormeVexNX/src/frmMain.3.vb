@@ -4,7 +4,7 @@ Imports Microsoft.Win32
 Imports System.ComponentModel
 Imports LordaDor.NX
 Imports TALNOREL_PhotoPrint.NX
-Imports TALNOREL_Help.NX
+Imports TRZR_Help.NX
 Namespace TormeVex.NX
 
 Partial Public Class frmMain
@@ -273,7 +273,7 @@ Partial Public Class frmMain
                 End Using
 
             Case "tsHelp"
-                Dim FmHelp As New TALNOREL_Help.NX.frmHelp
+                Dim FmHelp As New TRZR_Help.NX.frmHelp
                 FmHelp.cmdLinkAddress = "Viewer.htm#2000"
                 FmHelp.Show(Me)
         End Select

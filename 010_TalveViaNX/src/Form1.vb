@@ -151,7 +151,7 @@ Public Class Form1
 
         'ショートカットキーの操作説明書を開く
         If GetSetting("TalveVia.NX", "frmShortCutGuide", "Open", "False") = False Then
-            Dim f1 = New frmShortCutGiude
+            Dim f1 = New LorraRia.frmShortCutGuide
             f1.ShowDialog()     'DialogBoxでオープン
             SaveSetting("TalveVia.NX", "frmShortCutGuide", "Open", "True")
         End If

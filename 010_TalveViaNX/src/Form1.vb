@@ -265,7 +265,7 @@ Public Class Form1
                 DataSaveSub()                   '入出金データをファイルに保存
                 tsPrint.Checked = True
                 CaptureScreen(Me)                   'スクリーンショットを取得
-                Dim fromPrint As New TRZR_PhotoPrint.NX.frmSinglePrint With {     'frmSinglePrintインスタンス生成
+                Dim fromPrint As New TALNOREL_PhotoPrint.NX.frmSinglePrint With {     'frmSinglePrintインスタンス生成
                     .cmdImgTypePro = 1,
                     .cmdImageDataPro = HardCopyImage,
                     .cmdDatePro = Today.ToString("yyyy/MM/dd"),

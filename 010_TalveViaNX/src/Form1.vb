@@ -328,6 +328,7 @@ Public Class Form1
             ' DataReadEngineSub builds its path from TabControl1.SelectedIndex, so the read picks
             ' up the new wallet while the save above used the old one.
             DataReadAndDisplaySub()                 'データの読込みと表示
+            CalendarDispSub(GroupBox1, DataGridView4)    ' bold days of the wallet now shown
         End If
     End Sub
 

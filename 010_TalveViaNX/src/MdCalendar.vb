@@ -208,6 +208,7 @@ Module MdCalendar
                     End Select
                 End If
 
+                DataGridView.Item(j, i).Style.BackColor = Color.Empty   ' the previous day's pink goes
                 '今日のセルに色を付ける
                 If T2StartDate.AddDays(i * 7 + j).ToString("yyyy/MM/dd") = Tojitsu.ToString("yyyy/MM/dd") Then
                     DataGridView.Item(j, i).Style.BackColor = Color.Pink

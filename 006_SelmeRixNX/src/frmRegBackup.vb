@@ -33,7 +33,7 @@ Public Class frmRegBackup
         ' Falls back to "False" when the setting has never been saved.
         DarkMode = GetSetting(appName:="TALNOREL_Diary.NP",
                                                 section:="StartUp",
-                                                key:="DarkMode", defaultValue:="False")
+                                                key:="DarkMode", Default:="False")
         Dim pDarkMode As New LorraRia.DarkMode
         pDarkMode.ControlDarkMode(DarkMode, Me, BaseMiddleColor, BaseMiddleColor2, BaseLightColor)
     End Sub

@@ -25,6 +25,7 @@ Module MdSmallCalendar
         DGView.RowCount = 7
         DGView.ColumnCount = 7
         DGView.AutoSizeColumnsMode = DataGridViewAutoSizeColumnsMode.Fill
+        DGView.PerformLayout() ' Mono fills the columns of a grid without scroll bars only on a layout pass
         DGView.AutoSizeRowsMode = DataGridViewAutoSizeRowsMode.None
         For i As Integer = 0 To DGView.RowCount - 1
             DGView.Rows(i).Height = 18

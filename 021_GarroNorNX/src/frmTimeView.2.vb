@@ -159,6 +159,8 @@ Partial Public Class frmTimeView
         Panel2.Visible = True
         Panel3.Visible = True
         Panel4.Visible = True
+        DataGridView1.PerformLayout()     ' Mono sizes the Fill columns on a layout pass
+        Call BtnAndMiteiColWidthSub()
 
         ' Resize and both Paint handlers do nothing until this is True, so size changes made
         ' during Load (such as setting Width and Height above) never run the layout routines

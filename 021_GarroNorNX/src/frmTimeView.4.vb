@@ -220,13 +220,14 @@ Partial Public Class frmTimeView
         End If
 
         Dim scheduleCode As String
+        Dim rowY As Integer = DataGridView1.GetCellDisplayRectangle(hti.ColumnIndex, hti.RowIndex, False).Y ' Mono's HitTest gives the pointer's Y as RowY
         ' The mode is recomputed on each move over a cell; with no edge zone hit it stays 0.
         dragExpandFlag = 0
         scheduleCode = DataGridView1.Item(hti.ColumnIndex, hti.RowIndex).Tag.ToString
         ' The state code is tag chars 2 and 3. These codes allow dragging the top edge, and the
         ' list at the next check allows the bottom edge. 04 and 14 appear in both lists.
         If Array.IndexOf({"01", "11", "04", "14"}, scheduleCode.Substring(2, 2)) >= 0 Then
-            If e.Y <= hti.RowY + 4 Then
+            If e.Y <= rowY + 4 Then
                 dragExpandFlag = 1
                 Me.Cursor = Cursors.SizeNS
                 tsLabel1.Text = "ﾄﾞﾗｯｸﾞして先頭時刻を変更することができます"
@@ -238,7 +239,7 @@ Partial Public Class frmTimeView
         ' This check runs after the top one. For a row 8 px high or less the two 4 px zones
         ' overlap, and the bottom edge (flag 2) wins.
         If Array.IndexOf({"03", "13", "04", "14"}, scheduleCode.Substring(2, 2)) >= 0 Then
-            If e.Y >= hti.RowY + DataGridView1.Rows(hti.RowIndex).Height - 4 Then
+            If e.Y >= rowY + DataGridView1.Rows(hti.RowIndex).Height - 4 Then
                 dragExpandFlag = 2
                 Me.Cursor = Cursors.SizeNS
                 tsLabel1.Text = "ﾄﾞﾗｯｸﾞして終了時刻を変更することができます"

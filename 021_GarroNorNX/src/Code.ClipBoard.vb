@@ -6,7 +6,7 @@ Module MdClipboard
     ''' </summary>
     Public Function ClipboardPresentCheck() As Boolean
         Try
-            Return Clipboard.GetDataObject.GetDataPresent(DataFormats.Text)
+            Return Clipboard.ContainsData(DataFormats.Text) ' Mono gives no data object for an empty clipboard
         Catch ex As Exception
             ClipboardPresentCheck = False
             MsgBox("クリップボードの内容チェックが異常終了しました", MsgBoxStyle.Critical Or MsgBoxStyle.MsgBoxSetForeground, "徒然MyPlan.NX")

@@ -124,7 +124,7 @@ Friend Class frmConfiguration
         NumericUpDown4.Enabled = CheckBox15.Checked
         ' Value is set before the bounds. Setting Minimum 1 afterwards raises a stored 0 to 1, and
         ' Maximum 12 lowers anything above 12. ValueChanged fires here, but LoadSw is still False.
-        NumericUpDown4.Text = deleteTukiSu
+        NumericUpDown4.Value = deleteTukiSu ' Mono reads no number from Text
         NumericUpDown4.Maximum = 12
         NumericUpDown4.Minimum = 1
         CheckBox1.Checked = ToolTipFlag1
@@ -241,7 +241,7 @@ Friend Class frmConfiguration
 
         SaveSetting("TALNOREL_Diary.NP", "MySchedule", "deleteFlag", CheckBox15.Checked)
         SaveSetting("TALNOREL_Diary.NP", "MySchedule", "deleteTukiSu", NumericUpDown4.Value)
-        SaveSetting("TALNOREL_Diary.NP", "MySchedule", "timeViewLineHeight", timeViewLineHeight)
+        SaveSetting("TALNOREL_Diary.NP", "MySchedule", "TimeViewLineHeight", timeViewLineHeight)
         SaveSetting("TALNOREL_Diary.NP", "MySchedule", "timeviewCols", timeviewCols)
         SaveSetting("TALNOREL_Diary.NP", "MySchedule", "timeviewIniTime", timeviewIniTime)
 
@@ -313,7 +313,6 @@ Friend Class frmConfiguration
         Me.Region = Myregion
 
 
-        Myregion.Dispose()
         GraphicsPath.Dispose()
 
     End Sub

@@ -183,7 +183,7 @@ Partial Public Class frmTimeView
 
                 Dim mp As Point = sender.PointToClient(Cursor.Position)
                 ToolTip2.ToolTipTitle = TipDate
-                ToolTip2.Show(TipText, CType(sender, IWin32Window), mp.X, mp.Y)
+                ToolTip2.Show(TipText, CType(sender, IWin32Window), mp.X + 10, mp.Y + 10) ' off the pointer, as on the time grid: under Mono the tip window takes the clicks
                 Cntrl = sender
                 Timer1.Start()
             End If

@@ -151,7 +151,7 @@ Public Class Form1
 
         'ショートカットキーの操作説明書を開く
         If GetSetting("TalveVia.NX", "frmShortCutGuide", "Open", "False") = False Then
-            Dim f1 = New frmShortCutGiude
+            Dim f1 = New LorraRia.frmShortCutGuide
             f1.ShowDialog()     'DialogBoxでオープン
             SaveSetting("TalveVia.NX", "frmShortCutGuide", "Open", "True")
         End If
@@ -265,7 +265,7 @@ Public Class Form1
                 DataSaveSub()                   '入出金データをファイルに保存
                 tsPrint.Checked = True
                 CaptureScreen(Me)                   'スクリーンショットを取得
-                Dim fromPrint As New TRZR_PhotoPrint.NX.frmSinglePrint With {     'frmSinglePrintインスタンス生成
+                Dim fromPrint As New TALNOREL_PhotoPrint.NX.frmSinglePrint With {     'frmSinglePrintインスタンス生成
                     .cmdImgTypePro = 1,
                     .cmdImageDataPro = HardCopyImage,
                     .cmdDatePro = Today.ToString("yyyy/MM/dd"),

@@ -21,7 +21,7 @@ Module MdClipboard
         Try
             Dim iData As IDataObject = Clipboard.GetDataObject()
             If iData.GetDataPresent(DataFormats.Text) Then
-                Return CStr(iData.GetData(DataFormats.Text))
+                Return CStr(iData.GetData(DataFormats.UnicodeText)) ' Mono's ANSI Text turns Japanese into ?
             Else
                 Return ""
             End If

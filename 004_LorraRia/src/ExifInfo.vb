@@ -58,7 +58,16 @@ Public Class ExifInfo
                         Dim ArrayPosition As Integer = Array.IndexOf(piA, pIDArray(cnt))
                         If ArrayPosition >= 0 Then
                             Dim pItem As PropertyItem = OrgImage.PropertyItems(ArrayPosition)
-                            TarImage.SetPropertyItem(pItem)
+                            Try
+                                TarImage.SetPropertyItem(pItem)
+                            Catch ex As NotSupportedException
+                                ' Mono's libgdiplus keeps tags only on decoded images, so a new
+                                ' Bitmap is handed back as a decoded (TIFF) copy, which takes them.
+                                Dim ms As New MemoryStream
+                                TarImage.Save(ms, ImageFormat.Tiff)
+                                TarImage = Image.FromStream(ms)
+                                TarImage.SetPropertyItem(pItem)
+                            End Try
                         End If
                     Next
                 End If

@@ -141,7 +141,6 @@ Public Class Form1
 
         Timer1.Enabled = False
         Timer4.Enabled = False
-        Panel2.Visible = False
         ssLabel1.Text = ""
         ssLabel2.Text = ""
         ssLabel3.Text = ""
@@ -186,6 +185,8 @@ Public Class Form1
             Me.Size = windowSize
             Me.Location = windowLocation
         End If
+        ' Hidden after the resize, since Mono leaves a hidden anchored panel where it was.
+        Panel2.Visible = False
 
     End Sub
 

@@ -69,11 +69,11 @@ Public Class Part009Tests
         If err IsNot Nothing Then Throw New Exception(err.Message, err)
     End Sub
 
-    ''' <summary>Runs act on the first visible form of type T once the message loop is idle.</summary>
-    Private Shared Sub OnShown(Of T As Form)(act As Action(Of T))
+    ''' <summary>Runs act on the first visible form of type T (that pick takes) once the message loop is idle.</summary>
+    Private Shared Sub OnShown(Of T As Form)(act As Action(Of T), Optional pick As Func(Of T, Boolean) = Nothing)
         Dim h As EventHandler = Nothing
         h = Sub()
-                Dim f = Application.OpenForms.OfType(Of T)().FirstOrDefault(Function(x) x.Visible)
+                Dim f = Application.OpenForms.OfType(Of T)().FirstOrDefault(Function(x) x.Visible AndAlso (pick Is Nothing OrElse pick(x)))
                 If f Is Nothing Then Return
                 RemoveHandler Application.Idle, h
                 act(f)
@@ -191,6 +191,48 @@ Public Class Part009Tests
         Assert.Equal({"10", "False"}, {GetSetting("TALNOREL_Diary.NP", "PhotoViewer", "dispCycle"), GetSetting("TALNOREL_Diary.NP", "PhotoViewer", "CmtSlide")})
         ' With CmtSlide off the caption stands still under the photo.
         OpenFromDiary(Sub(f) WaitFor(Function() f.Controls.Find("Label1", True)(0).Text = "緑の野原"))
+    End Sub
+
+    <Fact>
+    Public Sub PrintOne_HandsTheShownPhotoToThePrintWindow()
+        OpenFromDiary(
+            Sub(f)
+                Raise(f, "Form1_KeyDown", f, New KeyEventArgs(Keys.Right))
+                OnShown(Of TALNOREL_PhotoPrint.NX.frmSinglePrint)(
+                    Sub(p)
+                        Assert.Equal(New Size(400, 300), p.cmdImageDataPro.Size)
+                        Assert.Equal({"Sunrise" & vbTab & "second line", "2024/05/02"}, {p.cmdCommentDataPro, p.cmdDatePro.ToString("yyyy/MM/dd")})
+                        CType(p.Controls.Find("btnPrint", True)(0), Button).PerformClick()
+                    End Sub)
+                ClickItem(f, "tsPrint")
+                Assert.False(Application.OpenForms.OfType(Of TALNOREL_PhotoPrint.NX.frmSinglePrint).Any())
+            End Sub)
+    End Sub
+
+    ' ---- Rules ----
+
+    <Fact>
+    Public Sub DayWithoutPhotos_TellsSoAndCloses()
+        Dim told As String = Nothing
+        ' The message box is Mono's own form.
+        OnShown(Of Form)(Sub(m)
+                             told = m.Text
+                             m.Close()
+                         End Sub, Function(m) m.GetType().Namespace = "System.Windows.Forms")
+        Call New BelraRa.NX.PhotoEnlarge().PhotoEnlarge(Day.AddDays(1), 0)
+        Assert.Equal("徒然Diary.NX", told)
+        Assert.False(Application.OpenForms.OfType(Of BelraRa.NX.Form1).Any())
+    End Sub
+
+    <Fact>
+    Public Sub WindowPlacement_KeptForTheNextOpen()
+        Dim size As Size
+        OpenFromDiary(Sub(f)
+                          f.Size = New Size(700, 500)
+                          size = f.Size
+                      End Sub)
+        Assert.Equal(size.Width & "," & size.Height, GetSetting("TALNOREL_Diary.NP", "PhotoViewer", "windowSize"))
+        OpenFromDiary(Sub(f) Assert.Equal(size, f.Size))
     End Sub
 
 End Class

@@ -130,7 +130,11 @@ Public Class Part009Tests
     Public Sub NextAndBack_WrapAround()
         OpenFromDiary(
             Sub(f)
-                Raise(f, "Form1_KeyDown", f, New KeyEventArgs(Keys.Right))
+                ' The forward arrow shows near the photo panel's right edge (the window has been resized).
+                Dim panel = f.Controls.Find("Panel1", True)(0), arrow = f.Controls.Find("PictureBox5", True)(0)
+                Raise(f, "Panel1_MouseMove", panel, New MouseEventArgs(MouseButtons.None, 0, panel.Width - 20, arrow.Top + 5, 0))
+                Assert.True(arrow.Visible)
+                Raise(f, "PictureBox5_MouseClick", arrow, New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0))
                 Assert.Equal("ファイル名:a.jpg 枚数:2/3", Shown(f))
                 Raise(f, "Form1_KeyDown", f, New KeyEventArgs(Keys.Left))
                 Raise(f, "Form1_KeyDown", f, New KeyEventArgs(Keys.Left))

@@ -161,9 +161,6 @@ Public Class Form1
         tsLabel5.Text = ""
         tsLabel6.Text = ""
 
-        PictureBox4.Visible = False
-        PictureBox5.Visible = False
-
         PictureBox6.SizeMode = PictureBoxSizeMode.Zoom
 
         SlideShow1.Visible = False
@@ -185,8 +182,10 @@ Public Class Form1
             Me.Size = windowSize
             Me.Location = windowLocation
         End If
-        ' Hidden after the resize, since Mono leaves a hidden anchored panel where it was.
+        ' Hidden after the resize, since Mono leaves a hidden anchored control where it was.
         Panel2.Visible = False
+        PictureBox4.Visible = False
+        PictureBox5.Visible = False
 
     End Sub
 

@@ -313,7 +313,7 @@ Public Class frmPrint
         ' The previous selection is cleared before the selection form opens. The count label is
         ' filled only when the count is positive.
         ImageCheck = CType(Nothing, Boolean())
-        ImageSave = CType(Nothing, String())
+        ImageSave = Nothing
         ImageDate = CType(Nothing, Date())
         ImageName = CType(Nothing, String())
         ImageComment = CType(Nothing, String())
@@ -333,7 +333,7 @@ Public Class frmPrint
     '選んだ画像 クリア
     Private Sub PhotoClearBtn_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PhotoClearBtn.Click
         ImageCheck = CType(Nothing, Boolean())
-        ImageSave = CType(Nothing, String())
+        ImageSave = Nothing
         ImageDate = CType(Nothing, Date())
         ImageName = CType(Nothing, String())
         ImageComment = CType(Nothing, String())

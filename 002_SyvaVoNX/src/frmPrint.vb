@@ -482,7 +482,7 @@ tsPageSet.MouseLeave, tsExit.MouseLeave, tsHelp.MouseLeave
         ' Each call starts from a new PageSettings, so only the stored margins, orientation and
         ' paper name carry over. If none of the printer's paper sizes matches PaperName, the new
         ' PageSettings keeps its own paper size.
-        PrintDocument1.PrinterSettings.PrinterName = defaultPrinter
+        PrintDocument1.PrinterSettings.PrinterName = Replace(Combo1.Text, "●", "")
 
         '印刷ドキュメントの用紙名,方向
         PrintDocument1.DefaultPageSettings = New PageSettings

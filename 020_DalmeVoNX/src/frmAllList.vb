@@ -122,7 +122,8 @@ Public Class frmAllList
         Me.DataGridView1.Columns(0).AutoSizeMode = DataGridViewAutoSizeColumnMode.None
         Me.DataGridView1.Columns(1).AutoSizeMode = DataGridViewAutoSizeColumnMode.Fill
         Me.DataGridView1.Columns(0).Width = 60
-        Me.DataGridView1.Columns(1).Width = 0
+        ' Windows raises a width below MinimumWidth to it; Mono throws, so the minimum is given.
+        Me.DataGridView1.Columns(1).Width = Me.DataGridView1.Columns(1).MinimumWidth
 
         Me.DataGridView1.Columns(0).DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleCenter
         Me.DataGridView1.Columns(1).DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleLeft

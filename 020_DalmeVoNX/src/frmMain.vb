@@ -183,6 +183,8 @@ Public Class frmMain
         End If
         CType(sender, DataGridView).ClearSelection()
         CType(sender, DataGridView).CurrentCell = Nothing
+        ' Recoloured as after a drop, so a holiday keeps its colour when an entry is added or removed.
+        Call DataGridViewEditSub()
         ' Tooltips are rebuilt because the input dialog may have changed the entries.
         Call SetToolTipSub()
     End Sub
@@ -220,7 +222,8 @@ Public Class frmMain
                 .AllowUserToResizeColumns = False,
                 .AllowUserToResizeRows = False,
                 .ShowCellToolTips = False,
-                .AllowDrop = True
+                .AllowDrop = True,
+                .AllowUserToAddRows = False
             }
             Controls.Add(DataGridView1(i))
 
@@ -307,6 +310,9 @@ Public Class frmMain
                     DataGridView1(TukiNo).Rows(Row).Cells(Col).Value = IIf(Row * 7 + Col <= LastDay, Row * 7 + Col + 1, "")
                 Next
             Next
+            ' Mono does not re-size AllCells columns when values change (Windows does), and it
+            ' drops values set on the new row, hence AllowUserToAddRows = False above.
+            DataGridView1(TukiNo).AutoResizeColumns()
 
             '国民の祝日を持つ日は色付け
             For HiNo As Integer = 0 To LastDay

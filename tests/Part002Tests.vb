@@ -151,6 +151,22 @@ Public Class Part002Tests
     End Sub
 
     <Fact>
+    Public Sub ThePreviewsPrintButtonPrintsTheRangeToThePdfQueue()
+        Assert.True(PrintsAPdf(Sub() FromDiary(Sub(f)
+                                                   Ctl(Of DateTimePicker)(f, "DateTimePicker1").Value = #12/12/2026#
+                                                   Ctl(Of DateTimePicker)(f, "DateTimePicker2").Value = #12/12/2026#
+                                                   Dim errors As New List(Of Exception)
+                                                   WhenShown("PrintPreviewDialog", Function(p) True, Sub(p)
+                                                                                                          Dim bar As ToolBar = p.Controls.OfType(Of ToolBar).First
+                                                                                                          Dim button As ToolBarButton = bar.Buttons.Cast(Of ToolBarButton).First(Function(b) Equals(b.Tag, 0))
+                                                                                                          GetType(ToolBar).GetMethod("OnButtonClick", Flags).Invoke(bar, {New ToolBarButtonClickEventArgs(button)})
+                                                                                                      End Sub, errors)
+                                                   ClickTool(f, "tsPreview")
+                                                   If errors.Count > 0 Then ExceptionDispatchInfo.Capture(errors(0)).Throw()
+                                               End Sub)))
+    End Sub
+
+    <Fact>
     Public Sub PageSetupKeepsTheOrientationChosen()
         FromDiary(Sub(f)
                       Assert.Equal("縦方向", CType(Member(f, "tsLabel3"), ToolStripLabel).Text)

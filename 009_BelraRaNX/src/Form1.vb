@@ -141,7 +141,6 @@ Public Class Form1
 
         Timer1.Enabled = False
         Timer4.Enabled = False
-        Panel2.Visible = False
         ssLabel1.Text = ""
         ssLabel2.Text = ""
         ssLabel3.Text = ""
@@ -161,9 +160,6 @@ Public Class Form1
         tsLabel4.Text = ""
         tsLabel5.Text = ""
         tsLabel6.Text = ""
-
-        PictureBox4.Visible = False
-        PictureBox5.Visible = False
 
         PictureBox6.SizeMode = PictureBoxSizeMode.Zoom
 
@@ -186,6 +182,10 @@ Public Class Form1
             Me.Size = windowSize
             Me.Location = windowLocation
         End If
+        ' Hidden after the resize, since Mono leaves a hidden anchored control where it was.
+        Panel2.Visible = False
+        PictureBox4.Visible = False
+        PictureBox5.Visible = False
 
     End Sub
 

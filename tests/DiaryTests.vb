@@ -23,6 +23,7 @@ Public Class DiaryTests
         Form1.StartUpSettingSub()
         Assert.Equal("True", GetSetting("TALNOREL_Diary.NP", "StartUp", "DarkMode", ""))
         Assert.Equal(root, GetSetting("TALNOREL_Diary.NP", "StartUp", "PATH", ""))
+        SaveSetting("TALNOREL_Diary.NP", "StartUp", "DarkMode", "False")
     End Sub
 
 End Class

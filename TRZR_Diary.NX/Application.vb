@@ -1,3 +1,5 @@
+' The tests reach the windows' controls as the program's own code does.
+<Assembly: System.Runtime.CompilerServices.InternalsVisibleTo("Suite.Tests")>
 Namespace My
     ' The diary's start: the application framework opens the main window.
     Partial Friend Class MyApplication

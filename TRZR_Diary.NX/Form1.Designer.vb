@@ -24,6 +24,11 @@ Partial Class Form1
         Me.ViewMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.ToolMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.DateTimePicker1 = New System.Windows.Forms.DateTimePicker()
+        Me.WeatherPicture = New System.Windows.Forms.PictureBox()
+        Me.KionLabel = New System.Windows.Forms.Label()
+        Me.Topics1 = New System.Windows.Forms.RichTextBox()
+        Me.Body1 = New System.Windows.Forms.RichTextBox()
+        CType(Me.WeatherPicture, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.ToolStrip3 = New System.Windows.Forms.ToolStrip()
         Me.MenuStrip1.SuspendLayout()
         Me.SuspendLayout()
@@ -64,6 +69,37 @@ Partial Class Form1
         Me.DateTimePicker1.Size = New System.Drawing.Size(200, 19)
         Me.DateTimePicker1.TabIndex = 2
         '
+        'WeatherPicture
+        '
+        Me.WeatherPicture.Location = New System.Drawing.Point(224, 30)
+        Me.WeatherPicture.Name = "WeatherPicture"
+        Me.WeatherPicture.Size = New System.Drawing.Size(32, 32)
+        Me.WeatherPicture.SizeMode = System.Windows.Forms.PictureBoxSizeMode.Zoom
+        Me.WeatherPicture.TabStop = False
+        '
+        'KionLabel
+        '
+        Me.KionLabel.AutoSize = True
+        Me.KionLabel.Location = New System.Drawing.Point(264, 40)
+        Me.KionLabel.Name = "KionLabel"
+        '
+        'Topics1
+        '
+        Me.Topics1.Anchor = CType(System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Left Or System.Windows.Forms.AnchorStyles.Right, System.Windows.Forms.AnchorStyles)
+        Me.Topics1.Location = New System.Drawing.Point(12, 68)
+        Me.Topics1.Multiline = False
+        Me.Topics1.Name = "Topics1"
+        Me.Topics1.Size = New System.Drawing.Size(676, 24)
+        Me.Topics1.TabIndex = 3
+        '
+        'Body1
+        '
+        Me.Body1.Anchor = CType(System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Left Or System.Windows.Forms.AnchorStyles.Right, System.Windows.Forms.AnchorStyles)
+        Me.Body1.Location = New System.Drawing.Point(12, 98)
+        Me.Body1.Name = "Body1"
+        Me.Body1.Size = New System.Drawing.Size(676, 490)
+        Me.Body1.TabIndex = 4
+        '
         'ToolStrip3
         '
         Me.ToolStrip3.Dock = System.Windows.Forms.DockStyle.Right
@@ -79,12 +115,17 @@ Partial Class Form1
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 12.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
         Me.ClientSize = New System.Drawing.Size(800, 600)
+        Me.Controls.Add(Me.Body1)
+        Me.Controls.Add(Me.Topics1)
+        Me.Controls.Add(Me.KionLabel)
+        Me.Controls.Add(Me.WeatherPicture)
         Me.Controls.Add(Me.DateTimePicker1)
         Me.Controls.Add(Me.ToolStrip3)
         Me.Controls.Add(Me.MenuStrip1)
         Me.MainMenuStrip = Me.MenuStrip1
         Me.Name = "Form1"
         Me.Text = "徒然Diary.NX"
+        CType(Me.WeatherPicture, System.ComponentModel.ISupportInitialize).EndInit()
         Me.MenuStrip1.ResumeLayout(False)
         Me.MenuStrip1.PerformLayout()
         Me.ResumeLayout(False)
@@ -99,5 +140,9 @@ Partial Class Form1
     Friend WithEvents ToolMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents DateTimePicker1 As System.Windows.Forms.DateTimePicker
     Friend WithEvents ToolStrip3 As System.Windows.Forms.ToolStrip
+    Friend WithEvents WeatherPicture As System.Windows.Forms.PictureBox
+    Friend WithEvents KionLabel As System.Windows.Forms.Label
+    Friend WithEvents Topics1 As System.Windows.Forms.RichTextBox
+    Friend WithEvents Body1 As System.Windows.Forms.RichTextBox
 End Class
 End Namespace

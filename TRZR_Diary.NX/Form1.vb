@@ -5,6 +5,8 @@ Public Class Form1
     Public TALNOREL_Path As String
     Public MainBgColor As Color
     Public DarkMode As Boolean
+    ''' <summary>The last focused of Topics1 and Body1: where the input aids write.</summary>
+    Public ActiveCtl As RichTextBox
 
     ''' <summary>The day the window shows; the tools open on it.</summary>
     Public ReadOnly Property CurDate As Date
@@ -22,6 +24,52 @@ Public Class Form1
         Me.BackColor = d.BaseLightColorPro
         Dim dm As New LorraRia.DarkMode
         dm.ControlDarkMode(DarkMode, Me, d.BaseMiddleColorPro, d.BaseMiddleColor2Pro, d.BaseLightColorPro)
+        DayDispSub()
+    End Sub
+
+    Private Sub DateTimePicker1_ValueChanged(sender As Object, e As EventArgs) Handles DateTimePicker1.ValueChanged
+        If TALNOREL_Path IsNot Nothing Then DayDispSub()
+    End Sub
+
+    Private Sub DiaryBox_Enter(sender As Object, e As EventArgs) Handles Topics1.Enter, Body1.Enter
+        ActiveCtl = CType(sender, RichTextBox)
+    End Sub
+
+    ''' <summary>Shows the day's topics and first page, and its weather mark and temperatures.</summary>
+    Private Sub DayDispSub()
+        Dim dayFile As String = TALNOREL_Path & CurDate.ToString("yyyyMM") & "\" & CurDate.ToString("yyyyMMdd")
+        Dim topics As New RichTextBox
+        Dim buffer(7) As RichTextBox
+        For i As Integer = 0 To 7
+            buffer(i) = New RichTextBox
+        Next
+        If IO.File.Exists(dayFile & ".rtf") OrElse IO.File.Exists(dayFile & ".dat") Then
+            Dim work As New RichTextBox
+            Dim rw As New DiaryReadWrite
+            rw.diaryLoad(work, dayFile & ".rtf", dayFile & ".dat")
+            rw.DiarySplit(work, topics, buffer, GetSetting("TALNOREL_Diary.NP", "StartUp", "fontName1", "ＭＳ Ｐゴシック"),
+                          CInt(GetSetting("TALNOREL_Diary.NP", "StartUp", "fontSize1", "10")), Nothing, 0)
+        End If
+        Topics1.Rtf = topics.Rtf
+        Body1.Rtf = buffer(0).Rtf
+        WeatherMarkAndKionEditSub_Form1()
+    End Sub
+
+    ''' <summary>Refreshes the day's weather mark and temperatures (the weather balloon calls it after a save).</summary>
+    Public Sub WeatherMarkAndKionEditSub_Form1()
+        Dim w As New Weather(TALNOREL_Path & "Weather.dat", Application.StartupPath & "\ImportDataFolder\splWeatherImageFolder")
+        w.weatherDataRead(CurDate.ToString("yyyy/MM/dd"))
+        WeatherPicture.Image = w.WeatherMarkPro
+        Dim k As New KionInfo(TALNOREL_Path & "Kion.dat")
+        k.KionDataRead(CurDate)
+        KionLabel.Text = If(Trim(k.KionLStrLink) & Trim(k.KionHStrLink) = "", "", Trim(k.KionLStrLink) & " / " & Trim(k.KionHStrLink) & " ℃")
+    End Sub
+
+    ''' <summary>While a modeless tool works on the day's text, the day and the other tools stay put.</summary>
+    Public Sub ModeLessCtrSub(ByVal flag As Boolean)
+        MenuStrip1.Enabled = flag
+        ToolStrip3.Enabled = flag
+        DateTimePicker1.Enabled = flag
     End Sub
 
     ''' <summary>

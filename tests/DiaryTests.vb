@@ -26,4 +26,26 @@ Public Class DiaryTests
         SaveSetting("TALNOREL_Diary.NP", "StartUp", "DarkMode", "False")
     End Sub
 
+    <Fact>
+    Public Sub TheWindowShowsTheDaysTopicsFirstPageWeatherAndTemperatures()
+        Form1.StartUpSettingSub()
+        Dim root As String = GetSetting("TALNOREL_Diary.NP", "StartUp", "PATH", "")
+        Directory.CreateDirectory(root & "202612")
+        Dim day As New RichTextBox With {.Text = "topics:Rose day" & vbLf & "first page" & vbLf & "=====###%%%2" & vbLf & "third page"}
+        day.SaveFile(root & "202612/20261205.rtf")
+        Call New LorraRia.Weather(root & "Weather.dat").weatherDataWrite("20261205", 3)
+        Call New LorraRia.KionInfo(root & "Kion.dat").KionDataWrite(#12/5/2026#, "2.5", "11.0", "")
+        Using f As New Form1
+            f.Show()
+            f.DateTimePicker1.Value = #12/5/2026#
+            Assert.Equal("Rose day", f.Topics1.Text.Trim(ControlChars.Lf))
+            Assert.Equal("first page", f.Body1.Text.TrimEnd(Chr(0), ControlChars.Lf))
+            Assert.NotNull(f.WeatherPicture.Image)
+            Assert.Equal("2.5 / 11.0 ℃", f.KionLabel.Text)
+            f.Body1.Focus()
+            f.Topics1.Focus()
+            Assert.Same(f.Topics1, f.ActiveCtl)
+        End Using
+    End Sub
+
 End Class

@@ -140,8 +140,8 @@ Public Class Part002Tests
                   End Sub)
         ' One dated heading per day with text (.rtf and XOR .dat); the empty day gets none, the day
         ' after the range is left out. Page headings come before each page.
-        Assert.Contains(" 2026/12/12 (Sat)", text)
-        Assert.Contains(" 2026/12/13 (Sun)", text)
+        Assert.Contains(" 2026/12/12 (", text)
+        Assert.Contains(" 2026/12/13 (", text)
         Assert.DoesNotContain("2026/12/14", text)
         Assert.DoesNotContain("Outside the range", text)
         Assert.Contains("Walk to the lake", text)

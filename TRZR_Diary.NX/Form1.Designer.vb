@@ -64,14 +64,14 @@ Partial Class Form1
         '
         'DateTimePicker1
         '
-        Me.DateTimePicker1.Location = New System.Drawing.Point(12, 36)
+        Me.DateTimePicker1.Location = New System.Drawing.Point(112, 36)
         Me.DateTimePicker1.Name = "DateTimePicker1"
         Me.DateTimePicker1.Size = New System.Drawing.Size(200, 19)
         Me.DateTimePicker1.TabIndex = 2
         '
         'WeatherPicture
         '
-        Me.WeatherPicture.Location = New System.Drawing.Point(224, 30)
+        Me.WeatherPicture.Location = New System.Drawing.Point(324, 30)
         Me.WeatherPicture.Name = "WeatherPicture"
         Me.WeatherPicture.Size = New System.Drawing.Size(32, 32)
         Me.WeatherPicture.SizeMode = System.Windows.Forms.PictureBoxSizeMode.Zoom
@@ -80,13 +80,13 @@ Partial Class Form1
         'KionLabel
         '
         Me.KionLabel.AutoSize = True
-        Me.KionLabel.Location = New System.Drawing.Point(264, 40)
+        Me.KionLabel.Location = New System.Drawing.Point(364, 40)
         Me.KionLabel.Name = "KionLabel"
         '
         'Topics1
         '
         Me.Topics1.Anchor = CType(System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Left Or System.Windows.Forms.AnchorStyles.Right, System.Windows.Forms.AnchorStyles)
-        Me.Topics1.Location = New System.Drawing.Point(12, 68)
+        Me.Topics1.Location = New System.Drawing.Point(112, 68)
         Me.Topics1.Multiline = False
         Me.Topics1.Name = "Topics1"
         Me.Topics1.Size = New System.Drawing.Size(676, 24)
@@ -95,17 +95,17 @@ Partial Class Form1
         'Body1
         '
         Me.Body1.Anchor = CType(System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Left Or System.Windows.Forms.AnchorStyles.Right, System.Windows.Forms.AnchorStyles)
-        Me.Body1.Location = New System.Drawing.Point(12, 98)
+        Me.Body1.Location = New System.Drawing.Point(112, 98)
         Me.Body1.Name = "Body1"
         Me.Body1.Size = New System.Drawing.Size(676, 490)
         Me.Body1.TabIndex = 4
         '
         'ToolStrip3
         '
-        Me.ToolStrip3.Dock = System.Windows.Forms.DockStyle.Right
+        Me.ToolStrip3.Dock = System.Windows.Forms.DockStyle.Left
         Me.ToolStrip3.GripStyle = System.Windows.Forms.ToolStripGripStyle.Hidden
         Me.ToolStrip3.LayoutStyle = System.Windows.Forms.ToolStripLayoutStyle.VerticalStackWithOverflow
-        Me.ToolStrip3.Location = New System.Drawing.Point(700, 24)
+        Me.ToolStrip3.Location = New System.Drawing.Point(0, 24)
         Me.ToolStrip3.Name = "ToolStrip3"
         Me.ToolStrip3.Size = New System.Drawing.Size(100, 576)
         Me.ToolStrip3.TabIndex = 1

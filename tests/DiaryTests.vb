@@ -31,15 +31,15 @@ Public Class DiaryTests
         Form1.StartUpSettingSub()
         Dim root As String = GetSetting("TALNOREL_Diary.NP", "StartUp", "PATH", "")
         Directory.CreateDirectory(root & "202612")
-        Dim day As New RichTextBox With {.Text = "topics:Rose day" & vbLf & "first page" & vbLf & "=====###%%%2" & vbLf & "third page"}
+        Dim day As New RichTextBox With {.Text = "topics:バラの日" & vbLf & "庭の手入れ" & vbLf & "=====###%%%2" & vbLf & "third page"}
         day.SaveFile(root & "202612/20261205.rtf")
         Call New LorraRia.Weather(root & "Weather.dat").weatherDataWrite("20261205", 3)
         Call New LorraRia.KionInfo(root & "Kion.dat").KionDataWrite(#12/5/2026#, "2.5", "11.0", "")
         Using f As New Form1
             f.Show()
             f.DateTimePicker1.Value = #12/5/2026#
-            Assert.Equal("Rose day", f.Topics1.Text.Trim(ControlChars.Lf))
-            Assert.Equal("first page", f.Body1.Text.TrimEnd(Chr(0), ControlChars.Lf))
+            Assert.Equal("バラの日", f.Topics1.Text.Trim(ControlChars.Lf))
+            Assert.Equal("庭の手入れ", f.Body1.Text.TrimEnd(Chr(0), ControlChars.Lf))
             Assert.NotNull(f.WeatherPicture.Image)
             Assert.Equal("2.5 / 11.0 ℃", f.KionLabel.Text)
             f.Body1.Focus()

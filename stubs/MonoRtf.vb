@@ -1,0 +1,34 @@
+' Stand-in for the RTF writer of Windows' RichTextBox: Mono's RichTextBox writes each character beyond
+' ASCII as "\'" and its hex code (an invalid escape for anything past Latin-1), so Japanese text is lost
+' whenever a rich text passes through .Rtf, SelectedRtf or SaveFile. Install() replaces that one Mono
+' method, through the Lib.Harmony package, with one that writes RTF's Unicode escape "\uN?", which
+' Mono's own reader takes. The programs call it at their start.
+Imports System.Text
+Imports HarmonyLib
+
+Public Module MonoRtf
+
+    Private installed As Boolean
+
+    Public Sub Install()
+        If installed Then Exit Sub
+        installed = True
+        Dim target = GetType(RichTextBox).GetMethod("EmitEscapedUnicode", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+        If target Is Nothing Then Exit Sub
+        Call New Harmony("TRZR_Diary.NX.MonoRtf").Patch(target, prefix:=New HarmonyMethod(GetType(MonoRtf).GetMethod(NameOf(EmitEscapedUnicode), Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static)))
+    End Sub
+
+    ''' <summary>Appends text with every character past ASCII as \uN? (N a signed 16-bit number).</summary>
+    Private Function EmitEscapedUnicode(sb As StringBuilder, text As String) As Boolean
+        For Each c As Char In text
+            Dim code As Integer = AscW(c)
+            If code < 128 Then
+                sb.Append(c)
+            Else
+                sb.Append("\u").Append(If(code > 32767, code - 65536, code)).Append("?"c)
+            End If
+        Next
+        Return False
+    End Function
+
+End Module

@@ -320,11 +320,10 @@ Public Class frmPOP3
                            System.Globalization.DateTimeFormatInfo.InvariantInfo,
                                           System.Globalization.DateTimeStyles.None)
 
-                    ' ToString uses the current culture, so the first 10 characters are the date
-                    ' alone only where the short date is 10 characters long, such as yyyy/MM/dd.
+                    ' Written as yyyy/MM/dd in any culture: the import cuts the yyyyMM folder from it.
                     ' ParseExact with an offset in the text and DateTimeStyles.None returns local
                     ' time, so this is the local date of sending.
-                    strDate = dt.ToString().Substring(0, 10)
+                    strDate = dt.ToString("yyyy/MM/dd")
 
                 Catch ex As Exception
                     strDate = ""
@@ -490,7 +489,8 @@ Public Class frmPOP3
                 ' the same second.
                 streamWriter = New StreamWriter(
                     (OutFolderPath & Date.Now.ToString("yyyyMMddHHmmss") & "_" & i.ToString("0000") & ".txt"))
-                streamWriter.Write(message.ToString())
+                ' MimeKit writes LF line ends on Linux, while Mail.vb parses CRLF.
+                streamWriter.Write(message.ToString().Replace(vbLf, vbCrLf))
             Finally
                 If streamWriter IsNot Nothing Then streamWriter.Dispose()
             End Try
@@ -529,9 +529,8 @@ Public Class frmPOP3
 
             If DataGridView1(0, wCt).Value = True Then
 
-                ' Strips the separators from the date column and keeps six characters. A
-                ' year-first date such as yyyy/MM/dd therefore gives a yyyyMM folder; other
-                ' culture date formats give a different folder name.
+                ' Strips the separators from the yyyy/MM/dd date column and keeps six characters,
+                ' the yyyyMM folder.
                 StrWrkF1 = TALNOREL_Path & DataGridView1(1, wCt).Value.ToString.Replace("/", "").Replace("-", "").Substring(0, 6)
 
                 If System.IO.Directory.Exists(StrWrkF1) = False Then

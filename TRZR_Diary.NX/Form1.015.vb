@@ -1,16 +1,26 @@
 Namespace TRZR_Diary.NX
 ' Openers of 015 (imports into the diary): mail over POP3 and Pocket folders from ToolStrip3 buttons
 ' (the balloons point at the button's screen location and height), external files from the File menu.
+' Each window imports modally from its constructor; the day shown is then read again.
 Partial Class Form1
     Private Sub Form1_015_Load(sender As Object, e As EventArgs) Handles MyBase.Load
-        Dim tsPOP3 As New ToolStripButton("メール取込") With {.Name = "tsPOP3"}
-        AddHandler tsPOP3.Click, Sub() Call New ZenmeVan.NX.frmPOP3(ToolStrip3.PointToScreen(tsPOP3.Bounds.Location), tsPOP3.Height).Dispose()
-        Dim tsPocket As New ToolStripButton("Pocket取込") With {.Name = "tsPocket"}
-        AddHandler tsPocket.Click, Sub() Call New ZenmeVan.NX.frmPocket(ToolStrip3.PointToScreen(tsPocket.Bounds.Location), tsPocket.Height).Dispose()
-        ToolStrip3.Items.AddRange({tsPOP3, tsPocket})
-        Dim ExternalDataMenuItem As New ToolStripMenuItem("外部データの取り込み") With {.Name = "ExternalDataMenuItem"}
-        AddHandler ExternalDataMenuItem.Click, Sub() Call New ZenmeVan.NX.frmExternalData().Dispose()
-        FileMenuItem.DropDownItems.Insert(0, ExternalDataMenuItem)
+        ToolStrip3.Items.AddRange({New ToolStripButton("メール取込", Nothing, AddressOf Import015_Click, "tsPOP3"),
+                                   New ToolStripButton("Pocket取込", Nothing, AddressOf Import015_Click, "tsPocket")})
+        FileMenuItem.DropDownItems.Insert(0, New ToolStripMenuItem("外部データの取り込み", Nothing, AddressOf Import015_Click, "ExternalDataMenuItem"))
+    End Sub
+
+    Private Sub Import015_Click(sender As Object, e As EventArgs)
+        Dim item As ToolStripItem = CType(sender, ToolStripItem)
+        Dim loc As Point = ToolStrip3.PointToScreen(item.Bounds.Location)
+        Select Case item.Name
+            Case "tsPOP3"
+                Call New ZenmeVan.NX.frmPOP3(loc, item.Height).Dispose()
+            Case "tsPocket"
+                Call New ZenmeVan.NX.frmPocket(loc, item.Height).Dispose()
+            Case Else
+                Call New ZenmeVan.NX.frmExternalData().Dispose()
+        End Select
+        DayDispSub()
     End Sub
 End Class
 End Namespace

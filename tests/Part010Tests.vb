@@ -90,6 +90,8 @@ Public Class Part010Tests
 
     ' Opens the cash book from the diary's menu on Day and runs each step when a form whose type
     ' name ends with the step's key is shown; a failing or stuck step closes the windows and fails.
+    ' A message box no step waits for is answered OK, or No when it asks (Mono raises a grid's
+    ' CellClick on a press only at times).
     Private Sub RunBook(ParamArray steps() As Tuple(Of String, Action(Of Form)))
         Dim diary As New TRZR_Diary.NX.Form1
         diary.Show()
@@ -101,7 +103,7 @@ Public Class Part010Tests
         AddHandler timer.Tick,
             Sub()
                 Dim notice = Application.OpenForms.Cast(Of Form).LastOrDefault(Function(x) x.Visible AndAlso x.GetType().Name = MsgBoxForm)
-                If notice IsNot Nothing AndAlso (queue.Count = 0 OrElse queue.Peek().Item1 <> MsgBoxForm) AndAlso notice.Controls.OfType(Of Button).Count = 1 Then Answer(notice, DialogResult.OK)
+                If notice IsNot Nothing AndAlso (queue.Count = 0 OrElse queue.Peek().Item1 <> MsgBoxForm) Then Answer(notice, If(notice.Controls.OfType(Of Button).Count = 1, DialogResult.OK, DialogResult.No))
                 If failure Is Nothing AndAlso queue.Count > 0 Then
                     Dim f = Application.OpenForms.Cast(Of Form).LastOrDefault(Function(x) x.Visible AndAlso x.GetType().FullName.EndsWith(queue.Peek().Item1))
                     If f IsNot Nothing AndAlso f Is seen Then

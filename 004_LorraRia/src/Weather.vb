@@ -68,7 +68,7 @@ Public Class Weather
                     Try
                         ' Image.FromFile keeps the PNG locked until the returned image is
                         ' disposed.
-                        WeatherMark = System.Drawing.Image.FromFile(thisPath)
+                        WeatherMark = System.Drawing.Image.FromFile(thisPath.Replace("\", Path.DirectorySeparatorChar))
                     Catch ex As Exception
                         WeatherMark = Nothing
                     End Try

@@ -261,7 +261,7 @@ Public Class frmExport
                         currentDate = CDate(currentDate).AddDays(1).ToString("yyyy/MM/dd")
                     Loop
                     '
-                    RtfBuffer1.Rtf = ""
+                    RtfBuffer1.Clear()
                     ' outCtr counts only days actually appended, while outKtr counts every date
                     ' with data.
                     outCtr = 0

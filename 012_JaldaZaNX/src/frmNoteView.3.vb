@@ -262,7 +262,7 @@ Partial Public Class frmNoteView
         ' folder per day, named yyyyMMdd.
         GetFldr = CDate(startDate).AddDays(Int(id / PicMaxKensu)).ToString("yyyyMMdd")
 
-        Dim ThisImage As Image = System.Drawing.Image.FromFile(ImageFolder & GetFldr & "\" & splLabel4(0))
+        Dim ThisImage As Image = System.Drawing.Image.FromFile((ImageFolder & GetFldr & "\" & splLabel4(0)).Replace("\", IO.Path.DirectorySeparatorChar))
         Dim ExifInfo As New ExifInfo
         ExifInfo.GetExifInfo(ThisImage, "")   'Exifの情報を取得する
 

@@ -145,7 +145,7 @@ Partial Public Class frmNoteView
                 For i As Integer = 0 To VideoKensu - 1
                     Try
 
-                        Dim imageStream As New Bitmap(workString & "\" & imgFNameArray(i))
+                        Dim imageStream As New Bitmap((workString & "\" & imgFNameArray(i)).Replace("\", IO.Path.DirectorySeparatorChar))
 
                         ' Thumbnails are scaled to 60 pixels wide and keep their aspect ratio, so
                         ' a 320x240 image becomes 60x45. An unreadable image leaves the item
@@ -241,7 +241,7 @@ Partial Public Class frmNoteView
             .Columns(1).Width = 25
 
             ' The Fill mode sizes this column to whatever width columns 0 and 1 leave free.
-            .Columns(2).Width = 0
+            .Columns(2).Width = .Columns(2).MinimumWidth
             .Columns(2).FillWeight = 100
             .RowHeadersVisible = False
             .ShowCellToolTips = False

@@ -262,11 +262,6 @@ Public Class frmTableView
     Public Sub DiaryDispSub(ByVal Index As Integer)
         System.Windows.Forms.Application.DoEvents()
         Me.Cursor = Cursors.WaitCursor
-        ' Sized for the largest table: 5 months times 31 rows gives 155 points. Ctr1 starts at -1
-        ' so that, when no date cell is filled, the ReDim Preserve below leaves a zero-length
-        ' array.
-        ReDim CellPosArray(154)  'CellPosArray(クリックしてポップアップコールする列数-1) => Point（セル内の列数と配置されている行数）を内容とする配列
-        Ctr1 = -1
         ' One grid is shared by all tabs and is moved onto the selected page.
         DataGridView1.Parent = TabControl1.TabPages(TabControl1.SelectedIndex)
         Select Case Index
@@ -281,6 +276,17 @@ Public Class frmTableView
             Case 0, 5, 6
                 AllEditAndDispSub()
         End Select
+        CellPosArraySetSub()
+        Me.Cursor = Cursors.Default
+        Me.Focus()
+    End Sub   '日記表示
+    ''' <summary>Lists the filled date cells; rerun when the timer has filled the last pair.</summary>
+    Private Sub CellPosArraySetSub()
+        ' Sized for the largest table: 5 months times 31 rows gives 155 points. Ctr1 starts at -1
+        ' so that, when no date cell is filled, the ReDim Preserve below leaves a zero-length
+        ' array.
+        ReDim CellPosArray(154)  'CellPosArray(クリックしてポップアップコールする列数-1) => Point（セル内の列数と配置されている行数）を内容とする配列
+        Ctr1 = -1
         For i2 As Integer = 0 To DataGridView1.Columns.Count - 1 Step 2         '列番号
             For i As Integer = 0 To DataGridView1.Rows.Count - 1                '行番号
                 ' With late binding an empty (Nothing) cell compares equal to "", so only rows
@@ -295,9 +301,7 @@ Public Class frmTableView
             Next
         Next
         ReDim Preserve CellPosArray(Ctr1)
-        Me.Cursor = Cursors.Default
-        Me.Focus()
-    End Sub   '日記表示
+    End Sub
 #Region " Common Subs"
     Public Sub AllEditAndDispSub()
         '表示データ編集用
@@ -326,6 +330,7 @@ Public Class frmTableView
             Call HensyuSub(Idx, Col)
         Else
             Timer1.Stop()
+            CellPosArraySetSub()
         End If
     End Sub
     ''' <summary>
@@ -550,6 +555,7 @@ Public Class frmTableView
             DataGridView1.Columns.Add(New DataGridViewTextBoxColumn)
         Next
         ' One row per possible day of a month.
+        DataGridView1.AllowUserToAddRows = False
         DataGridView1.RowCount = 31
         DataGridView1.EnableHeadersVisualStyles = False
         DataGridView1.ColumnHeadersBorderStyle = DataGridViewHeaderBorderStyle.None

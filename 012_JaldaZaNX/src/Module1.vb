@@ -113,11 +113,11 @@ Module Module1
         noteViewYobi = GetSetting("TALNOREL_Diary.NP", "NoteView", "noteViewYobi", 0)
         noteViewCrLf = GetSetting("TALNOREL_Diary.NP", "NoteView", "noteViewCrLf", 0)
         ' Registry keys ignore case, so "noteView" and "NoteView" are the same section.
-        noteViewThumb = GetSetting("TALNOREL_Diary.NP", "noteView", "noteViewthumb", 0)
+        noteViewThumb = GetSetting("TALNOREL_Diary.NP", "noteView", "noteViewThumb", 0)
         '///////////////////////////////////////////////////MultiView///////////////////////////////////////////////////
-        multiViewCrLf = GetSetting("TALNOREL_Diary.NP", "MultiView", "multiViewCrLf", 0)
-        multiViewRows = GetSetting("TALNOREL_Diary.NP", "MultiView", "multiViewRows", 0)
-        multiViewThumb = GetSetting("TALNOREL_Diary.NP", "MultiView", "multiViewthumb", 0)
+        multiViewCrLf = GetSetting("TALNOREL_Diary.NP", "MultiView", "MultiViewCrlf", 0)
+        multiViewRows = GetSetting("TALNOREL_Diary.NP", "MultiView", "MultiViewRows", 0)
+        multiViewThumb = GetSetting("TALNOREL_Diary.NP", "MultiView", "MultiViewThumb", 0)
 
         'リックテキストを廃し、タブ数を増やせる様に　------->
         tabName(0) = GetSetting("TALNOREL_Diary.NP", "StartUp", "tabName0", "2")

@@ -75,7 +75,7 @@ Partial Class frmWeatherView
         Me.TsHelp = New System.Windows.Forms.ToolStripButton()
         Me.TsLabel1 = New System.Windows.Forms.ToolStripLabel()
         Me.PrintDocument1 = New System.Drawing.Printing.PrintDocument()
-        Me.PrintPreviewDialog1 = New System.Windows.Forms.PrintPreviewDialog()
+        Me.PrintPreviewDialog1 = New PrintPreviewDialog()
         Me.PageSetupDialog1 = New System.Windows.Forms.PageSetupDialog()
         Me.Panel4 = New System.Windows.Forms.Panel()
         Me.Button1 = New System.Windows.Forms.Button()

@@ -1,0 +1,321 @@
+' Tests of the diary viewers (part 012), opened from the diary's window on days each test makes. They
+' run in the Japanese culture the viewers are written for (dates as yyyy/MM/dd, weekdays 日..土).
+Imports System.Globalization
+Imports System.Reflection
+Imports System.Text
+Imports System.Threading
+Imports TRZR_Diary.NX
+
+Public Class Part012Tests
+    Implements IDisposable
+
+    Private ReadOnly Root As String = Path.Combine(Path.GetTempPath(), "p012_" & Guid.NewGuid.ToString("N")) & Path.DirectorySeparatorChar
+    Private ReadOnly Main As Form1
+    Private ReadOnly Culture As CultureInfo = Thread.CurrentThread.CurrentCulture
+    Private Shared ReadOnly Sjis As Encoding = Encoding.GetEncoding("shift_jis")
+
+    Public Sub New()
+        Thread.CurrentThread.CurrentCulture = New CultureInfo("ja-JP")
+        Directory.CreateDirectory(Root)
+        SaveSetting("TALNOREL_Diary.NP", "StartUp", "PATH", Root)
+        Main = New Form1
+        Main.Show()
+        Picker.Value = #12/14/2026#
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Main.Dispose()
+        Directory.Delete(Root, True)
+        Thread.CurrentThread.CurrentCulture = Culture
+    End Sub
+
+    Private ReadOnly Property Picker As DateTimePicker
+        Get
+            Return CType(Main.Controls.Find("DateTimePicker1", True)(0), DateTimePicker)
+        End Get
+    End Property
+
+    ''' <summary>Writes a day's diary (.rtf) holding the text as the diary keeps it.</summary>
+    Private Sub Diary(d As Date, text As String)
+        Dim f As String = Root & d.ToString("yyyyMM") & Path.DirectorySeparatorChar & d.ToString("yyyyMMdd")
+        Directory.CreateDirectory(Path.GetDirectoryName(f))
+        Call New LorraRia.DiaryReadWrite().diarySave(New RichTextBox With {.Text = text}, 0, f & ".rtf", f & ".dat")
+    End Sub
+
+    Private Sub Weather(d As Date, mark As Integer, low As String, high As String, comment As String)
+        Call New LorraRia.Weather(Root & "Weather.dat").weatherDataWrite(d.ToString("yyyyMMdd"), mark)
+        Call New LorraRia.KionInfo(Root & "Kion.dat").KionDataWrite(d, low, high, comment)
+    End Sub
+
+    Private Shared Function Field(Of T)(o As Object, name As String) As T
+        Dim flags = BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public
+        Dim fi = If(o.GetType().GetField("_" & name, flags), o.GetType().GetField(name, flags))
+        Return CType(fi.GetValue(o), T)
+    End Function
+
+    Private Shared Function Ctl(Of T As Control)(f As Control) As IEnumerable(Of T)
+        Return f.Controls.Cast(Of Control).SelectMany(Function(c) Ctl(Of T)(c).Concat(If(TypeOf c Is T, {CType(c, T)}, {})))
+    End Function
+
+    Private Shared Sub Pump(ms As Integer)
+        Dim limit As Date = Now.AddMilliseconds(ms)
+        Do While Now < limit
+            Application.DoEvents()
+            Thread.Sleep(20)
+        Loop
+    End Sub
+
+    ''' <summary>A toolbar click as the mouse gives it: Mono's PerformClick does not raise the strip's ItemClicked.</summary>
+    Private Shared Sub ClickItem(item As ToolStripItem)
+        GetType(ToolStrip).GetMethod("OnItemClicked", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(item.Owner, {New ToolStripItemClickedEventArgs(item)})
+    End Sub
+
+    ''' <summary>Clicks the button (message box, dialog) whose caption is text.</summary>
+    Private Shared Sub Press(f As Form, text As String)
+        Ctl(Of Button)(f).First(Function(b) b.Text.Replace("&", "") = text).PerformClick()
+    End Sub
+
+    ''' <summary>Mono's save dialog: the file name box gets the full path, then Save.</summary>
+    Private Shared Sub SaveAs(f As Form, file As String)
+        Ctl(Of ComboBox)(f).First(Function(c) c.Text.StartsWith("新しいファイル")).Text = file
+        Press(f, "Save")
+    End Sub
+
+    ''' <summary>
+    ''' Clicks the diary's menu item or ToolStrip3 button. The viewers show themselves modally, so each
+    ''' step runs from a timer on the next window that opens (the viewer, then the dialogs it opens,
+    ''' message boxes included); a window still open after its step is closed.
+    ''' </summary>
+    Private Sub Open(item As String, ParamArray steps() As Action(Of Form))
+        Dim queue As New Queue(Of Action(Of Form))(steps)
+        Dim seen As New HashSet(Of Form)(Application.OpenForms.Cast(Of Form))
+        Dim err As Exception = Nothing
+        Dim timers As New List(Of Windows.Forms.Timer)
+        Dim arm As Action = Nothing
+        arm = Sub()
+                  Dim tm As New Windows.Forms.Timer With {.Interval = 300}
+                  timers.Add(tm)
+                  AddHandler tm.Tick, Sub()
+                                          Dim f As Form = Application.OpenForms.Cast(Of Form).LastOrDefault(Function(x) x.Visible AndAlso Not seen.Contains(x))
+                                          If f Is Nothing OrElse queue.Count = 0 OrElse err IsNot Nothing Then Return
+                                          seen.Add(f)
+                                          tm.Stop()
+                                          ' Mono runs no tick of a timer whose last tick is still running (the step's dialog).
+                                          arm()
+                                          Try
+                                              queue.Dequeue()(f)
+                                          Catch ex As Exception
+                                              err = ex
+                                          End Try
+                                          If f.Visible Then f.Close()
+                                      End Sub
+                  tm.Start()
+              End Sub
+        arm()
+        Main.MainMenuStrip.Items.OfType(Of ToolStripMenuItem).SelectMany(Function(m) m.DropDownItems.OfType(Of ToolStripItem)).
+            Concat(Ctl(Of ToolStrip)(Main).First(Function(t) t.Name = "ToolStrip3").Items.OfType(Of ToolStripItem)).
+            First(Function(i) i.Text = item).PerformClick()
+        timers.ForEach(Sub(t) t.Dispose())
+        If err IsNot Nothing Then Throw New Exception(err.ToString())
+        Assert.Empty(queue)
+    End Sub
+
+    <Fact>
+    Public Sub NoteView_ShowsTheWeekAndTheMonthList()
+        Diary(#12/14/2026#, "topics:Rose day" & vbLf & "Walk by the river")
+        Weather(#12/14/2026#, 2, "3", "9", "")
+        Open("ノートビューア",
+            Sub(f)
+                Pump(1500)
+                ' The week starts on Sunday 12/13, so the day is the second panel.
+                Assert.StartsWith("12/14（月）", Field(Of Label())(f, "Label1")(1).Text)
+                Assert.Contains("Walk by the river", Field(Of RichTextBox())(f, "RichTextBox2")(1).Text)
+                Assert.NotNull(Field(Of PictureBox())(f, "image5")(1).Image)
+                Dim grid = Field(Of DataGridView)(f, "DataGridView1")
+                Assert.Equal("14（月）", grid.Rows(13).Cells(0).Value)
+                Assert.StartsWith("Rose day", CStr(grid.Rows(13).Cells(2).Value))
+                Assert.NotNull(grid.Rows(13).Cells(1).Value)
+                ClickItem(Field(Of ToolStripButton)(f, "TssNextW"))
+                Pump(1200)
+                Assert.StartsWith("12/20（日）", Field(Of Label())(f, "Label1")(0).Text)
+            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub TableView_ShowsTheMonthOverYears_AndFindsEachDayClicked()
+        Diary(#12/14/2024#, "topics:Old year")
+        Diary(#12/14/2026#, "topics:This year")
+        SaveSetting("TALNOREL_Diary.NP", "TableView", "tableViewNensu", "3")
+        Open("テーブルビューア",
+            Sub(f)
+                Pump(1800)
+                Dim grid = Field(Of DataGridView)(f, "DataGridView1")
+                Assert.Equal({"2024/12", "2025/12", "2026/12"}, {0, 2, 4}.Select(Function(c) grid.Columns(c).HeaderText))
+                Assert.StartsWith("Old year", CStr(grid(1, 13).Value))
+                Assert.StartsWith("This year", CStr(grid(5, 13).Value))
+                ' Every filled day, also those the timer filled after the first year, has its place.
+                Dim cells = CType(f.GetType().GetField("CellPosArray").GetValue(f), Point())
+                Assert.Equal(93, cells.Length)
+                Assert.Equal(2 * 31 + 13, Array.IndexOf(cells, New Point(2, 13)))
+            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub BatchView_ShowsEachDaysPagesInColumns()
+        Diary(#12/3/2026#, "topics:Market" & vbLf & "Bought pears" & vbLf & "=====###%%%1" & vbLf & "Second page note")
+        Open("バッチビューア",
+            Sub(f)
+                Dim grid = Field(Of DataGridView)(f, "DataGridViewEx1")
+                Assert.Equal(31, grid.RowCount)
+                Assert.Equal("3（木）", grid(0, 2).Value)
+                Assert.StartsWith("Topics:Market", CStr(grid(1, 2).Value))
+                Assert.EndsWith(vbCrLf & "Bought pears", CStr(grid(1, 2).Value).TrimEnd(ChrW(0)))
+                Assert.Equal("Second page note", CStr(grid(2, 2).Value).TrimEnd(ChrW(0)))
+                Assert.Null(grid(1, 3).Value)
+            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub WeatherView_ShowsCalendarsAndGraph_AndExportsCsv()
+        Weather(#12/14/2026#, 3, "2", "9", "windy, cold")
+        Weather(#11/30/2026#, 1, "4", "11", "")
+        Dim csv As String = Root & "w.csv"
+        Open("お天気ビューア",
+            Sub(f)
+                Pump(500)
+                ' Cells 0-41 are the previous month (November 2026 starts on Sunday), 42-83 this one (from Tuesday).
+                Dim kion = Field(Of Label())(f, "KionLabel"), comment = Field(Of Label())(f, "CommentLabel")
+                Assert.Equal("4/11℃", kion(29).Text)
+                Assert.Equal("2/9℃", kion(42 + 2 + 13).Text)
+                Assert.Equal("windy, cold", comment(42 + 2 + 13).Text)
+                Assert.NotNull(Field(Of PictureBox())(f, "WPicBox")(42 + 2 + 13).Image)
+                ' The graph's last column is the day shown: 9 high, 2 low.
+                Dim data = Field(Of Single(,))(f, "Data1")
+                Assert.Equal({9.0F, 2.0F}, {data(0, data.GetUpperBound(1)), data(1, data.GetUpperBound(1))})
+                ClickItem(Field(Of ToolStripButton)(f, "TsExport"))
+            End Sub,
+            Sub(ex)
+                Field(Of DateTimePicker)(ex, "DateTimePicker1").Value = #12/13/2026#
+                Field(Of DateTimePicker)(ex, "DateTimePicker2").Value = #12/14/2026#
+                Field(Of Button)(ex, "StartBtn").PerformClick()
+            End Sub,
+            Sub(dlg) SaveAs(dlg, csv),
+            Sub(msg) Press(msg, "OK"))
+        Assert.Equal({"日付,お天気,最低気温,最高気温,コメント", "2026/12/13,,,,", "2026/12/14,雨,2,9,windy. cold"}, File.ReadAllLines(csv, Sjis))
+    End Sub
+
+    <Fact>
+    Public Sub Export_WritesOneTextFile_AndOneRtfPerDay()
+        Diary(#12/1/2026#, "topics:Market" & vbLf & "Bought pears")
+        Diary(#12/3/2026#, "Rain all day")
+        Diary(#11/30/2026#, "Outside the range")
+        Dim folder As String = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.Personal), "p012_" & Guid.NewGuid.ToString("N"))
+        Directory.CreateDirectory(folder)
+        File.WriteAllText(Path.Combine(folder, "old.txt"), "old")
+        Open("エクスポート",
+            Sub(f)
+                Field(Of DateTimePicker)(f, "DateTimePicker1").Value = #12/1/2026#
+                Field(Of DateTimePicker)(f, "DateTimePicker2").Value = #12/5/2026#
+                ClickItem(Field(Of ToolStripButton)(f, "tsStart"))
+                Field(Of RadioButton)(f, "Radio2").Checked = True
+                Field(Of RadioButton)(f, "Radio4").Checked = True
+                ClickItem(Field(Of ToolStripButton)(f, "tsStart"))
+            End Sub,
+            Sub(dlg) SaveAs(dlg, Root & "all.txt"),
+            Sub(msg) Press(msg, "OK"),
+            Sub(dlg)
+                ' Mono's folder dialog: Personal (the home folder), then the folder.
+                Dim tree = Ctl(Of TreeView)(dlg).First()
+                Dim home = tree.Nodes(0).Nodes.Cast(Of TreeNode).First(Function(n) n.Text = "Personal")
+                home.Expand()
+                Application.DoEvents()
+                tree.SelectedNode = home.Nodes.Cast(Of TreeNode).First(Function(n) n.Text = Path.GetFileName(folder))
+                Press(dlg, "OK")
+            End Sub,
+            Sub(msg) Press(msg, "Yes"),
+            Sub(msg) Press(msg, "OK"))
+        ' One file: each day with a heading "■yyyy/MM/dd (ddd)" (Mono writes plain text as ASCII, so
+        ' the mark and the weekday come out as "?"), then its topics and pages.
+        Dim all As String = File.ReadAllText(Root & "all.txt")
+        Assert.Matches("^.2026/12/01 \(.\)\r?\nTopics:Market\s+Bought pears\s+.2026/12/03 \(.\)\r?\nRain all day\s*$", all)
+        Assert.Equal({"20261201.rtf", "20261203.rtf"}, Directory.GetFiles(folder).Select(Function(p) Path.GetFileName(p)).OrderBy(Function(n) n))
+        Dim day As New RichTextBox
+        day.LoadFile(Path.Combine(folder, "20261203.rtf"))
+        Assert.Equal("Rain all day", day.Text.Trim())
+        Directory.Delete(folder, True)
+    End Sub
+
+    <Fact>
+    Public Sub Search_AndOrHistory_AndJumpsTheDiaryToThePickedDay()
+        Diary(#12/1/2026#, "topics:Market" & vbLf & "Bought apples and pears")
+        Diary(#12/3/2026#, "Apples again")
+        Diary(#11/5/2025#, "Pears only")
+        SaveSetting("TALNOREL_Diary.NP", "Search", "SString", "pears" & vbTab & "river")
+        Open("全文検索",
+            Sub(f)
+                Dim word = Field(Of ComboBox)(f, "Combo1"), hits = Field(Of ToolStripLabel)(f, "tsLabel3")
+                Field(Of CheckBox)(f, "CheckBox2").Checked = True
+                word.Text = "apples  pears"
+                Field(Of RadioButton)(f, "Option2").Checked = True
+                Field(Of Button)(f, "SearchBtn").PerformClick()
+                Assert.Equal("1日分がヒットしました", hits.Text)
+                Field(Of RadioButton)(f, "Option1").Checked = True
+                Field(Of Button)(f, "SearchBtn").PerformClick()
+                Assert.Equal({#11/5/2025#, #12/1/2026#, #12/3/2026#}, Field(Of Date())(f, "DateArray"))
+                Assert.Equal("apples pears" & vbTab & "pears" & vbTab & "river", GetSetting("TALNOREL_Diary.NP", "Search", "SString"))
+                ' A right click on a day's result reads the date of the "□ yyyy/MM/dd" heading above it
+                ' (given here as plain text: the result pages pass through RTF, where Mono loses "□").
+                Dim box = Field(Of RichTextBox)(f, "RichTextBox1")
+                box.Text = "□ 2026/12/01 (火)" & vbLf & "Bought apples" & vbLf & "□ 2026/12/03 (木)" & vbLf & "Apples again"
+                Field(Of ComboBox)(f, "Combo2").SelectedIndex = 1
+                Dim p As Point = box.GetPositionFromCharIndex(box.Text.IndexOf("again"))
+                f.GetType().GetMethod("RichTextBox1_MouseUp", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(f, {box, New MouseEventArgs(MouseButtons.Right, 1, p.X + 2, p.Y + 2, 0)})
+                Dim jump = Field(Of ToolStripMenuItem)(f, "cmJumpToInput")
+                Assert.Equal("2026/12/03の入力画面を開く", jump.Text)
+                jump.Owner.Hide()
+                ClickItem(jump)
+            End Sub)
+        Assert.Equal(#12/3/2026#, Picker.Value.Date)
+    End Sub
+
+    <Fact>
+    Public Sub Search_PrintsTheResultPage()
+        Diary(#12/1/2026#, "Bought apples")
+        Open("全文検索",
+            Sub(f)
+                Field(Of CheckBox)(f, "CheckBox2").Checked = True
+                Field(Of ComboBox)(f, "Combo1").Text = "apples"
+                Field(Of Button)(f, "SearchBtn").PerformClick()
+                Dim doc = Field(Of Printing.PrintDocument)(f, "PrintDocument1")
+                Dim preview As New Printing.PreviewPrintController
+                doc.PrintController = preview
+                doc.Print()
+                Assert.Single(preview.GetPreviewPageInfo())
+            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub MultiView_ShowsTheDayOverTheYears_AsTool1Sets()
+        Diary(#12/14/2025#, "Last year")
+        Diary(#12/14/2026#, "This year")
+        Diary(#12/14/2024#, "Two years ago")
+        SaveSetting("TALNOREL_Diary.NP", "MultiView", "MultiViewRows", "0")
+        Open("マルチビューア",
+            Sub(f)
+                Dim text = Function() Field(Of RichTextBox())(f, "RichTextBox2").Select(Function(b) b.Text.Trim()).ToArray()
+                Assert.Equal({"Last year", "This year"}, text())
+                Assert.StartsWith("2025/12/14（日）", Field(Of Label())(f, "Label1")(0).Text)
+                ClickItem(Field(Of ToolStripButton)(f, "tsTool"))
+                Assert.Equal({"Two years ago", "Last year", "This year"}, text())
+                Assert.Equal("1", GetSetting("TALNOREL_Diary.NP", "MultiView", "MultiViewRows"))
+                f.GetType().GetMethod("frmMultiview_KeyDown", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(f, {f, New KeyEventArgs(Keys.Left)})
+                Assert.Equal({"", "", ""}, text())
+                Assert.StartsWith("2026/12/13", Field(Of Label())(f, "Label1")(2).Text)
+            End Sub,
+            Sub(tool)
+                Field(Of RadioButton)(tool, "Radio3_1").PerformClick()
+                ClickItem(Field(Of ToolStripButton)(tool, "tsSave"))
+            End Sub)
+    End Sub
+
+End Class

@@ -124,6 +124,9 @@ Public Class Part012Tests
     Public Sub NoteView_ShowsTheWeekAndTheMonthList()
         Diary(#12/14/2026#, "topics:Rose day" & vbLf & "Walk by the river")
         Weather(#12/14/2026#, 2, "3", "9", "")
+        Directory.CreateDirectory(Root & "IMAGE/20261214")
+        Dim photo As New Bitmap(64, 48)
+        photo.Save(Root & "IMAGE/20261214/rose.jpg", Imaging.ImageFormat.Jpeg)
         Open("ノートビューア",
             Sub(f)
                 Pump(1500)
@@ -135,6 +138,11 @@ Public Class Part012Tests
                 Assert.Equal("14（月）", grid.Rows(13).Cells(0).Value)
                 Assert.StartsWith("Rose day", CStr(grid.Rows(13).Cells(2).Value))
                 Assert.NotNull(grid.Rows(13).Cells(1).Value)
+                ' Hovering over the day's first photo shows it enlarged with its name.
+                Dim thumbs = Field(Of PictureBox())(f, "PictureBox4")
+                f.GetType().GetMethod("PictureBox4_MouseHover", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(f, {thumbs(thumbs.Length \ 7), EventArgs.Empty})
+                Assert.Equal("rose.jpg", Field(Of Label)(f, "Label3").Text)
+                Assert.Equal(New Size(64, 48), Field(Of PictureBox)(f, "PictureBox3").Image.Size)
                 ClickItem(Field(Of ToolStripButton)(f, "TssNextW"))
                 Pump(1200)
                 Assert.StartsWith("12/20（日）", Field(Of Label())(f, "Label1")(0).Text)

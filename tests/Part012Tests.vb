@@ -47,6 +47,11 @@ Public Class Part012Tests
         Call New LorraRia.KionInfo(Root & "Kion.dat").KionDataWrite(d, low, high, comment)
     End Sub
 
+    Private Sub Photo(d As Date, name As String)
+        Directory.CreateDirectory(Root & "IMAGE/" & d.ToString("yyyyMMdd"))
+        Call New Bitmap(64, 48).Save(Root & "IMAGE/" & d.ToString("yyyyMMdd/") & name, Imaging.ImageFormat.Jpeg)
+    End Sub
+
     Private Shared Function Field(Of T)(o As Object, name As String) As T
         Dim flags = BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public
         Dim fi = If(o.GetType().GetField("_" & name, flags), o.GetType().GetField(name, flags))
@@ -124,9 +129,7 @@ Public Class Part012Tests
     Public Sub NoteView_ShowsTheWeekAndTheMonthList()
         Diary(#12/14/2026#, "topics:Rose day" & vbLf & "Walk by the river")
         Weather(#12/14/2026#, 2, "3", "9", "")
-        Directory.CreateDirectory(Root & "IMAGE/20261214")
-        Dim photo As New Bitmap(64, 48)
-        photo.Save(Root & "IMAGE/20261214/rose.jpg", Imaging.ImageFormat.Jpeg)
+        Photo(#12/14/2026#, "rose.jpg")
         Open("ノートビューア",
             Sub(f)
                 Pump(1500)
@@ -307,6 +310,8 @@ Public Class Part012Tests
         Diary(#12/14/2025#, "Last year")
         Diary(#12/14/2026#, "This year")
         Diary(#12/14/2024#, "Two years ago")
+        Photo(#12/14/2025#, "a.jpg")
+        Photo(#12/14/2025#, "b.jpg")
         SaveSetting("TALNOREL_Diary.NP", "MultiView", "MultiViewRows", "0")
         Open("マルチビューア",
             Sub(f)
@@ -316,6 +321,9 @@ Public Class Part012Tests
                 ClickItem(Field(Of ToolStripButton)(f, "tsTool"))
                 Assert.Equal({"Two years ago", "Last year", "This year"}, text())
                 Assert.Equal("1", GetSetting("TALNOREL_Diary.NP", "MultiView", "MultiViewRows"))
+                ' The second photo of the middle year opens in the photo viewer.
+                Dim thumbs = Field(Of PictureBox())(f, "PictureBox4")
+                f.GetType().GetMethod("PictureBox4_MouseUp", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(f, {thumbs(thumbs.Length \ 3 + 1), New MouseEventArgs(MouseButtons.Left, 1, 1, 1, 0)})
                 f.GetType().GetMethod("frmMultiview_KeyDown", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(f, {f, New KeyEventArgs(Keys.Left)})
                 Assert.Equal({"", "", ""}, text())
                 Assert.StartsWith("2026/12/13", Field(Of Label())(f, "Label1")(2).Text)
@@ -323,6 +331,10 @@ Public Class Part012Tests
             Sub(tool)
                 Field(Of RadioButton)(tool, "Radio3_1").PerformClick()
                 ClickItem(Field(Of ToolStripButton)(tool, "tsSave"))
+            End Sub,
+            Sub(viewer)
+                Assert.Equal("2025/12/14", Field(Of ToolStripStatusLabel)(viewer, "SsLabel0").Text)
+                Assert.Equal(1, Field(Of Integer)(viewer, "cmdStartIndex"))
             End Sub)
     End Sub
 

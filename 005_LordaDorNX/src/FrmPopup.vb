@@ -342,7 +342,12 @@ Partial Public Class FrmPopup
         targetTop = Me.Top
         Kaisu = 40
         Me.Location = New Point(Cursor.Position.X, Cursor.Position.Y)
-        Me.Size = New Point(10, 10)
+        ' Windows keeps a captioned window at its minimum tracking size, 136x39; Mono does not, and a
+        ' double-buffered form with no client area fails to paint, so the growth starts from there.
+        ' Mono's anchoring does not recover the children's bounds after they were squeezed below zero,
+        ' so the (hidden) children keep their layout until the window has its size again.
+        Me.SuspendLayout()
+        Me.Size = New Point(136, 39)
         ' Step per tick over 40 ticks. For a target width of 660: (660 - 10) / 40 = 16.25 rounds
         ' to 16, so after 40 ticks the width is 650. Timer1_Tick then snaps to the exact target.
         IntervalLeft = CInt((targetLeft - Me.Left) / Kaisu)
@@ -376,6 +381,7 @@ Partial Public Class FrmPopup
             ' Snaps away the rounding left by the per-tick steps.
             Me.Size = New Point(targetWidth, targetHeight)
             Me.Location = New Point(targetLeft, targetTop)
+            Me.ResumeLayout()
             Me.MinimumSize = New Point(536, 500)
             Me.TabControl1.Visible = True
             Me.GroupBox1.Visible = True
@@ -384,6 +390,8 @@ Partial Public Class FrmPopup
             Me.ToolStrip1.Visible = True
             Me.PhotoPanel.Visible = True
             Me.LinkPanel.Visible = True
+            ' Hidden with the rest in Load; shown again as BottomEditFunction decided, on a day with videos.
+            Me.VideoBox.Visible = System.IO.Directory.Exists(VideoInfoFolderPath & Me.PopupDate.ToString("yyyyMMdd"))
             TabControl1.Select()
             ' Set last, so handlers gated on LoadSw only start once the layout is final.
             Me.LoadSw = True
@@ -963,7 +971,7 @@ Partial Public Class FrmPopup
                 If pos1 <> -1 Then
                     Total += 1
                     RTB.Select(pos1, sStrs(i).Length)
-                    RTB.SelectionFont = New Font(fontName1, fontSize1, FontStyle.Bold)
+                    RTB.SelectionFont = New Font(fontName1, CSng(fontSize1), FontStyle.Bold)
                     RTB.SelectionColor = System.Drawing.Color.Red
                     RTB.SelectionLength = 0
                     ' Searching resumes one character after the match start, so overlapping

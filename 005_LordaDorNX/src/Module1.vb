@@ -356,6 +356,7 @@ Module Module1
                                 If tempN < tempRtf.TextLength Then
                                     tempRtf.Select(tempN, tempRtf.TextLength - tempN)
                                     Using tempRtf2 As New RichTextBox
+                                        tempRtf2.CreateControl()     ' Windows makes the handle when a position is asked for; Mono answers 0 without one.
                                         tempRtf2.Size = tempRtf.Size
                                         tempRtf2.Rtf = tempRtf.SelectedRtf
                                         tempRtf2.AppendText(vbCrLf)
@@ -388,6 +389,7 @@ Module Module1
     ''' </summary>
     Public Function GetLineHeightFunction(fontName As String, fontSize As Single, ZoomHi As Integer) As Integer
         Using tempRtf As New RichTextBox
+            tempRtf.CreateControl()     ' Windows makes the handle when a position is asked for; Mono answers 0 without one.
             tempRtf.BorderStyle = BorderStyle.None
             tempRtf.Font = New Font(fontName, fontSize)
             tempRtf.Text = "1" & vbLf & "2" & vbLf & "3"

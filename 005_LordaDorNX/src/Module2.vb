@@ -340,6 +340,7 @@ Module Module2
         Dim TopicsPoint2 As Point
 
         TopicsKaigyou = New RichTextBox()
+        TopicsKaigyou.CreateControl()     ' Windows makes the handle when a position is asked for; Mono answers 0 without one.
 
         If RTBox.TextLength > 0 Then
             TopicsKaigyou.Rtf = RTBox.Rtf

@@ -1,0 +1,78 @@
+Imports LorraRia
+Namespace TRZR_Diary.NX
+' 005: the day popup (FrmPopup kind 7) and the favourites window, opened from the View menu.
+Partial Class Form1
+    Private FmPopup005 As LordaDor.NX.FrmPopup
+
+    Private Sub Form1_Load005(sender As Object, e As EventArgs) Handles MyBase.Load
+        Dim popup As New ToolStripMenuItem("ポップアップビューア")
+        AddHandler popup.Click, Sub() PopupOpenSub()
+        Dim favorite As New ToolStripMenuItem("お気に入り")
+        AddHandler favorite.Click, Sub() FavoriteOpenSub()
+        ViewMenuItem.DropDownItems.AddRange({popup, favorite})
+    End Sub
+
+    ''' <summary>
+    ''' Shows the window's day in the popup, all pages as tabs; back/next walk the days that hold a
+    ''' diary. An open popup is moved to the window's day (FrmPopup.ReShow).
+    ''' </summary>
+    Public Sub PopupOpenSub()
+        If FmPopup005 Is Nothing OrElse FmPopup005.IsDisposed Then
+            FmPopup005 = New LordaDor.NX.FrmPopup With {.argKubun = 7, .argPage = 9}
+            FmPopup005.argDate = CurDate.ToString("yyyy/MM/dd")
+            FmPopup005.argDateArray = DiaryDays005()
+            FmPopup005.Show(Me)
+        Else
+            FmPopup005.argDate = CurDate.ToString("yyyy/MM/dd")
+            FmPopup005.argDateArray = DiaryDays005()
+            FmPopup005.ReShow()
+            FmPopup005.BringToFront()
+        End If
+    End Sub
+
+    ''' <summary>The days that have a diary file (root\yyyyMM\yyyyMMdd.rtf|.dat), with the window's day, in order.</summary>
+    Private Function DiaryDays005() As Date()
+        Dim days As New SortedSet(Of Date) From {CurDate}
+        For Each folder As String In IO.Directory.GetDirectories(TALNOREL_Path, "??????")
+            For Each f As String In IO.Directory.GetFiles(folder, "????????.*")
+                Dim d As Date
+                If {".rtf", ".dat"}.Contains(IO.Path.GetExtension(f).ToLower) AndAlso
+                    Date.TryParseExact(IO.Path.GetFileNameWithoutExtension(f), "yyyyMMdd", Nothing, Globalization.DateTimeStyles.None, d) Then days.Add(d)
+            Next
+        Next
+        Return days.ToArray()
+    End Function
+
+    ''' <summary>
+    ''' Opens the favourites on the window's day and page (the first, which the window shows); the
+    ''' day's topics are the title offered for a new entry. The window saves the file itself.
+    ''' </summary>
+    Public Sub FavoriteOpenSub()
+        Using fv As New LordaDor.NX.frmFavorite
+            fv.argDate = CurDate.ToString("yyyy/MM/dd")
+            fv.argTab = 0
+            fv.argTopics = TopicsOf005(CurDate)
+            fv.ShowDialog(Me)
+        End Using
+    End Sub
+
+    ''' <summary>The day's topics as the diary file holds them ("" when the day has no diary).</summary>
+    Private Function TopicsOf005(day As Date) As String
+        Dim name As String = TALNOREL_Path & day.ToString("yyyyMM") & "\" & day.ToString("yyyyMMdd")
+        If Not IO.File.Exists(name & ".rtf") AndAlso Not IO.File.Exists(name & ".dat") Then Return ""
+        Dim rw As New DiaryReadWrite
+        Dim diary As New RichTextBox, topics As New RichTextBox
+        Dim pages() As RichTextBox = Enumerable.Range(0, 8).Select(Function(i) New RichTextBox).ToArray()
+        Try
+            rw.diaryLoad(diary, name & ".rtf", name & ".dat")
+            rw.DiarySplit(diary, topics, pages, GetSetting("TALNOREL_Diary.NP", "StartUp", "fontName1", "ＭＳ Ｐゴシック"),
+                          CInt(GetSetting("TALNOREL_Diary.NP", "StartUp", "fontSize1", "10")), Nothing, 0)
+            Return topics.Text.Trim
+        Finally
+            For Each box As RichTextBox In pages.Concat({diary, topics})
+                box.Dispose()
+            Next
+        End Try
+    End Function
+End Class
+End Namespace

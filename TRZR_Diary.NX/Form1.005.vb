@@ -5,9 +5,9 @@ Partial Class Form1
     Private FmPopup005 As LordaDor.NX.FrmPopup
 
     Private Sub Form1_Load005(sender As Object, e As EventArgs) Handles MyBase.Load
-        Dim popup As New ToolStripMenuItem("ポップアップビューア")
+        Dim popup As New ToolStripMenuItem("ポップアップビューア") With {.Name = "PopupMenuItem005"}
         AddHandler popup.Click, Sub() PopupOpenSub()
-        Dim favorite As New ToolStripMenuItem("お気に入り")
+        Dim favorite As New ToolStripMenuItem("お気に入り") With {.Name = "FavoriteMenuItem005"}
         AddHandler favorite.Click, Sub() FavoriteOpenSub()
         ViewMenuItem.DropDownItems.AddRange({popup, favorite})
     End Sub

@@ -27,7 +27,7 @@ Public Class FrmFavTitle
         Call New LorraRia.DarkMode().ControlDarkMode(DarkMode, Me, BaseMiddleColor, BaseMiddleColor2, BaseLightColor)
         BackColor = BaseLightColor
         Text = {"お気に入りに登録", "タイトルの変更", "フォルダの作成", "フォルダ名の変更"}(Kubun)
-        Label1.Text = If(Kubun < 2, "タイトル（空欄でも登録できます）：", "フォルダ名：")
+        Label1.Text = {"タイトル（空欄でも登録できます）：", "タイトル：", "フォルダ名：", "フォルダ名："}(Kubun)
         TextBox1_TextChanged(TextBox1, EventArgs.Empty)
         TextBox1.SelectAll()
     End Sub

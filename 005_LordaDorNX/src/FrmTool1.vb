@@ -85,7 +85,7 @@ Public Class FrmTool1
         Me.Region = rgn
 
         'リソースを解放する
-        rgn.Dispose()
+        ' Not disposed: Mono paints with the Region object the control was given.
 
         gp.Dispose()
 
@@ -106,7 +106,7 @@ Public Class FrmTool1
             Pen2.Dispose()
             Pen2 = Nothing
 
-            .Dispose()
+            ' e.Graphics is not disposed here: Mono paints on with it after the handler.
         End With
     End Sub
 

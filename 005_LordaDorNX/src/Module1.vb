@@ -221,7 +221,7 @@ Module Module1
         gp.CloseFigure()
         Dim rg As New Region(gp)
         Pnl.Region = rg
-        rg.Dispose()
+        ' Not disposed: Mono paints with the Region object the control was given.
         gp.Dispose()
     End Sub
     ''' <summary>
@@ -235,7 +235,7 @@ Module Module1
         g.DrawArc(myPen, New Rectangle(Pnl.Width - Hankei - 2, Pnl.Height - Hankei - 2, Hankei, Hankei), 0, 90)
         g.DrawArc(myPen, New Rectangle(0, Pnl.Height - Hankei, Hankei + 4, Hankei), 90, 90)
         myPen.Dispose()
-        g.Dispose()
+        ' e.Graphics is not disposed here: Mono paints on with it after the handler.
     End Sub
     Public Sub PopupHoverSub(ByRef sender As PictureBox, Datew As Date, ByRef Pnl As Panel, ByRef PicBox As PictureBox, ByRef Lbl1 As Label, ByRef Lbl2 As Label, ByRef Lbl3 As Label)
         ' The Tag holds the file name and the caption, separated by Chr(8). ReDim Preserve forces

@@ -571,7 +571,8 @@ Module Module2
                 For ff = 0 To VideoKensu - 1
 
                     Try
-                        orgBmp = New Bitmap(VideoPath & "\" & imgFNameArray(ff))
+                        ' GDI+ opens the file itself, past MONO_IOMAP, so it gets the real separators.
+                        orgBmp = New Bitmap((VideoPath & "\" & imgFNameArray(ff)).Replace("\", IO.Path.DirectorySeparatorChar))
                         ' Menu images are 60 px wide with the aspect ratio kept, so a 1920×1080
                         ' image gives 60×34.
                         itemBitmap = New Bitmap(orgBmp, 60, CInt(60 * (orgBmp.Height / orgBmp.Width)))

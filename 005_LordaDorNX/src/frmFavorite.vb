@@ -768,7 +768,8 @@ Public Class frmFavorite
 
     Private Sub TreeView1_DragOver(sender As Object, e As DragEventArgs) Handles TreeView1.DragOver
         e.Effect = DragDropEffects.None
-        TreeView1.SelectedNode = Nothing
+        ' The selection stays: Mono's tree reads its highlighted node on every move of the drag, and clearing
+        ' the selection here made that Nothing and ended the program.
         If e.Data.GetDataPresent("System.Windows.Forms.TreeNode", False) Then
 
             Dim p As Point = sender.PointToClient(New Point(e.X, e.Y))

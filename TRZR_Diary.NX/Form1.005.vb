@@ -1,4 +1,3 @@
-Imports LorraRia
 Namespace TRZR_Diary.NX
 ' 005: the day popup (FrmPopup kind 7) and the favourites window, opened from the View menu.
 Partial Class Form1
@@ -44,35 +43,16 @@ Partial Class Form1
     End Function
 
     ''' <summary>
-    ''' Opens the favourites on the window's day and page (the first, which the window shows); the
-    ''' day's topics are the title offered for a new entry. The window saves the file itself.
+    ''' Opens the favourites on the window's day and the page it shows (the first, Body1); the topics the
+    ''' window shows are the title offered for a new entry. The favourites window saves its file itself.
     ''' </summary>
     Public Sub FavoriteOpenSub()
         Using fv As New LordaDor.NX.frmFavorite
             fv.argDate = CurDate.ToString("yyyy/MM/dd")
             fv.argTab = 0
-            fv.argTopics = TopicsOf005(CurDate)
+            fv.argTopics = Topics1.Text
             fv.ShowDialog(Me)
         End Using
     End Sub
-
-    ''' <summary>The day's topics as the diary file holds them ("" when the day has no diary).</summary>
-    Private Function TopicsOf005(day As Date) As String
-        Dim name As String = TALNOREL_Path & day.ToString("yyyyMM") & "\" & day.ToString("yyyyMMdd")
-        If Not IO.File.Exists(name & ".rtf") AndAlso Not IO.File.Exists(name & ".dat") Then Return ""
-        Dim rw As New DiaryReadWrite
-        Dim diary As New RichTextBox, topics As New RichTextBox
-        Dim pages() As RichTextBox = Enumerable.Range(0, 8).Select(Function(i) New RichTextBox).ToArray()
-        Try
-            rw.diaryLoad(diary, name & ".rtf", name & ".dat")
-            rw.DiarySplit(diary, topics, pages, GetSetting("TALNOREL_Diary.NP", "StartUp", "fontName1", "ＭＳ Ｐゴシック"),
-                          CInt(GetSetting("TALNOREL_Diary.NP", "StartUp", "fontSize1", "10")), Nothing, 0)
-            Return topics.Text.Trim
-        Finally
-            For Each box As RichTextBox In pages.Concat({diary, topics})
-                box.Dispose()
-            Next
-        End Try
-    End Function
 End Class
 End Namespace

@@ -221,7 +221,7 @@ Module Module1
         gp.CloseFigure()
         Dim rg As New Region(gp)
         Pnl.Region = rg
-        rg.Dispose()
+        ' Not disposed: Mono paints with the Region object the control was given.
         gp.Dispose()
     End Sub
     ''' <summary>
@@ -235,7 +235,7 @@ Module Module1
         g.DrawArc(myPen, New Rectangle(Pnl.Width - Hankei - 2, Pnl.Height - Hankei - 2, Hankei, Hankei), 0, 90)
         g.DrawArc(myPen, New Rectangle(0, Pnl.Height - Hankei, Hankei + 4, Hankei), 90, 90)
         myPen.Dispose()
-        g.Dispose()
+        ' e.Graphics is not disposed here: Mono paints on with it after the handler.
     End Sub
     Public Sub PopupHoverSub(ByRef sender As PictureBox, Datew As Date, ByRef Pnl As Panel, ByRef PicBox As PictureBox, ByRef Lbl1 As Label, ByRef Lbl2 As Label, ByRef Lbl3 As Label)
         ' The Tag holds the file name and the caption, separated by Chr(8). ReDim Preserve forces
@@ -356,6 +356,7 @@ Module Module1
                                 If tempN < tempRtf.TextLength Then
                                     tempRtf.Select(tempN, tempRtf.TextLength - tempN)
                                     Using tempRtf2 As New RichTextBox
+                                        tempRtf2.CreateControl()     ' Windows makes the handle when a position is asked for; Mono answers 0 without one.
                                         tempRtf2.Size = tempRtf.Size
                                         tempRtf2.Rtf = tempRtf.SelectedRtf
                                         tempRtf2.AppendText(vbCrLf)
@@ -388,6 +389,7 @@ Module Module1
     ''' </summary>
     Public Function GetLineHeightFunction(fontName As String, fontSize As Single, ZoomHi As Integer) As Integer
         Using tempRtf As New RichTextBox
+            tempRtf.CreateControl()     ' Windows makes the handle when a position is asked for; Mono answers 0 without one.
             tempRtf.BorderStyle = BorderStyle.None
             tempRtf.Font = New Font(fontName, fontSize)
             tempRtf.Text = "1" & vbLf & "2" & vbLf & "3"

@@ -340,6 +340,7 @@ Module Module2
         Dim TopicsPoint2 As Point
 
         TopicsKaigyou = New RichTextBox()
+        TopicsKaigyou.CreateControl()     ' Windows makes the handle when a position is asked for; Mono answers 0 without one.
 
         If RTBox.TextLength > 0 Then
             TopicsKaigyou.Rtf = RTBox.Rtf
@@ -570,7 +571,8 @@ Module Module2
                 For ff = 0 To VideoKensu - 1
 
                     Try
-                        orgBmp = New Bitmap(VideoPath & "\" & imgFNameArray(ff))
+                        ' GDI+ opens the file itself, past MONO_IOMAP, so it gets the real separators.
+                        orgBmp = New Bitmap((VideoPath & "\" & imgFNameArray(ff)).Replace("\", IO.Path.DirectorySeparatorChar))
                         ' Menu images are 60 px wide with the aspect ratio kept, so a 1920×1080
                         ' image gives 60×34.
                         itemBitmap = New Bitmap(orgBmp, 60, CInt(60 * (orgBmp.Height / orgBmp.Width)))

@@ -17,9 +17,12 @@ Public Module Gdi32
             If f.Visible AndAlso f.ClientSize = New Size(nWidth, nHeight) AndAlso (source Is Nothing OrElse source IsNot Form.ActiveForm) Then source = f
         Next
         If source Is Nothing Then Return False
+        ' Only the part on the screen is copied (X refuses a block reaching past its edge).
+        Dim r As Rectangle = Rectangle.Intersect(New Rectangle(source.PointToScreen(New Point(nXSrc, nYSrc)), New Size(nWidth, nHeight)), Screen.PrimaryScreen.Bounds)
+        If r.IsEmpty Then Return True
+        Dim p As Point = source.PointToClient(r.Location)
         Using g As Graphics = Graphics.FromHdc(hdcDest)
-            g.CopyFromScreen(source.PointToScreen(New Point(nXSrc, nYSrc)), New Point(nXDest, nYDest),
-                             New Size(nWidth, nHeight), CType(dwRop, CopyPixelOperation))
+            g.CopyFromScreen(r.Location, New Point(nXDest + p.X - nXSrc, nYDest + p.Y - nYSrc), r.Size, CType(dwRop, CopyPixelOperation))
         End Using
         Return True
     End Function

@@ -25,6 +25,14 @@ Partial Public Class frmMain
     ''' </summary>
     Public DateIdx As Integer = -1  ' index for current date
 
+    ''' <summary>The day the viewer opens on (cmdTodayPro); Load copies it to kijunYMD.</summary>
+    Private CmdToday As Date
+    ''' <summary>Left edge of the graph in Panel1, right of the scale labels; set in Load.</summary>
+    Private GraphLeft As Integer
+    ''' <summary>Graph height for Panel1's designed height (frmMain.resx); the graph grows with the panel.</summary>
+    Private GraphIniHeight As Integer = 400
+    Private PanelIniHeight As Integer = 473
+
     Public Sub New()
         InitializeComponent()
     End Sub

@@ -262,13 +262,13 @@ Public Class frmRanking
                 Case 2
                     fmMain.Radio1_0.Checked = True
                 Case 3
-                    fmMain.Radio1_1.Checked = True
+                    fmMain.Radio1_9.Checked = True
                 Case 4
-                    fmMain.Radio1_1.Checked = True
+                    fmMain.Radio1_9.Checked = True
                 Case 5
-                    fmMain.Radio1_2.Checked = True
+                    fmMain.Radio1_10.Checked = True
                 Case 6
-                    fmMain.Radio1_2.Checked = True
+                    fmMain.Radio1_10.Checked = True
                 Case 7
                     fmMain.Radio1_1.Checked = True
                 Case 8

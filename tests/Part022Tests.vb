@@ -344,4 +344,21 @@ Public Class Part022Tests
         Assert.False(File.Exists(csv))
     End Sub
 
+    <Fact>
+    Public Sub WithoutHealthRecords_TellsSoAndCloses()
+        Directory.Delete(Root & "HealthFolder", True)
+        Dim told As String = Nothing
+        ' The message box is Mono's own form.
+        OnShown(Of Form)(Sub(m)
+                             told = m.Text
+                             m.Close()
+                         End Sub, Function(m) m.GetType().Namespace = "System.Windows.Forms")
+        Dim diary As New TRZR_Diary.NX.Form1
+        diary.Show()
+        CType(diary.MainMenuStrip.Items("ViewMenuItem"), ToolStripMenuItem).DropDownItems("HealthMenuItem022").PerformClick()
+        diary.Close()
+        Assert.Equal("徒然Diary.NX", told)
+        Assert.Empty(Application.OpenForms.OfType(Of frmMain))
+    End Sub
+
 End Class

@@ -422,7 +422,7 @@ Public Class frmLinkRepair
                             ' The prefix match must end at a path boundary: with Label1 "C:\Data",
                             ' the directory "C:\Data2\x" is skipped, while "C:\Data" itself or
                             ' "C:\Data\x" matches.
-                            If (Len(s) = Len(Label1.Text)) = False And Mid(s, n + 1, 1) <> "\" Then
+                            If (Len(s) = Len(Label1.Text)) = False And Mid(s, n + 1, 1) <> IO.Path.DirectorySeparatorChar Then
                                 PathSw = True
                             End If
 
@@ -579,7 +579,7 @@ Public Class frmLinkRepair
 
     End Sub
 
-    Private Sub DataGridView1_CellMouseClick(sender As Object, e As DataGridViewCellMouseEventArgs) Handles DataGridView1.CellMouseClick
+    Private Sub DataGridView1_CellMouseClick(sender As Object, e As DataGridViewCellMouseEventArgs) Handles DataGridView1.CellMouseUp
 
         If e.RowIndex < 0 Then
             Exit Sub

@@ -311,6 +311,7 @@ Public Class frmLinkSearch
         Dim strStartDate As String = IIf(CheckBox1.CheckState = CheckState.Checked, "0000", NumericUpDown1.Value.ToString())
         Dim strEndDate As String = IIf(CheckBox1.CheckState = CheckState.Checked, "9999", NumericUpDown2.Value.ToString())
         Dim mapPath As String() = Directory.GetFiles(linkFolder, "*.txt", SearchOption.TopDirectoryOnly)
+        Array.Sort(mapPath) ' in date order, as Windows lists them
         For FileNum As Integer = 0 To mapPath.GetUpperBound(0)
             ' The first four characters of each file name are compared as text, which matches
             ' numeric year order only because every prefix is four digits: "2019" < "2020". With

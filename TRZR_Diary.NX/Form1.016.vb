@@ -19,6 +19,7 @@ Partial Class Form1
             pnl.Controls.AddRange({LinkIcon1(i), LinkLabel1(i)})
         Next
         Controls.Add(pnl)
+        Body1.Height -= pnl.Height ' the day's page ends above the links
     End Sub
 
     Private Sub Form1_Shown016(sender As Object, e As EventArgs) Handles MyBase.Shown

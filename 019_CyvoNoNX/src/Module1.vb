@@ -167,6 +167,7 @@ Module Module1
         If System.IO.Directory.Exists(cWeatherImageFolder) = True Then
             Dim myFiles() As String
             myFiles = IO.Directory.GetFiles(cWeatherImageFolder)
+            Array.Sort(myFiles, StringComparer.Ordinal) ' Mono lists a folder unsorted; the keys A, B, ... are read in name order
             For Each fNam In myFiles
                 ReDim Preserve Md気象状況.tenkiImgTbl(Md気象状況.tenkiCtr)
                 ReDim Preserve Md気象状況.tenkiSeqTbl(Md気象状況.tenkiCtr)

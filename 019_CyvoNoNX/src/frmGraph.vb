@@ -94,17 +94,17 @@ Public Class frmGraph
         If Not IO.Directory.Exists(TALNOREL_Path) Then
             MsgBox("徒然Diaryのルートフォルダが存在しません", MsgBoxStyle.OkOnly, "徒然Diary.NX")
             Me.Close()
-            Application.Exit()
+            Exit Sub
         End If
         If Not IO.File.Exists(cWeatherFile) Then
             MsgBox("表示する気象データが存在しません", MsgBoxStyle.OkOnly, "徒然Diary.NX")
             Me.Close()
-            Application.Exit()
+            Exit Sub
         Else
             If FileLen(cWeatherFile) = 0 Then
                 MsgBox("表示する気象データが存在しません", MsgBoxStyle.OkOnly, "徒然Diary.NX")
                 Me.Close()
-                Application.Exit()
+                Exit Sub
             End If
         End If
 
@@ -137,7 +137,7 @@ Public Class frmGraph
     End Sub
 
     Private Sub Panel1_Paint(sender As Object, e As PaintEventArgs) Handles Panel1.Paint
-        Call GraphDrawSub(e)
+        If Data IsNot Nothing Then Call GraphDrawSub(e)
     End Sub
 
     Private Sub frmGraph_Resize(sender As Object, e As EventArgs) Handles Me.Resize

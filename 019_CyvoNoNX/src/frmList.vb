@@ -695,7 +695,7 @@ Public Class frmList
                 e.Paint(e.ClipBounds, DataGridViewPaintParts.Background)
                 ' The icon is stretched to one pixel less than the cell in each direction, leaving
                 ' room for the grid lines drawn next.
-                e.Graphics.DrawImage(tenkiImgData.Item(pp), e.CellBounds.X, e.CellBounds.Y, e.CellBounds.Width - 1, e.CellBounds.Height - 1)
+                e.Graphics.DrawImage(tenkiImgData(pp), e.CellBounds.X, e.CellBounds.Y, e.CellBounds.Width - 1, e.CellBounds.Height - 1)
 
                 RightLineDrawEngineSub(e, pnGray)
                 BottomLineDrawEngineSub(e, pnGray)

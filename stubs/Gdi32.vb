@@ -17,9 +17,13 @@ Public Module Gdi32
             If f.Visible AndAlso f.ClientSize = New Size(nWidth, nHeight) AndAlso (source Is Nothing OrElse source IsNot Form.ActiveForm) Then source = f
         Next
         If source Is Nothing Then Return False
+        ' Only the part of the window on the screen is copied (X refuses a region past its edge).
+        Dim src As New Rectangle(source.PointToScreen(New Point(nXSrc, nYSrc)), New Size(nWidth, nHeight))
+        Dim part As Rectangle = Rectangle.Intersect(src, Screen.PrimaryScreen.Bounds)
+        If part.IsEmpty Then Return True
         Using g As Graphics = Graphics.FromHdc(hdcDest)
-            g.CopyFromScreen(source.PointToScreen(New Point(nXSrc, nYSrc)), New Point(nXDest, nYDest),
-                             New Size(nWidth, nHeight), CType(dwRop, CopyPixelOperation))
+            g.CopyFromScreen(part.Location, New Point(nXDest + part.X - src.X, nYDest + part.Y - src.Y),
+                             part.Size, CType(dwRop, CopyPixelOperation))
         End Using
         Return True
     End Function

@@ -215,14 +215,8 @@ Public Class frmExport
                     wKion1 = KionHensyuSub(cWeatherFileRec.KionMin, cWeatherFileRec.KionMins)
                     wKion2 = KionHensyuSub(cWeatherFileRec.KionMax, cWeatherFileRec.KionMaxs)
 
-                    ' Only the text before the first space is written as the comment. A comment
-                    ' with no space at all exports as empty.
-                    Dim KaigyouPos As Integer = InStr(cWeatherFileRec.Comment, " ")
-                    If KaigyouPos = 0 Then
-                        essay = ""
-                    Else
-                        essay = Strings.Left(cWeatherFileRec.Comment, KaigyouPos - 1)
-                    End If
+                    ' The whole comment, without the record's padding (as the list shows it).
+                    essay = Trim(Replace(cWeatherFileRec.Comment, Chr(0), ""))
                     ' Rows are gathered in memory and written only when at least one day was
                     ' found, so an empty range never creates or overwrites the file. The column
                     ' order must stay in step with the header written below.

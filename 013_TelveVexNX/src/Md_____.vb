@@ -167,7 +167,7 @@ Friend Module Md健康の記録
         If aDRUG3 <> "" Then xDrug3 = aDRUG3.Replace(",", ".").Replace(vbCrLf, "").Replace(vbCr, "").Replace(vbLf, "").Replace(vbTab, "")
         If aDRUG4 <> "" Then xDrug4 = aDRUG4.Replace(",", ".").Replace(vbCrLf, "").Replace(vbCr, "").Replace(vbLf, "").Replace(vbTab, "")
         If aDRUG5 <> "" Then xDrug5 = aDRUG5.Replace(",", ".").Replace(vbCrLf, "").Replace(vbCr, "").Replace(vbLf, "").Replace(vbTab, "")
-        If aCONDITION <> "" Then xCondition = aCONDITION.Replace(",", ".")
+        If aCONDITION <> "" Then xCondition = aCONDITION.Replace(",", ".").Replace(vbCrLf, vbTab).Replace(vbCr, vbTab).Replace(vbLf, vbTab)
 
         If Not System.IO.Directory.Exists(HealthFolder) Then
             System.IO.Directory.CreateDirectory(HealthFolder)

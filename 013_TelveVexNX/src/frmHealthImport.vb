@@ -544,6 +544,7 @@ Public Class frmHealthImport
                         ' Rows saved before a failure stay saved. Processing stops at the first
                         ' failing row.
                         Try
+                            healthWriteBufferClearSub()
                             healthDataWriteSub(CDate(DateValue), wAmTime, wPmTime, wNightTime, wAmHighBp, wPmHighBp, wNightHighBp,
                                             wAmLoudBp, wPmLoudBp, wNightLoudBp, wWaking, wWeight, wBodyFat,
                                             wStature, wBMI, wBMR, wTemperature, wDrug1, wDrug2, wDrug3, wDrug4, wDrug5, wHealthCondition)

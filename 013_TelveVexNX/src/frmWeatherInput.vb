@@ -367,7 +367,7 @@ Public Class frmWeatherInput
             ReDim Preserve Md気象状況.tenkiSeqTbl(fileCnt)
             ReDim Preserve Md気象状況.tenkiKeyTbl(fileCnt)
             ReDim Preserve Md気象状況.tenkiTxtTbl(fileCnt)
-            For Each fileName As String In IO.Directory.GetFiles(cWeatherImageFolder)
+            For Each fileName As String In IO.Directory.GetFiles(cWeatherImageFolder).OrderBy(Function(f) f, StringComparer.Ordinal)
                 Md気象状況.tenkiCtr += 1
                 ' Items are full paths, and ComboBox1_DrawItem uses each item's text as the image
                 ' path.
@@ -451,7 +451,7 @@ Public Class frmWeatherInput
                 Try
                     ' An unreadable image is skipped, but its text is still drawn. The blank slot
                     ' 0 has no file, so nothing is drawn for it.
-                    e.Graphics.DrawImage(Image.FromFile(keyPath), e.Bounds.X, e.Bounds.Y + 2)
+                    e.Graphics.DrawImage(Image.FromStream(New MemoryStream(File.ReadAllBytes(keyPath))), e.Bounds.X, e.Bounds.Y + 2)
                 Catch ex As Exception
 
                 End Try
@@ -655,7 +655,7 @@ Public Class frmWeatherInput
                     cWeatherFileRec.KionMaxs = 0
                     cWeatherFileRec.KionMin = 0
                     cWeatherFileRec.KionMins = 0
-                    cWeatherFileRec.Comment = ""
+                    cWeatherFileRec.Comment = Space(60)
                     ' Each record ends with CR LF.
                     cWeatherFileRec.LineEnding = vbCrLf
                     FilePut(cWeatherFileNo, cWeatherFileRec, bukkenreccnt)
@@ -714,7 +714,8 @@ Public Class frmWeatherInput
             ' Commas are replaced with full-width commas before storing, and the text box shows
             ' the replaced text too.
             TextBox1.Text = TextBox1.Text.Replace(",", "，")
-            cWeatherFileRec.Comment = TextBox1.Text
+            ' Padded with spaces: Mono's VB runtime writes an empty fixed string as NULs, which Trim keeps.
+            cWeatherFileRec.Comment = TextBox1.Text.PadRight(60)
             cWeatherFileRec.LineEnding = vbCrLf
             FilePut(cWeatherFileNo, cWeatherFileRec, cWeatherFileRecNo)
         End If
@@ -1022,7 +1023,7 @@ Public Class frmWeatherInput
             cWeatherFileCloseSub()
         End If
     End Sub
-    Private Sub frmWeatherInput_MouseClick(sender As Object, e As MouseEventArgs)
+    Private Sub frmWeatherInput_MouseClick(sender As Object, e As EventArgs)
         Select Case sender.name
             Case "TextBox2_0", "TextBox2_1", "TextBox2_2", "TextBox2_3", "TextBox2_4", "TextBox2_5", "TextBox3", "TextBox4"
                 If InputWinOpen Then

@@ -481,7 +481,9 @@ Public Class frmSearchView
         Dim sstr() As String = Split(ComboBox2.Text, " ")
 
         '//写真フォルダの取得
-        For Each folder As String In Directory.GetDirectories(ImageFolder)
+        ' Sorted, as Windows lists them: Mono lists folders in the file system's order, and the hits and the
+        ' popup's date list run in date order.
+        For Each folder As String In Directory.GetDirectories(ImageFolder).OrderBy(Function(d) d, StringComparer.Ordinal)
             If StopFlag Then Exit For
             Dim folder_name As String = Path.GetFileName(folder)
 

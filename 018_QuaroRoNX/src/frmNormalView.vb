@@ -1066,6 +1066,9 @@ Public Class frmNormalView
                 Dim currentC As New LorraRia.DarkMode
                 currentC.DarkMode_RichTextBox_Sub_1(DarkMode, RichTextBox1)
                 RichTextBox1.Visible = True
+                ' Mono draws wrapped lines of text inserted while the box was hidden over each other; the
+                ' text loaded again is laid out anew.
+                RichTextBox1.Rtf = RichTextBox1.Rtf
                 dySpacingAndLineSpacingResetSub(RichTextBox1)
             End If
         End Using

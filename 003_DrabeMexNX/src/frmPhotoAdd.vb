@@ -14,6 +14,8 @@ Public Class frmPhotoAdd
     ''' folder visited stay here until the dialog closes.
     ''' </summary>
     Private SList As New SortedList
+    ' The source image of each selection, by full path: a folder visited later replaces dtImageArray.
+    Private SelImage As New Dictionary(Of String, Image)
     Private rn As TreeNode
     Private LastNode As TreeNode
     Private CurFolder As String
@@ -285,7 +287,7 @@ Public Class frmPhotoAdd
             Dim picIdx As Integer = Int(strarr(2))
 
             Try
-                Dim pImage As Image = dtImageArray(picIdx)
+                Dim pImage As Image = SelImage(dt1.Key)
                 Dim tempSize As Point = doSizeComp(ShoriSwitch, pImage)
                 picImageArray(ctr) = New Bitmap(pImage, tempSize.X, tempSize.Y)
                 Dim ExifInfo1 As New ExifInfo()
@@ -866,8 +868,10 @@ Public Class frmPhotoAdd
         Select Case AddDel
             Case "選択"
                 SList(dtFullpathArray(Idx)) = dtSizeArray(Idx) & "|" & dtCommentArray(Idx) & "|" & Idx
+                SelImage(dtFullpathArray(Idx)) = dtImageArray(Idx)
             Case Else
                 SList.Remove(dtFullpathArray(Idx))
+                SelImage.Remove(dtFullpathArray(Idx))
         End Select
 
         If CurFolder <> "" Then
@@ -1085,7 +1089,7 @@ Public Class frmPhotoAdd
                 PicSelBtn(ii).Dispose()
                 PicHenBtn(ii).Dispose()
 
-                dtImageArray(ii).Dispose()
+                If Not SList.ContainsKey(dtFullpathArray(ii)) Then dtImageArray(ii).Dispose()
                 dtThumbsArray(ii).Dispose()
 
             Next
@@ -1159,7 +1163,7 @@ Public Class frmPhotoAdd
     ''' enlarged, and 0 keeps the original size. Example: 4000×3000 with siz 1 gives 1024×768,
     ''' truncated by Int.
     ''' </summary>
-    Private Function doSizeComp(ByVal siz As Integer, ByVal img As Image) As Point
+    Friend Shared Function doSizeComp(ByVal siz As Integer, ByVal img As Image) As Point
         Dim imgW As Integer = img.Width
         Dim imgH As Integer = img.Height
 

@@ -8,6 +8,7 @@ Imports TRZR_LinkFile.NX
 ' menu. Links live in root\FileLinkFolder\yyyyMMdd.txt as Shift_JIS lines kind<TAB>label<TAB>target.
 ' The windows are modal, so each test acts on them from a timer inside their modal loop.
 Public Class Part016Tests
+    Implements IDisposable
 
     Private Const Flags As BindingFlags = BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance
     Private root, data, links As String
@@ -24,6 +25,13 @@ Public Class Part016Tests
         File.WriteAllText(data & "new/sub/plan.txt", "plan")
         Directory.CreateDirectory(links)
         SaveSetting("TALNOREL_Diary.NP", "StartUp", "PATH", root)
+    End Sub
+
+    ' A modal window whose Load throws leaves Mono's modal loop context behind (ShowDialog has no
+    ' finally), and every later menu then fails on the disposed window: only that test is to fail.
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Dim t As Type = GetType(Application).GetNestedType("MWFThread", BindingFlags.NonPublic)
+        t.GetProperty("Context", Flags).SetValue(t.GetProperty("Current", BindingFlags.Public Or BindingFlags.NonPublic Or BindingFlags.Static).GetValue(Nothing), Nothing)
     End Sub
 
     <Fact>
@@ -48,7 +56,6 @@ Public Class Part016Tests
         File.WriteAllText(script, "#!/bin/sh" & vbLf & "touch '" & marker & "'" & vbLf)
         Process.Start("chmod", "+x " & script).WaitForExit()
         Link("20240105", "diary", "去年の今日", "2023/01/05", "file", "script", script)
-        SaveSetting("TALNOREL_Diary.NP", "Popup", "meBound10", "")
         Using d As Form1 = Diary(#1/5/2024#)
             Dim lbl As LinkLabel() = Member(d, "LinkLabel1")
             Dim owner As Form = Nothing

@@ -692,8 +692,8 @@ Public Class frmFaceMarkAdd
                         OyaForm.ActiveCtl.SelectionLength = Tab(0).Length
                         OyaForm.ActiveCtl.SelectionColor = ColorTranslator.FromWin32(Tab(2))
                         ' Collapsing the selection keeps the next keystroke from overwriting the
-                        ' inserted emoticon.
-                        OyaForm.ActiveCtl.SelectionLength = 0
+                        ' inserted emoticon, and the next mark goes after it.
+                        OyaForm.ActiveCtl.SelectionStart = Ichi + Tab(0).Length
                     End If
 
                     OyaForm.ActiveCtl.Focus()

@@ -642,6 +642,9 @@ Public Class frmIwaiHosei
             AddHandler DataGridView1(cal_i).CellClick, AddressOf DataGridView1_CellClick
             AddHandler DataGridView1(cal_i).MouseEnter, AddressOf DataGridView1_MouseEnter
             AddHandler DataGridView1(cal_i).MouseLeave, AddressOf DataGridView1_MouseLeave
+            ' Mono sizes Fill columns one by one as each is set (six come out a few pixels wide); a layout
+            ' pass shares the width out again.
+            DataGridView1(cal_i).PerformLayout()
 
         Next cal_i
 

@@ -20,6 +20,7 @@ Public Class frmPhotoRtbPaste
     Dim photoImage As Image
     Dim tmpImgData As Image
     Dim mousepoint As Point
+    Dim ShownSw As Boolean = False
 
     Public Sub New(ByRef OyaForm As Form, ByVal OyaId As String, cmdPicImagePro As Image)
 
@@ -61,7 +62,7 @@ Public Class frmPhotoRtbPaste
             photoImage = My.Resources.loadFail
         End Try
 
-        ' orgImgData and photoImage refer to the same Image object here, not to separate copies.
+        ' orgImgData and photoImage refer to the same Image object here; PhotoDrawSub turns a copy.
         orgImgData = photoImage
 
     End Sub
@@ -88,6 +89,10 @@ Public Class frmPhotoRtbPaste
     End Sub
 
     Private Sub Form1_Shown(sender As Object, e As EventArgs) Handles Me.Shown
+        ' Mono raises Shown again when PhotoDrawSub makes the form visible inside this handler; only
+        ' the first call runs.
+        If ShownSw Then Exit Sub
+        ShownSw = True
 
         kakudo = 0
         ' 図の再描画
@@ -298,11 +303,12 @@ Public Class frmPhotoRtbPaste
     End Sub
     '描画サブ
     Private Sub PhotoDrawSub()
-        tmpImgData = photoImage
+        ' A copy is turned: libgdiplus crashes turning a decoded photo once it has been drawn, and
+        ' the photo kept in orgImgData stays as it came for TsOriginal.
+        tmpImgData = New Bitmap(photoImage)
         ' kakudo stays 90 after TsTo90, so every later redraw, including those after trimming or
         ' brightness changes, turns the image another quarter turn clockwise. Only Shown and
-        ' TsOriginal reset it to 0. RotateFlip changes the Image object itself, so every variable
-        ' holding that object sees the turn.
+        ' TsOriginal reset it to 0.
         If kakudo = 90 Then
             tmpImgData.RotateFlip(RotateFlipType.Rotate90FlipNone)
         End If

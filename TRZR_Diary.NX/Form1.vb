@@ -87,19 +87,21 @@ Public Class Form1
             {"StartUp", "tabName0", "2"}, {"StartUp", "tabName1", "3"}, {"StartUp", "tabName2", "4"}, {"StartUp", "tabName3", "5"},
             {"StartUp", "tabName4", "6"}, {"StartUp", "tabName5", "7"}, {"StartUp", "tabName6", "8"},
             {"StartUp", "tab2PageSu", "5"}, {"StartUp", "pageOrder", "1,2,3,4,5,6,7,8"},
-            {"StartUp", "ClipBoardClear", "False"}, {"StartUp", "cryptSw", "0"},
-            {"PhotoKeyword", "xmlFilePath", GetSetting("TALNOREL_Diary.NP", "StartUp", "PATH", "") & "PhotoKeywordXmlFile.xml"}}
+            {"StartUp", "ClipBoardClear", "False"}, {"StartUp", "cryptSw", "0"}}
         For i As Integer = 0 To defaults.GetUpperBound(0)
             If GetSetting("TALNOREL_Diary.NP", defaults(i, 0), defaults(i, 1), "") = "" Then
                 SaveSetting("TALNOREL_Diary.NP", defaults(i, 0), defaults(i, 1), defaults(i, 2))
             End If
         Next
-        ' The photo keyword list (017 edits it; 007 and 014 read it) starts empty.
-        Dim keywordFile As String = GetSetting("TALNOREL_Diary.NP", "PhotoKeyword", "xmlFilePath", "")
-        If Not IO.File.Exists(keywordFile) Then
-            Dim doc As New Xml.XmlDocument
-            doc.LoadXml("<?xml version='1.0' encoding='shift_jis'?><写真キーワードRoot></写真キーワードRoot>")
-            doc.Save(keywordFile)
+        ' The photo keyword list (017 edits it; 007 and 014 read it) starts empty in the data folder.
+        If GetSetting("TALNOREL_Diary.NP", "PhotoKeyword", "xmlFilePath", "") = "" Then
+            Dim keywordFile As String = GetSetting("TALNOREL_Diary.NP", "StartUp", "PATH", "") & "PhotoKeywordXmlFile.xml"
+            If Not IO.File.Exists(keywordFile) Then
+                Dim doc As New Xml.XmlDocument
+                doc.LoadXml("<?xml version='1.0' encoding='shift_jis'?><写真キーワードRoot></写真キーワードRoot>")
+                doc.Save(keywordFile)
+            End If
+            SaveSetting("TALNOREL_Diary.NP", "PhotoKeyword", "xmlFilePath", keywordFile)
         End If
     End Sub
 

@@ -93,6 +93,16 @@ Public Class Form1
                 SaveSetting("TALNOREL_Diary.NP", defaults(i, 0), defaults(i, 1), defaults(i, 2))
             End If
         Next
+        ' The photo keyword list (017 edits it; 007 and 014 read it) starts empty in the data folder.
+        If GetSetting("TALNOREL_Diary.NP", "PhotoKeyword", "xmlFilePath", "") = "" Then
+            Dim keywordFile As String = GetSetting("TALNOREL_Diary.NP", "StartUp", "PATH", "") & "PhotoKeywordXmlFile.xml"
+            If Not IO.File.Exists(keywordFile) Then
+                Dim doc As New Xml.XmlDocument
+                doc.LoadXml("<?xml version='1.0' encoding='shift_jis'?><写真キーワードRoot></写真キーワードRoot>")
+                doc.Save(keywordFile)
+            End If
+            SaveSetting("TALNOREL_Diary.NP", "PhotoKeyword", "xmlFilePath", keywordFile)
+        End If
     End Sub
 
     Private Sub ExitMenuItem_Click(sender As Object, e As EventArgs) Handles ExitMenuItem.Click

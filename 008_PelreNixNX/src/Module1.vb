@@ -9,7 +9,7 @@ Module Module1
     Public TALNOREL_Path As String
 
     Public MainBgColor, BaseColor, BaseMiddleColor, BaseMiddleColor2, BaseLightColor As Color
-    Public fontName1 As String, fontSize1 As String 'Font, Size
+    Public fontName1 As String, fontSize1 As Integer 'Font, Size
     Public GridColor As Color '罫線の色
 
     Public spaceAfterPx As Short, lineSpacing As Short '行間(px)

@@ -211,7 +211,7 @@ Public Class frmWeather
             f = splWeatherImageFolder & "\A" & Format(cnt, "00") & ".png"
             If File.Exists(f) Then
                 WeatherIdx = cnt + 1
-                WeatherMark = Image.FromFile(f)
+                WeatherMark = Image.FromStream(New MemoryStream(File.ReadAllBytes(f)))
                 TsSave.Enabled = True
             Else
                 MsgBox("お天気の記録用アイコンが存在しません。" & vbCrLf & vbCrLf & "再インストールして、それでも駄目ならば作者に連絡して下さい", vbCritical, "徒然Diary.NX")
@@ -231,7 +231,8 @@ Public Class frmWeather
             ' which saves and closes the window at once. Clearing a mark never triggers this.
             Case True
                 If WeatherIdx > 0 Then
-                    TsSave.PerformClick()
+                    ' The TsSave branch itself: Mono's PerformClick raises no ItemClicked.
+                    WeatherAndKionSaveSub() : Me.Close()
                 End If
         End Select
     End Sub
@@ -385,7 +386,7 @@ Public Class frmWeather
             WeatherMark = Nothing
         Else
             img = splWeatherImageFolder & "\A" & Format(WeatherIdx - 1, "00") & ".png"
-            If File.Exists(img) Then WeatherMark = Image.FromFile(img)
+            If File.Exists(img) Then WeatherMark = Image.FromStream(New MemoryStream(File.ReadAllBytes(img)))
         End If
 
         rs = New KionInfo(KionFile)
@@ -524,7 +525,10 @@ Public Class frmWeather
                     ' in Picture1(5). The first file whose digits do not parse, or fall outside
                     ' 0–29, ends the whole loop through the Catch.
                     If Path.GetFileName(fn).Substring(0, 1) = "A" Then
-                        Picture1(CInt(Path.GetFileName(fn).Substring(1, 2))).Image = Image.FromFile(fn)
+                        With Picture1(CInt(Path.GetFileName(fn).Substring(1, 2)))
+                            .Image = Image.FromStream(New MemoryStream(File.ReadAllBytes(fn)))
+                            .InitialImage = .Image ' what MouseLeave restores
+                        End With
                     End If
                 Next
             End If

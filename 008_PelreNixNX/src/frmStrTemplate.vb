@@ -338,7 +338,7 @@ Public Class frmStrTemplate
                 End If
 
                 ' Keeps the "open first" choice pointing at the renamed template.
-                If nodestr = firstTab Then firstTab = labelstr
+                If nodestr = firstTab Then firstTab = labelstr : SaveSetting("TALNOREL_Diary.NP", "StrTemplate", "firstTab", firstTab)
                 Call CaretMoveSub()
             End If
         End If

@@ -572,6 +572,10 @@ Partial Public Class Form1
 
         ' Copy is the only effect offered and the only one DragOver sets. The handlers still
         ' perform a move on disk.
+        ' Mono's TreeView would take the mouse moves of the drag for a selection change of the node
+        ' pressed and fail once DragOver has cleared the selection (the field exists only there).
+        Dim monoSelectMove = GetType(TreeView).GetField("select_mmove", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+        If monoSelectMove IsNot Nothing Then monoSelectMove.SetValue(TreeView1, False)
         TreeView1.DoDragDrop(e.Item, DragDropEffects.Copy)
 
         SourceControl = Nothing
@@ -736,12 +740,13 @@ Partial Public Class Form1
             If dragNode.Tag = "Fold" Then
                 '//フォルダ移動
                 System.IO.Directory.Move(orgPath, dropFolder + "\" + System.IO.Path.GetFileName(orgPath))
+                If currentMemoPath.StartsWith(orgPath + "\") Then currentMemoPath = dropFolder + "\" + System.IO.Path.GetFileName(orgPath) + currentMemoPath.Substring(orgPath.Length)
             Else
                 '//ファイル移動
                 encryptSub(RichTextBox1)
                 Call doUndoRedoSub("Clear")
                 System.IO.File.Move(orgPath, dropFolder + "\" + dragName & ".dat")
-                currentMemoPath = orgPath
+                If currentMemoPath = orgPath Then currentMemoPath = dropFolder + "\" + dragName & ".dat"
                 RichTextBox1.Focus()
             End If
 

@@ -74,8 +74,9 @@ Partial Public Class Form1
 
         Dim iData As System.Windows.Forms.IDataObject
         iData = Clipboard.GetDataObject()
-        If iData.GetDataPresent(DataFormats.Text) = True _
-            Or iData.GetDataPresent(DataFormats.Rtf) = True Then
+        ' Mono gives no data object for an empty clipboard.
+        If iData IsNot Nothing AndAlso (iData.GetDataPresent(DataFormats.Text) = True _
+            Or iData.GetDataPresent(DataFormats.Rtf) = True) Then
             Me.cmPaste.Enabled = True
         End If
 

@@ -224,6 +224,8 @@ Partial Public Class Form1
 
             '表示域の末尾の文字のインデックス
             EE = RichTextBox1.GetCharIndexFromPosition(New Point(RichTextBox1.ClientSize.Width - 1, RichTextBox1.ClientSize.Height - 1))
+            ' Below the text Windows gives the last character, Mono the index after it.
+            EE = Math.Min(EE, RichTextBox1.TextLength - 1)
 
             DrawText = ""
 
@@ -281,7 +283,8 @@ Partial Public Class Form1
 
         bLine = RTB.GetLineFromCharIndex(cIdx) '該当文字インデックスに対する行番号
         nLine = RTB.GetFirstCharIndexFromLine(bLine + 1) '次行の冒頭文字インデックス
-        startIdx = RTB.GetPositionFromCharIndex(nLine) '次行の冒頭文字インデックスに対するX,Y座標
+        ' On the last line there is no next line (-1): Windows gives Point.Empty for it, Mono throws.
+        If nLine >= 0 Then startIdx = RTB.GetPositionFromCharIndex(nLine) '次行の冒頭文字インデックスに対するX,Y座標
         ' The mark is placed 16 px above the top of the next line, e.g. next line at Y = 40 gives
         ' 24.
         PosY = startIdx.Y - 16   '次行のY座標位置よりも上にする。

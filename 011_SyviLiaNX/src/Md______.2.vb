@@ -22,6 +22,8 @@ Module Md暗号化復号化
                 For i As Integer = 0 To memoDataLen - 1
                     memoData(i) = CByte(memoData(i) Xor 255)
                 Next
+                ' A Binary open does not cut the file, so a shorter memo would keep the old tail.
+                File.Delete(currentMemoPath)
                 fn = FreeFile()
                 FileOpen(fn, currentMemoPath, OpenMode.Binary, OpenAccess.Write)
                 FilePut(fn, memoData)

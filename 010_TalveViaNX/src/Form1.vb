@@ -254,12 +254,14 @@ Public Class Form1
                 Dim fromList1 As New frmList1
                 fromList1.ShowDialog()
                 fromList1.Dispose()
+                Tojitsu = DateTimePicker1.Value : CurTabIndex = TabControl1.SelectedIndex   ' the dialog moved them
             Case "tsGraph1"                         'グラフ
                 DataGridView2.EndEdit()
                 DataSaveSub()
                 Dim fromGraph1 As New frmGraph1
                 fromGraph1.ShowDialog()             'DialogBoxでオープン
                 fromGraph1.Dispose()
+                Tojitsu = DateTimePicker1.Value : CurTabIndex = TabControl1.SelectedIndex   ' the dialog moved them
             Case "tsPrint"                          '印刷
                 DataGridView2.EndEdit()
                 DataSaveSub()                   '入出金データをファイルに保存
@@ -326,6 +328,7 @@ Public Class Form1
             ' DataReadEngineSub builds its path from TabControl1.SelectedIndex, so the read picks
             ' up the new wallet while the save above used the old one.
             DataReadAndDisplaySub()                 'データの読込みと表示
+            CalendarDispSub(GroupBox1, DataGridView4)    ' bold days of the wallet now shown
         End If
     End Sub
 
@@ -625,7 +628,7 @@ Public Class Form1
     End Sub
     'コンテキストメニューのクリックイベント-クリックした財布の名前を変更
     Private Sub csNameHenko_Click(sender As Object, e As EventArgs) Handles csNameHenko.Click
-        Dim e1 = CType(ContextMenuStrip2.SourceControl, TabControl)
+        Dim e1 = CType(If(ContextMenuStrip2.SourceControl, TabControl1), TabControl)   ' Mono leaves SourceControl empty after Show(control, point)
         ' SelTabIndex was set by the right click that opened this menu.
         Dim WalletName1 As String = e1.TabPages(SelTabIndex).Text   '財布名を取出し
         Dim WalletName2 As String  'カンマ,をピリオド.に置き換え

@@ -286,7 +286,7 @@ Module Module1
                         num = 1
                         ' With no lines, num still becomes 1, so spacing continues from the
                         ' current yPos on the next pass.
-                        If RTBox.Lines.Length > 0 Then
+                        If RTBox.TextLength > 0 Then ' Mono's Lines can fail on text built from pieces; no text means no lines
                             Using rtb2 As New RichTextBox()
                                 rtb2.Size = RTBox.Size
                                 rtb2.Rtf = RTBox.Rtf

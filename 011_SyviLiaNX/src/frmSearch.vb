@@ -550,7 +550,7 @@ Public Class frmSearch
 
 
     Private Sub doPreviewSub()
-        Using ppd As New System.Windows.Forms.PrintPreviewDialog()
+        Using ppd As New PrintPreviewDialog()
             Try
                 'プレビューダイアログに表示する文書を指定
                 '（PrintDocumentオブジェクト）

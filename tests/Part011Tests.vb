@@ -471,6 +471,29 @@ Public Class Part011Tests
     End Sub
 
     <Fact>
+    Public Sub DarkModeSaveWritesBlackTextAndLeavesTheMemoWhite()
+        Start()
+        Module1.currentMemoPath = MemoFile("A")
+        Module1.DarkMode = True
+        Try
+            Using r As New RichTextBox With {.Text = "night"}
+                r.SelectAll()
+                r.SelectionColor = Color.White
+                Module1.updateMemoSw = True
+                Md暗号化復号化.encryptSub(r)
+                r.Select(0, 1)
+                Assert.Equal(Color.White.ToArgb, r.SelectionColor.ToArgb)
+            End Using
+            Using saved As New RichTextBox With {.Rtf = Md暗号化復号化.CryptFunction(MemoFile("A"))}
+                saved.Select(0, 1)
+                Assert.Equal(Color.Black.ToArgb, saved.SelectionColor.ToArgb)
+            End Using
+        Finally
+            Module1.DarkMode = False
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub NamesTheTreeRefuses()
         WriteMemo("x", "Taken")
         WriteMemo("y", "新しいメモ_3")

@@ -13,6 +13,8 @@ Module Md暗号化復号化
                 Dim n_DM As New LorraRia.DarkMode
                 n_DM.DarkMode_RichTextBox_Sub_2(DarkMode, RTB1)
                 RTB1.SaveFile(cryptWorkfile)
+                ' The file keeps black text; the open memo goes back to the dark mode's white.
+                n_DM.DarkMode_RichTextBox_Sub_1(DarkMode, RTB1)
                 Dim memoDataLen As Integer = CInt(FileLen(cryptWorkfile))
                 ReDim memoData(memoDataLen - 1)
                 Dim fn As Integer = FreeFile()

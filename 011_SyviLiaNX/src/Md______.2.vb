@@ -13,6 +13,8 @@ Module Md暗号化復号化
                 Dim n_DM As New LorraRia.DarkMode
                 n_DM.DarkMode_RichTextBox_Sub_2(DarkMode, RTB1)
                 RTB1.SaveFile(cryptWorkfile)
+                ' The file keeps black text; the open memo goes back to the dark mode's white.
+                n_DM.DarkMode_RichTextBox_Sub_1(DarkMode, RTB1)
                 Dim memoDataLen As Integer = CInt(FileLen(cryptWorkfile))
                 ReDim memoData(memoDataLen - 1)
                 Dim fn As Integer = FreeFile()
@@ -22,6 +24,8 @@ Module Md暗号化復号化
                 For i As Integer = 0 To memoDataLen - 1
                     memoData(i) = CByte(memoData(i) Xor 255)
                 Next
+                ' A Binary open does not cut the file, so a shorter memo would keep the old tail.
+                File.Delete(currentMemoPath)
                 fn = FreeFile()
                 FileOpen(fn, currentMemoPath, OpenMode.Binary, OpenAccess.Write)
                 FilePut(fn, memoData)

@@ -11,7 +11,6 @@ Partial Public Class Form1
     Dim SheetIcon_Normal As Integer = 2
     Dim SheetIcon_FirstOpen As Integer = 3
 
-    Friend pr_TextRtf As New System.Diagnostics.Process
 
 
     Public Sub New(argLinkPath As String)

@@ -8,8 +8,6 @@ Namespace WelroZo.NX
 Partial Public Class Form1
     Inherits Form
 
-    Friend WithEvents CutMenuItem As ToolStripMenuItem
-
     'ツリービュー右クリック
     Private Sub mnSheetAdd_Click(sender As System.Object, e As System.EventArgs) Handles cmSheetAdd.Click
         'ｼｰﾄ追加（ダミーシート）
@@ -168,8 +166,8 @@ Partial Public Class Form1
     End Sub
 
     Private Sub cmSu02_cmSu20_Click(sender As System.Object, e As System.EventArgs) Handles _
-                InputAreas2MenuItem.Click, InputAreas4MenuItem.Click, InputAreas6MenuItem.Click, InputAreas8MenuItem.Click, InputAreas10MenuItem.Click,
-    InputAreas12MenuItem.Click, InputAreas14MenuItem.Click, InputAreas16MenuItem.Click, InputAreas18MenuItem.Click, InputAreas20MenuItem.Click
+                OptionItem02.Click, OptionItem04.Click, OptionItem06.Click, OptionItem08.Click, OptionItem10.Click,
+    OptionItem12.Click, OptionItem14.Click, OptionItem16.Click, OptionItem18.Click, OptionItem20.Click
 
 
         ' Saving must happen before AreaCtr changes, so the areas of the old count are written
@@ -415,7 +413,7 @@ Partial Public Class Form1
 
         '初期化
         cmCopy.Enabled = True
-        CutMenuItem.Enabled = True
+        cmCut.Enabled = True
         cmPaste.Enabled = False
         cmAll_Select.Enabled = True
         cmFont.Enabled = True
@@ -427,7 +425,7 @@ Partial Public Class Form1
 
         '選択範囲がないときは[切り取り]を使用不可能にする
         If objRichText.SelectionLength = 0 Then
-            CutMenuItem.Enabled = False
+            cmCut.Enabled = False
         End If
 
         'クリップボードのデータに応じて[貼り付け]を使用可能にする
@@ -527,7 +525,7 @@ Partial Public Class Form1
         MytbT.Dispose()
     End Sub
 
-    Private Sub mnCut_Click(sender As System.Object, e As System.EventArgs) Handles CutMenuItem.Click
+    Private Sub mnCut_Click(sender As System.Object, e As System.EventArgs) Handles cmCut.Click
         objRichText.Copy()
         objRichText.SelectedRtf = ""                    '好みで
         Dim MytbT As New RichTextBox                    'クリップボードデータから文字列&文字番号を元に文字選択

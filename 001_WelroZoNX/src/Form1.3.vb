@@ -365,6 +365,8 @@ Partial Public Class Form1
 
             ' The new path keeps the last path segment, so a sheet keeps its "sheet_" prefix.
             System.IO.Directory.Move(strCurrentKey, si_F1 & "\" & Path.GetFileName(strCurrentKey))    'シートを移動
+            ' The open sheet, or the category holding it, moved with it: later saves go to its new folder.
+            If (currentSheetPath & "\").StartsWith(strCurrentKey & "\") Then currentSheetPath = si_F1 & "\" & Path.GetFileName(strCurrentKey) & currentSheetPath.Substring(strCurrentKey.Length)
 
             TreeView1.EndUpdate()
             TreeView1.Cursor = Cursors.Default
@@ -429,7 +431,7 @@ Partial Public Class Form1
         End If
 
         'クリップボードのデータに応じて[貼り付け]を使用可能にする
-        Dim d As IDataObject = Clipboard.GetDataObject()
+        Dim d As IDataObject = If(Clipboard.GetDataObject(), New DataObject)   ' Mono gives Nothing for an empty clipboard
         If d.GetDataPresent(DataFormats.Text) Or
             d.GetDataPresent(DataFormats.Rtf) Then
             cmPaste.Enabled = True

@@ -23,7 +23,7 @@ Partial Public Class Form1
         dBox.Clear()
         ' Every numeric .rtf in the sheet is joined in the order Directory.GetFiles returns, with
         ' a line break after each.
-        For Each wFiles In Directory.GetFiles(currentSheetPath)
+        For Each wFiles In Directory.GetFiles(currentSheetPath).OrderBy(Function(p) p, StringComparer.OrdinalIgnoreCase)
             If LCase(Path.GetExtension(wFiles)) = ".rtf" Then
                 If IsNumeric(Path.GetFileNameWithoutExtension(wFiles)) Then
                     '-----------
@@ -255,7 +255,7 @@ Partial Public Class Form1
                 tarNode = nd
             End If
         End If
-        wstr = Directory.GetDirectories(fPath)
+        wstr = Directory.GetDirectories(fPath).OrderBy(Function(p) p, StringComparer.OrdinalIgnoreCase).ToArray()
         For Each di In wstr
             fName = Path.GetFileName(di)
             ' Folders with the "sheet_" prefix become leaf sheets and are not searched further.
@@ -476,7 +476,8 @@ Partial Public Class Form1
         For start = 0 To AreaCtr - 1
             DataGetSub(currentSheetPath & "\" & Strings.Right("000" & backNum + start, 3) & ".rtf", RichTextBox1(start))
             If RichTextBox1(start).Text.EndsWith(vbLf) Then
-                RichTextBox1(start).Text.Remove(RichTextBox1(start).Text.Length - 1, 1)
+                RichTextBox1(start).Select(RichTextBox1(start).TextLength - 1, 1)
+                RichTextBox1(start).SelectedText = ""
                 RichTextBox1(start).AppendText(vbLf)
             End If
             Dim Dark As New LorraRia.DarkMode
@@ -486,7 +487,6 @@ Partial Public Class Form1
         For i = 0 To AreaCtr - 1
             RichTextBox1(i).Visible = True
             RichTextBox1(i).Select(0, 0)
-            RichTextBox1(11).ForeColor = System.Drawing.Color.White
         Next
         Label10.Text = currentPage + 1
         Label11.Text = currentPage + 2
@@ -621,7 +621,7 @@ Partial Public Class Form1
             pageCtr = 0
             RichTextBoxCls2 = New System.Users.RichTextBoxCls2
             RichTextBoxCls2.Clear()
-            For Each wFiles In Directory.GetFiles(currentSheetPath)
+            For Each wFiles In Directory.GetFiles(currentSheetPath).OrderBy(Function(p) p, StringComparer.OrdinalIgnoreCase)
                 If LCase(Path.GetExtension(wFiles)) = ".rtf" Then
                     If IsNumeric(Path.GetFileNameWithoutExtension(wFiles)) Then
                         DataGetSub(wFiles, dBox)

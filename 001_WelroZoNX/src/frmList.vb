@@ -168,7 +168,7 @@ Public Class frmList
             RichTextBox1.ReadOnly = True
             RichTextBox1.Text = ""
 
-            For Each fileNm As String In Directory.GetFiles(currentSheetPath)
+            For Each fileNm As String In Directory.GetFiles(currentSheetPath).OrderBy(Function(p) p, StringComparer.OrdinalIgnoreCase)
                 If LCase(Path.GetExtension(fileNm)) = ".rtf" Then
                     ' The file name must be a whole number, as only numbered entries belong in the
                     ' list.

@@ -227,7 +227,7 @@ Public Class frmSearch
         ' The stop request is only checked when a folder is entered. A sheet_ folder whose files
         ' are already being read is searched to the end.
         If stopFlag = True Then Exit Sub
-        tarray = IO.Directory.GetDirectories(fPath)
+        tarray = IO.Directory.GetDirectories(fPath).OrderBy(Function(p) p, StringComparer.OrdinalIgnoreCase).ToArray()
         For Each kmfName In tarray
             ' A folder named sheet_... holds the phrase files and is not descended into. Any other
             ' folder is walked recursively.
@@ -247,7 +247,7 @@ Public Class frmSearch
         Dim punFiles() As String
         Dim iFiles As String
         tsStatusLabel1.Text = Path.GetFileName(f1) & "を検索中です"
-        punFiles = IO.Directory.GetFiles(f1)
+        punFiles = IO.Directory.GetFiles(f1).OrderBy(Function(p) p, StringComparer.OrdinalIgnoreCase).ToArray()
         For Each iFiles In punFiles
             ' Only files whose name is a number and whose extension is ".rtf" are searched, for
             ' example 1.rtf.

@@ -27,9 +27,12 @@ Public Module MonoRtf
     ''' and a copied line pastes with a break. That \par is dropped.
     ''' </summary>
     Private Sub GenerateRTF(end_line As Object, end_pos As Integer, ByRef __result As StringBuilder)
-        Dim lineText = CType(end_line.GetType().GetField("text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(end_line), StringBuilder)
+        Dim field = Function(name As String) end_line.GetType().GetField(name, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(end_line)
         Dim tail As String = "\par" & Environment.NewLine & "}" & Environment.NewLine
-        If end_pos >= lineText.Length AndAlso __result.ToString().EndsWith(tail) Then __result.Remove(__result.Length - tail.Length, 4 + Environment.NewLine.Length)
+        ' Mono writes that \par when the text taken reaches the line's end and the line is not wrapped (LineEnding.Wrap = 1).
+        If end_pos >= CType(field("text"), StringBuilder).Length AndAlso CInt(field("ending")) <> 1 AndAlso __result.ToString().EndsWith(tail) Then
+            __result.Remove(__result.Length - tail.Length, 4 + Environment.NewLine.Length)
+        End If
     End Sub
 
     ''' <summary>Appends text with every character past ASCII as \uN? (N a signed 16-bit number).</summary>

@@ -23,8 +23,8 @@ Public Module MonoRtf
 
     ''' <summary>
     ''' Mono also ends what it writes with \par when the text taken ends where a line ends, though that
-    ''' line's break is not part of the text: its reader then adds a line break at every save and load,
-    ''' and a copied line pastes with a break. That \par is dropped.
+    ''' line's break is not part of the text: its reader then adds a line break at every save and load.
+    ''' That \par is dropped.
     ''' </summary>
     Private Sub GenerateRTF(end_line As Object, end_pos As Integer, ByRef __result As StringBuilder)
         Dim field = Function(name As String) end_line.GetType().GetField(name, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(end_line)

@@ -237,7 +237,7 @@ Public Class Part001Tests
     Public Sub TheEditorGetsTheWholeSheetInAreaOrder()
         Sheet("季節", "春", "010", "三", "000", "一", "001", "二")
         SaveSetting("WelroZo.NP", "Startup", "EditorType", "1")
-        Dim file As String = Nothing
+        Dim written As String = Nothing
         Notebook(Sub(f)
                      Pick(f, "季節", "春")
                      ' Mono opens no document with Process.Start (Win32Exception "Access denied"), once the file is written.
@@ -245,10 +245,13 @@ Public Class Part001Tests
                          ClickTool(f, "tsEditor")
                      Catch ex As TargetInvocationException
                      End Try
-                     file = CStr(Member(f, "DataFile"))
+                     written = CStr(Member(f, "DataFile"))
                  End Sub)
-        Assert.EndsWith(".rtf", file)
-        Assert.Equal("一" & vbLf & "二" & vbLf & "三" & vbLf, AreaText(file))
+        Assert.EndsWith(".rtf", written)
+        Dim text As String = AreaText(written)
+        File.Delete(written)
+        File.Delete(Path.ChangeExtension(written, ".tmp"))
+        Assert.Equal("一" & vbLf & "二" & vbLf & "三" & vbLf, text)
     End Sub
 
     <Fact>

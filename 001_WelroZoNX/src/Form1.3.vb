@@ -8,8 +8,6 @@ Namespace WelroZo.NX
 Partial Public Class Form1
     Inherits Form
 
-    Friend WithEvents CutMenuItem As ToolStripMenuItem
-
     'ツリービュー右クリック
     Private Sub mnSheetAdd_Click(sender As System.Object, e As System.EventArgs) Handles cmSheetAdd.Click
         'ｼｰﾄ追加（ダミーシート）
@@ -168,8 +166,8 @@ Partial Public Class Form1
     End Sub
 
     Private Sub cmSu02_cmSu20_Click(sender As System.Object, e As System.EventArgs) Handles _
-                InputAreas2MenuItem.Click, InputAreas4MenuItem.Click, InputAreas6MenuItem.Click, InputAreas8MenuItem.Click, InputAreas10MenuItem.Click,
-    InputAreas12MenuItem.Click, InputAreas14MenuItem.Click, InputAreas16MenuItem.Click, InputAreas18MenuItem.Click, InputAreas20MenuItem.Click
+                OptionItem02.Click, OptionItem04.Click, OptionItem06.Click, OptionItem08.Click, OptionItem10.Click,
+    OptionItem12.Click, OptionItem14.Click, OptionItem16.Click, OptionItem18.Click, OptionItem20.Click
 
 
         ' Saving must happen before AreaCtr changes, so the areas of the old count are written
@@ -367,6 +365,8 @@ Partial Public Class Form1
 
             ' The new path keeps the last path segment, so a sheet keeps its "sheet_" prefix.
             System.IO.Directory.Move(strCurrentKey, si_F1 & "\" & Path.GetFileName(strCurrentKey))    'シートを移動
+            ' The open sheet, or the category holding it, moved with it: later saves go to its new folder.
+            If (currentSheetPath & "\").StartsWith(strCurrentKey & "\") Then currentSheetPath = si_F1 & "\" & Path.GetFileName(strCurrentKey) & currentSheetPath.Substring(strCurrentKey.Length)
 
             TreeView1.EndUpdate()
             TreeView1.Cursor = Cursors.Default
@@ -415,7 +415,7 @@ Partial Public Class Form1
 
         '初期化
         cmCopy.Enabled = True
-        CutMenuItem.Enabled = True
+        cmCut.Enabled = True
         cmPaste.Enabled = False
         cmAll_Select.Enabled = True
         cmFont.Enabled = True
@@ -427,11 +427,11 @@ Partial Public Class Form1
 
         '選択範囲がないときは[切り取り]を使用不可能にする
         If objRichText.SelectionLength = 0 Then
-            CutMenuItem.Enabled = False
+            cmCut.Enabled = False
         End If
 
         'クリップボードのデータに応じて[貼り付け]を使用可能にする
-        Dim d As IDataObject = Clipboard.GetDataObject()
+        Dim d As IDataObject = If(Clipboard.GetDataObject(), New DataObject)   ' Mono gives Nothing for an empty clipboard
         If d.GetDataPresent(DataFormats.Text) Or
             d.GetDataPresent(DataFormats.Rtf) Then
             cmPaste.Enabled = True
@@ -527,7 +527,7 @@ Partial Public Class Form1
         MytbT.Dispose()
     End Sub
 
-    Private Sub mnCut_Click(sender As System.Object, e As System.EventArgs) Handles CutMenuItem.Click
+    Private Sub mnCut_Click(sender As System.Object, e As System.EventArgs) Handles cmCut.Click
         objRichText.Copy()
         objRichText.SelectedRtf = ""                    '好みで
         Dim MytbT As New RichTextBox                    'クリップボードデータから文字列&文字番号を元に文字選択

@@ -34,6 +34,9 @@ Partial Public Class frmBrightDark
 
     Private RRdata(255), GGdata(255), BBdata(255) As Long
     Private GRdata(255) As Long
+    Private MAX As Long                     'ヒストグラムの最大度数
+    Private HistType() As String            'ヒストグラム表示の種類（CheckBox1～4）
+    Private StartPoint As Point             'ドラッグ移動の開始点
 
     Public ReadOnly Property updateLink As Boolean         '変更が行われた時
         Get
@@ -709,6 +712,99 @@ Partial Public Class frmBrightDark
         AddHandler TrackBar2.Scroll, AddressOf TrackBar3_Scroll
         AddHandler TrackBar2.ValueChanged, AddressOf TrackBar3_ValueChanged
     End Sub
+
+#Region "画像の調整"
+    ' Each adjustment is a colour matrix on R, G and B: channel c becomes
+    ' m(c,0)*R + m(c,1)*G + m(c,2)*B + m(c,3), rounded and kept within 0-255; alpha stays.
+    ' Luminance uses the weights of the histogram (0.299, 0.587, 0.114).
+    Private Shared ReadOnly LumW() As Single = {0.299F, 0.587F, 0.114F}
+
+    '色調（彩度）: s = 1.0 leaves the photo as it is, 3.0 triples each colour's distance from its grey
+    Friend Shared Function ChangeSaturation(img As Image, s As Single) As Image
+        Dim m(2, 3) As Single
+        For c As Integer = 0 To 2
+            For k As Integer = 0 To 2
+                m(c, k) = (1 - s) * LumW(k) + If(c = k, s, 0)
+            Next
+        Next
+        Return ColorMatrixImage(img, m)
+    End Function
+
+    'コントラスト: 0-50 stretches each channel away from the middle grey 128 by (100 + value) / 100
+    Friend Shared Function AdjustContrast(img As Image, value As Integer) As Image
+        Dim f As Single = (100 + value) / 100.0F
+        Dim m(2, 3) As Single
+        For c As Integer = 0 To 2
+            m(c, c) = f
+            m(c, 3) = 128 * (1 - f)
+        Next
+        Return ColorMatrixImage(img, m)
+    End Function
+
+    '明るさ: -100 to 100 is added to each channel
+    Friend Shared Function AdjustBrightness(img As Image, value As Integer) As Image
+        Dim m(2, 3) As Single
+        For c As Integer = 0 To 2
+            m(c, c) = 1
+            m(c, 3) = value
+        Next
+        Return ColorMatrixImage(img, m)
+    End Function
+
+    '色合い: each channel is multiplied by its factor (1.0 = as it is)
+    Friend Shared Function CreateColorCorrectedImage(img As Image, r As Single, g As Single, b As Single) As Image
+        Dim m(2, 3) As Single
+        m(0, 0) = r
+        m(1, 1) = g
+        m(2, 2) = b
+        Return ColorMatrixImage(img, m)
+    End Function
+
+    'モノクロ: 1.0 leaves the photo as it is, 0.5 makes it fully grey; between, the two are mixed
+    Friend Shared Function CreateGrayscaleImage(img As Image, f As Single) As Image
+        Dim grey(,) As Single = {{LumW(0), LumW(1), LumW(2)}, {LumW(0), LumW(1), LumW(2)}, {LumW(0), LumW(1), LumW(2)}}
+        Return ColorMatrixImage(img, MixMatrix(grey, f))
+    End Function
+
+    'セピア調: as the grey, with the sepia tone matrix
+    Friend Shared Function CreateSepiatoneImage(img As Image, f As Single) As Image
+        Dim sepia(,) As Single = {{0.393F, 0.769F, 0.189F}, {0.349F, 0.686F, 0.168F}, {0.272F, 0.534F, 0.131F}}
+        Return ColorMatrixImage(img, MixMatrix(sepia, f))
+    End Function
+
+    ' The weight of the effect is (1 - f) * 2: f = 1.0 gives the photo, f = 0.5 the effect alone.
+    Private Shared Function MixMatrix(effect(,) As Single, f As Single) As Single(,)
+        Dim t As Single = Math.Max(0, Math.Min(1, (1 - f) * 2))
+        Dim m(2, 3) As Single
+        For c As Integer = 0 To 2
+            For k As Integer = 0 To 2
+                m(c, k) = t * effect(c, k) + If(c = k, 1 - t, 0)
+            Next
+        Next
+        Return m
+    End Function
+
+    Private Shared Function ColorMatrixImage(img As Image, m(,) As Single) As Image
+        Dim bmp As Bitmap = CType(img, Bitmap).Clone(New Rectangle(0, 0, img.Width, img.Height), Imaging.PixelFormat.Format32bppArgb)
+        Dim bmpData As Imaging.BitmapData = bmp.LockBits(New Rectangle(0, 0, bmp.Width, bmp.Height),
+            Imaging.ImageLockMode.ReadWrite, Imaging.PixelFormat.Format32bppArgb)
+        Dim px(bmpData.Stride * bmp.Height - 1) As Byte
+        Runtime.InteropServices.Marshal.Copy(bmpData.Scan0, px, 0, px.Length)
+        For y As Integer = 0 To bmp.Height - 1
+            For i As Integer = y * bmpData.Stride To y * bmpData.Stride + bmp.Width * 4 - 1 Step 4
+                ' 32bppArgb is stored B, G, R, A.
+                Dim r As Integer = px(i + 2), g As Integer = px(i + 1), b As Integer = px(i)
+                For c As Integer = 0 To 2
+                    Dim v As Single = m(c, 0) * r + m(c, 1) * g + m(c, 2) * b + m(c, 3)
+                    px(i + 2 - c) = CByte(Math.Max(0, Math.Min(255, Math.Round(v))))
+                Next
+            Next
+        Next
+        Runtime.InteropServices.Marshal.Copy(px, 0, bmpData.Scan0, px.Length)
+        bmp.UnlockBits(bmpData)
+        Return bmp
+    End Function
+#End Region
 
 End Class
 End Namespace

@@ -341,11 +341,11 @@ Public Class frmPhotoFrame
                         ' ".jpeg" and any other extension go to the Save without a format.
                         Select Case IO.Path.GetExtension(PathArray(j)).ToLower
                             Case ".jpg"
-                                srtSmall.Save(PathArray(j), System.Drawing.Imaging.ImageFormat.Jpeg)
+                                srtSmall.Save(PathArray(j).Replace("\", IO.Path.DirectorySeparatorChar), System.Drawing.Imaging.ImageFormat.Jpeg)
                             Case ".png"
-                                srtSmall.Save(PathArray(j), System.Drawing.Imaging.ImageFormat.Png)
+                                srtSmall.Save(PathArray(j).Replace("\", IO.Path.DirectorySeparatorChar), System.Drawing.Imaging.ImageFormat.Png)
                             Case Else
-                                srtSmall.Save(PathArray(j))
+                                srtSmall.Save(PathArray(j).Replace("\", IO.Path.DirectorySeparatorChar))
                         End Select
 
 

@@ -22,8 +22,6 @@ Module Module1
     Public xmlVideoRoot As XmlElement
 
     Public tempImage As Image
-    Public SelectedPath As String
-    Public TargetPath As String
     Public DarkMode As Boolean
 
     Public videoNameArray() As String = Nothing

@@ -435,7 +435,7 @@ Public Class frmVideoList
                     If IO.Path.GetExtension(imgFNameArray(k)).ToLower = ".jpg" Then
                         Call SaveImageSub(PictureBox1(k).Image, (vInfoFolder & "\" & imgFNameArray(k)))
                     ElseIf IO.Path.GetExtension(imgFNameArray(k)).ToLower = ".png" Then
-                        PictureBox1(k).Image.Save((vInfoFolder & "\" & imgFNameArray(k)), ImageFormat.Png)
+                        PictureBox1(k).Image.Save((vInfoFolder & "\" & imgFNameArray(k)).Replace("\", IO.Path.DirectorySeparatorChar), ImageFormat.Png)
                     End If
                 Next
 
@@ -1020,7 +1020,7 @@ Public Class frmVideoList
             Dim encoderParams As New System.Drawing.Imaging.EncoderParameters()
             encoderParams.Param(0) = New System.Drawing.Imaging.EncoderParameter( _
                 System.Drawing.Imaging.Encoder.Quality, CType(picQuality, Long))
-            objImage.Save(photoFilePath, ImageCodec, encoderParams)
+            objImage.Save(photoFilePath.Replace("\", IO.Path.DirectorySeparatorChar), ImageCodec, encoderParams)
         Else
             MsgBox("Jpegのエンコーダが存在しないため保存することができません。" & vbCrLf & photoFilePath,
                    MsgBoxStyle.Critical + MsgBoxStyle.Question + MsgBoxStyle.MsgBoxSetForeground, "徒然Diary.NX")

@@ -10,6 +10,7 @@ Imports System.Environment
 Imports System.Xml
 Imports LorraRia
 Imports TRZR_Help.NX
+Imports TRZR_LinkFile.NX
 Namespace EvriZo.NX
 
 Public Class frmVideoRepair
@@ -309,7 +310,7 @@ Public Class frmVideoRepair
                         If DataGridView1(4, rCtr).Value.Substring(0, TargetPath.Length) = TargetPath Then
                             ' The backslash check makes TargetPath match only a whole folder:
                             ' "D:\Video" marks "D:\Video\a.mp4" but not "D:\Videos\a.mp4".
-                            If DataGridView1(4, rCtr).Value.Substring(TargetPath.Length, 1) = "\" Then
+                            If DataGridView1(4, rCtr).Value.Substring(TargetPath.Length, 1) = IO.Path.DirectorySeparatorChar Then
                                 DataGridView1(0, rCtr).Style.BackColor = Color.DodgerBlue
                                 DataGridView1(1, rCtr).Style.BackColor = Color.DodgerBlue
                                 DataGridView1(2, rCtr).Style.BackColor = Color.DodgerBlue

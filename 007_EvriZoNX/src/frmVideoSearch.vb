@@ -383,7 +383,7 @@ Public Class frmVideoSearch
                 Try
                     ' A thumbnail that cannot be loaded is replaced by the loadFail resource, so
                     ' one bad file does not stop the search.
-                    PictureBox1(tKensu).Image = New Bitmap(vInfoFolder + "\" + imgFNameArray(ii))
+                    PictureBox1(tKensu).Image = New Bitmap((vInfoFolder + "\" + imgFNameArray(ii)).Replace("\", IO.Path.DirectorySeparatorChar))
                 Catch ex As Exception
                     PictureBox1(tKensu).Image = My.Resources.loadFail
                 End Try

@@ -30,13 +30,7 @@ Public Class Part003Tests
         MakePhoto(Path.Combine(Src, "a.jpg"), 2000, 1500, Color.Red, ImageFormat.Jpeg)
         MakePhoto(Path.Combine(Src, "b.png"), 600, 800, Color.Blue, ImageFormat.Png)
         MakePhoto(Path.Combine(Src, "sub", "c.gif"), 640, 480, Color.Lime, ImageFormat.Gif)
-        AddHandler Boxes.Tick, Sub()
-                                   For Each m In Application.OpenForms.OfType(Of Form)().Where(Function(x) x.GetType().Name = "MessageBoxForm" AndAlso x.Visible).ToList()
-                                       Messages.Add(CStr(m.GetType().GetField("msgbox_text", Hidden).GetValue(m)))
-                                       m.DialogResult = DialogResult.Yes
-                                   Next
-                               End Sub
-        Boxes.Start()
+        AnswerYes(Boxes, Messages)
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
@@ -74,43 +68,6 @@ Public Class Part003Tests
         RemoveHandler Application.Idle, h
         diary.Close()
         If err IsNot Nothing Then Throw New Exception(err.Message, err)
-    End Sub
-
-    ''' <summary>Runs act on the first visible form of type T (that pick takes) once the message loop is idle.</summary>
-    Private Shared Function OnShown(Of T As Form)(act As Action(Of T), Optional pick As Func(Of T, Boolean) = Nothing) As EventHandler
-        Dim h As EventHandler = Nothing
-        h = Sub()
-                Dim f = Application.OpenForms.OfType(Of T)().FirstOrDefault(Function(x) x.Visible AndAlso (pick Is Nothing OrElse pick(x)))
-                If f Is Nothing Then Return
-                RemoveHandler Application.Idle, h
-                act(f)
-            End Sub
-        AddHandler Application.Idle, h
-        Return h
-    End Function
-
-    Private Shared Sub WaitFor(cond As Func(Of Boolean))
-        Dim until = Date.Now.AddSeconds(5)
-        Do Until cond() OrElse Date.Now > until
-            Application.DoEvents()
-            Threading.Thread.Sleep(10)
-        Loop
-        Assert.True(cond())
-    End Sub
-
-    Private Shared Function Field(f As Object, name As String) As Object
-        Return f.GetType().GetField(name, Hidden).GetValue(f)
-    End Function
-
-    ''' <summary>Calls one of the window's event handlers as its event would.</summary>
-    Private Shared Sub Raise(f As Form, handler As String, sender As Object, e As EventArgs)
-        f.GetType().GetMethod(handler, Hidden).Invoke(f, {sender, e})
-    End Sub
-
-    ''' <summary>A click on a tool strip button (Mono's PerformClick doesn't raise the strip's ItemClicked).</summary>
-    Private Shared Sub ClickItem(f As Form, name As String)
-        Dim strip = CType(f.Controls.Find("ToolStrip1", True)(0), ToolStrip)
-        Raise(f, "ToolStrip1_ItemClicked", strip, New ToolStripItemClickedEventArgs(strip.Items(name)))
     End Sub
 
     ''' <summary>A left click on the folder's node in the tree: its photos are listed.</summary>

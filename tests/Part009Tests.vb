@@ -69,27 +69,6 @@ Public Class Part009Tests
         If err IsNot Nothing Then Throw New Exception(err.Message, err)
     End Sub
 
-    ''' <summary>Runs act on the first visible form of type T (that pick takes) once the message loop is idle.</summary>
-    Private Shared Sub OnShown(Of T As Form)(act As Action(Of T), Optional pick As Func(Of T, Boolean) = Nothing)
-        Dim h As EventHandler = Nothing
-        h = Sub()
-                Dim f = Application.OpenForms.OfType(Of T)().FirstOrDefault(Function(x) x.Visible AndAlso (pick Is Nothing OrElse pick(x)))
-                If f Is Nothing Then Return
-                RemoveHandler Application.Idle, h
-                act(f)
-            End Sub
-        AddHandler Application.Idle, h
-    End Sub
-
-    Private Shared Sub WaitFor(cond As Func(Of Boolean), Optional seconds As Double = 3)
-        Dim until = Date.Now.AddSeconds(seconds)
-        Do Until cond() OrElse Date.Now > until
-            Application.DoEvents()
-            Threading.Thread.Sleep(10)
-        Loop
-        Assert.True(cond())
-    End Sub
-
     ''' <summary>A tool strip or status strip item of the viewer by name.</summary>
     Private Shared Function Item(f As Form, name As String) As ToolStripItem
         Return f.Controls.OfType(Of ToolStrip).Select(Function(s) s.Items(name)).First(Function(i) i IsNot Nothing)

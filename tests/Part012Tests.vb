@@ -75,6 +75,43 @@ Public Class Part012Tests
         GetType(ToolStrip).GetMethod("OnItemClicked", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(item.Owner, {New ToolStripItemClickedEventArgs(item)})
     End Sub
 
+    ''' <summary>The day popup (005 FrmPopup) a viewer opened, once it has grown to its size.</summary>
+    Private Shared Function Popup() As LordaDor.NX.FrmPopup
+        Dim p = Application.OpenForms.OfType(Of LordaDor.NX.FrmPopup).Single()
+        Dim limit As Date = Now.AddSeconds(5)
+        Do Until Field(Of ToolStrip)(p, "ToolStrip1").Visible OrElse Now > limit
+            Pump(50)
+        Loop
+        Return p
+    End Function
+
+    Private Shared Function Body(p As Form) As String
+        Return Field(Of RichTextBox)(p, "RichTextBox1").Text
+    End Function
+
+    ''' <summary>A left click on the cell, as the viewer's grid handler gets it.</summary>
+    Private Shared Sub ClickCell(f As Form, grid As DataGridView, col As Integer, row As Integer)
+        Dim r As Rectangle = grid.GetCellDisplayRectangle(col, row, False)
+        f.GetType().GetMethod(grid.Name & "_MouseClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(f, {grid, New MouseEventArgs(MouseButtons.Left, 1, r.X + 2, r.Y + 2, 0)})
+    End Sub
+
+    ''' <summary>Searches all the diaries for words.</summary>
+    Private Shared Sub Search(f As Form, words As String)
+        Field(Of CheckBox)(f, "CheckBox2").Checked = True
+        Field(Of ComboBox)(f, "Combo1").Text = words
+        Field(Of Button)(f, "SearchBtn").PerformClick()
+    End Sub
+
+    ''' <summary>Right-clicks the search result at text and returns the item of the menu it offers.</summary>
+    Private Shared Function RightClick(f As Form, text As String, item As String) As ToolStripMenuItem
+        Dim box = Field(Of RichTextBox)(f, "RichTextBox1")
+        Dim p As Point = box.GetPositionFromCharIndex(box.Text.IndexOf(text))
+        f.GetType().GetMethod("RichTextBox1_MouseUp", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(f, {box, New MouseEventArgs(MouseButtons.Right, 1, p.X + 2, p.Y + 2, 0)})
+        Dim menu = Field(Of ToolStripMenuItem)(f, item)
+        menu.Owner.Hide()
+        Return menu
+    End Function
+
     ''' <summary>Clicks the button (message box, dialog) whose caption is text.</summary>
     Private Shared Sub Press(f As Form, text As String)
         Ctl(Of Button)(f).First(Function(b) b.Text.Replace("&", "") = text).PerformClick()
@@ -86,10 +123,14 @@ Public Class Part012Tests
         Press(f, "Save")
     End Sub
 
+    Private Shared Function Shown(f As Form) As Boolean
+        Return CBool(GetType(Form).GetField("shown_raised", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(f))
+    End Function
+
     ''' <summary>
     ''' Clicks the diary's menu item or ToolStrip3 button. The viewers show themselves modally, so each
-    ''' step runs from a timer on the next window that opens (the viewer, then the dialogs it opens,
-    ''' message boxes included); a window still open after its step is closed.
+    ''' step runs from a timer on the next window that has been shown (the viewer, then the dialogs it
+    ''' opens, message boxes included); a window still open after its step is closed.
     ''' </summary>
     Private Sub Open(item As String, ParamArray steps() As Action(Of Form))
         Dim queue As New Queue(Of Action(Of Form))(steps)
@@ -101,7 +142,7 @@ Public Class Part012Tests
                   Dim tm As New Windows.Forms.Timer With {.Interval = 300}
                   timers.Add(tm)
                   AddHandler tm.Tick, Sub()
-                                          Dim f As Form = Application.OpenForms.Cast(Of Form).LastOrDefault(Function(x) x.Visible AndAlso Not seen.Contains(x))
+                                          Dim f As Form = Application.OpenForms.Cast(Of Form).LastOrDefault(Function(x) x.Visible AndAlso Shown(x) AndAlso Not seen.Contains(x))
                                           If f Is Nothing OrElse queue.Count = 0 OrElse err IsNot Nothing Then Return
                                           seen.Add(f)
                                           tm.Stop()
@@ -274,16 +315,10 @@ Public Class Part012Tests
                 Field(Of Button)(f, "SearchBtn").PerformClick()
                 Assert.Equal({#11/5/2025#, #12/1/2026#, #12/3/2026#}, Field(Of Date())(f, "DateArray"))
                 Assert.Equal("apples pears" & vbTab & "pears" & vbTab & "river", GetSetting("TALNOREL_Diary.NP", "Search", "SString"))
-                ' A right click on a day's result reads the date of the "□ yyyy/MM/dd" heading above it
-                ' (given here as plain text: the result pages pass through RTF, where Mono loses "□").
-                Dim box = Field(Of RichTextBox)(f, "RichTextBox1")
-                box.Text = "□ 2026/12/01 (火)" & vbLf & "Bought apples" & vbLf & "□ 2026/12/03 (木)" & vbLf & "Apples again"
+                ' A right click on a day's result reads the date of the "□ yyyy/MM/dd" heading above it.
                 Field(Of ComboBox)(f, "Combo2").SelectedIndex = 1
-                Dim p As Point = box.GetPositionFromCharIndex(box.Text.IndexOf("again"))
-                f.GetType().GetMethod("RichTextBox1_MouseUp", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(f, {box, New MouseEventArgs(MouseButtons.Right, 1, p.X + 2, p.Y + 2, 0)})
-                Dim jump = Field(Of ToolStripMenuItem)(f, "cmJumpToInput")
+                Dim jump = RightClick(f, "again", "cmJumpToInput")
                 Assert.Equal("2026/12/03の入力画面を開く", jump.Text)
-                jump.Owner.Hide()
                 ClickItem(jump)
             End Sub)
         Assert.Equal(#12/3/2026#, Picker.Value.Date)
@@ -294,9 +329,7 @@ Public Class Part012Tests
         Diary(#12/1/2026#, "Bought apples")
         Open("全文検索",
             Sub(f)
-                Field(Of CheckBox)(f, "CheckBox2").Checked = True
-                Field(Of ComboBox)(f, "Combo1").Text = "apples"
-                Field(Of Button)(f, "SearchBtn").PerformClick()
+                Search(f, "apples")
                 Dim doc = Field(Of Printing.PrintDocument)(f, "PrintDocument1")
                 Dim preview As New Printing.PreviewPrintController
                 doc.PrintController = preview
@@ -335,6 +368,133 @@ Public Class Part012Tests
             Sub(viewer)
                 Assert.Equal("2025/12/14", Field(Of ToolStripStatusLabel)(viewer, "SsLabel0").Text)
                 Assert.Equal(1, Field(Of Integer)(viewer, "cmdStartIndex"))
+            End Sub)
+    End Sub
+
+    ' ---- The day popup (005) and the links (016) the viewers open ----
+
+    <Fact>
+    Public Sub TableView_DayClicked_OpensItsPopup_WhoseNextStepsTheTable()
+        Diary(#12/14/2026#, "topics:This year" & vbLf & "Walk by the river")
+        Diary(#12/15/2026#, "Rain all day")
+        SaveSetting("TALNOREL_Diary.NP", "TableView", "tableViewNensu", "3")
+        Open("テーブルビューア",
+            Sub(f)
+                Pump(1800)
+                Dim grid = Field(Of DataGridView)(f, "DataGridView1")
+                ClickCell(f, grid, 5, 13)
+                Dim p = Popup()
+                Assert.Same(f, p.Owner)
+                Assert.Equal(#12/14/2026#, p.PopupDate)
+                Assert.StartsWith("Walk by the river", Body(p))
+                ClickItem(Field(Of ToolStripItem)(p, "tsNext"))
+                Assert.Equal(#12/15/2026#, p.PopupDate)
+                Assert.StartsWith("Rain all day", Body(p))
+                Assert.Equal(Color.Honeydew, grid(4, 14).Style.BackColor)
+                ' The viewer stays locked until its popup closes.
+                Assert.False(Field(Of ToolStrip)(f, "ToolStrip1").Enabled)
+                p.Close()
+                Assert.True(Field(Of ToolStrip)(f, "ToolStrip1").Enabled)
+            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub BatchView_PageClicked_OpensItsPopup_WhoseNextStepsTheRows()
+        Diary(#12/3/2026#, "topics:Market" & vbLf & "Bought pears" & vbLf & "=====###%%%1" & vbLf & "Second page note")
+        Diary(#12/4/2026#, "First page" & vbLf & "=====###%%%1" & vbLf & "Fourth day page two")
+        Open("バッチビューア",
+            Sub(f)
+                ClickCell(f, Field(Of DataGridView)(f, "DataGridViewEx1"), 2, 2)
+                Dim p = Popup()
+                Assert.Equal(#12/3/2026#, p.PopupDate)
+                Assert.StartsWith("Second page note", Body(p))
+                ClickItem(Field(Of ToolStripItem)(p, "tsNext"))
+                Assert.Equal({3, 4}, {Field(Of Integer)(f, "RowIdx"), p.PopupDate.Day})
+                Assert.StartsWith("Fourth day page two", Body(p))
+                p.Close()
+            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub WeatherView_DayClicked_OpensItsPopup_WhoseNextStepsTheCalendar()
+        Weather(#12/14/2026#, 3, "2", "9", "")
+        Diary(#12/14/2026#, "Cold wind")
+        Diary(#12/15/2026#, "Snow")
+        Open("お天気ビューア",
+            Sub(f)
+                Pump(500)
+                Dim boxes = Field(Of PictureBox())(f, "WPicBox")
+                f.GetType().GetMethod("WPicBox_MouseClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(f, {boxes(42 + 2 + 13), New MouseEventArgs(MouseButtons.Left, 1, 2, 2, 0)})
+                Dim p = Popup()
+                Assert.Equal(#12/14/2026#, p.PopupDate)
+                Assert.StartsWith("Cold wind", Body(p))
+                ClickItem(Field(Of ToolStripItem)(p, "tsNext"))
+                Assert.Equal(#12/15/2026#, p.PopupDate)
+                Assert.StartsWith("Snow", Body(p))
+                Assert.Equal(Color.Honeydew, boxes(42 + 2 + 14).BackColor)
+                p.Close()
+            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub Search_HitOpensItsPopup_WhoseBackStepsTheHitDays()
+        Diary(#12/1/2026#, "Bought apples")
+        Diary(#12/2/2026#, "No fruit")
+        Diary(#12/3/2026#, "Apples again")
+        Open("全文検索",
+            Sub(f)
+                Search(f, "apples")
+                ClickItem(RightClick(f, "again", "cmPopup"))
+                Dim p = Popup()
+                Assert.Equal(#12/3/2026#, p.PopupDate)
+                Assert.StartsWith("Apples again", Body(p))
+                ClickItem(Field(Of ToolStripItem)(p, "tsBack"))
+                Assert.Equal(#12/1/2026#, p.PopupDate)
+                Assert.StartsWith("Bought apples", Body(p))
+                p.Close()
+            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub Search_HitIsFiledInTheFavourites()
+        Diary(#12/3/2026#, "Apples again")
+        File.WriteAllText(Root & "favoriteXmlFile.xml", "<?xml version='1.0' encoding='shift_jis'?><お気に入りRoot><Title ID=""Fruit"" /></お気に入りRoot>", Sjis)
+        Open("全文検索",
+            Sub(f)
+                Field(Of ComboBox)(f, "Combo2").SelectedIndex = 2
+                Search(f, "apples")
+                ClickItem(RightClick(f, "again", "cmFavorite1"))
+            End Sub,
+            Sub(fav)
+                Dim tree = Field(Of TreeView)(fav, "TreeView1")
+                tree.SelectedNode = tree.Nodes(0).Nodes(0)
+                ClickItem(Field(Of ToolStripItem)(fav, "TsFavoriteAdd"))
+            End Sub,
+            Sub(title)
+                Field(Of TextBox)(title, "TextBox1").Text = "Apples"
+                Field(Of Button)(title, "OkBtn").PerformClick()
+            End Sub,
+            Sub(msg) Press(msg, "Yes"))
+        Assert.Matches("<Title ID=""Fruit"">\s*<Date ID=""20261203#1"">2026/12/03#1 Apples</Date>", File.ReadAllText(Root & "favoriteXmlFile.xml", Sjis))
+    End Sub
+
+    <Fact>
+    Public Sub NoteView_DaysLinkMenu_OpensADateLinkInThePopup()
+        Diary(#12/14/2025#, "A year ago")
+        Directory.CreateDirectory(Root & "FileLinkFolder")
+        File.WriteAllText(Root & "FileLinkFolder/20261214.txt", "diary" & vbTab & "去年" & vbTab & "2025/12/14", Sjis)
+        Open("ノートビューア",
+            Sub(f)
+                Pump(1500)
+                f.GetType().GetMethod("PictureBox2_Click", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(f, {Field(Of PictureBox())(f, "PictureBox2")(1), EventArgs.Empty})
+                Dim link = Field(Of ToolStripMenuItem)(f, "cmLink1")
+                Assert.Equal("去年：2025/12/14", link.Text)
+                link.Owner.Hide()
+                link.PerformClick()
+            End Sub,
+            Sub(p)
+                Assert.Equal(#12/14/2025#, CType(p, LordaDor.NX.FrmPopup).PopupDate)
+                Assert.StartsWith("A year ago", Body(p))
             End Sub)
     End Sub
 

@@ -13,6 +13,7 @@ Public Class Part016Tests
     Private Const Flags As BindingFlags = BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance
     Private root, data, links As String
     Private failure As Exception
+    Private popupOwner As Form, popupSeen As String
 
     Public Sub New()
         root = Path.Combine(Path.GetTempPath(), Path.GetRandomFileName()) & Path.DirectorySeparatorChar
@@ -56,16 +57,14 @@ Public Class Part016Tests
         File.WriteAllText(script, "#!/bin/sh" & vbLf & "touch '" & marker & "'" & vbLf)
         Process.Start("chmod", "+x " & script).WaitForExit()
         Link("20240105", "diary", "去年の今日", "2023/01/05", "file", "script", script)
+        Page("20230105", "Snow in the garden")
         Using d As Form1 = Diary(#1/5/2024#)
             Dim lbl As LinkLabel() = Member(d, "LinkLabel1")
-            Dim owner As Form = Nothing
-            WhenShown(Of LordaDor.NX.FrmPopup)(Sub(p)
-                                                   owner = p.Owner
-                                                   p.Close()
-                                               End Sub)
+            WhenPopupShown()
             ClickLink(lbl(0))
             Rethrow()
-            Assert.Same(d, owner)
+            Assert.Same(d, popupOwner)
+            Assert.Equal("2023/01/05 Snow in the garden", popupSeen)
             ' The popup keeps its size under its kind's own key.
             Assert.NotEqual("", GetSetting("TALNOREL_Diary.NP", "Popup", "meBound10", ""))
             ClickLink(lbl(1))
@@ -91,6 +90,18 @@ Public Class Part016Tests
                    Assert.NotEqual(Color.LightGray, g(2, 0).Style.BackColor)
                    Assert.Equal("2件がヒットしました", Tool(s, "TsLabel1").Text)
                End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub SearchOpensADiaryLinksDayInThePopup()
+        Link("20240105", "diary", "凧揚げ", "2022/01/05")
+        Page("20220105", "Kites over the river")
+        WhenPopupShown()
+        Search(Sub(s)
+                   Find(s, "RadioButton3", "凧", True)
+                   ClickRow(C(Of DataGridView)(s, "DataGridView1"), 0)
+               End Sub)
+        Assert.Equal("2022/01/05 Kites over the river", popupSeen)
     End Sub
 
     <Fact>
@@ -173,6 +184,21 @@ Public Class Part016Tests
     Private Sub Link(day As String, ParamArray f As String())
         Dim lines = Enumerable.Range(0, f.Length \ 3).Select(Function(i) f(3 * i) & vbTab & f(3 * i + 1) & vbTab & f(3 * i + 2))
         File.WriteAllText(links & day & ".txt", String.Join(vbCrLf, lines), Encoding.GetEncoding("Shift_JIS"))
+    End Sub
+
+    ' Writes a day's diary (root\yyyyMM\yyyyMMdd.rtf) of one page.
+    Private Sub Page(day As String, text As String)
+        Directory.CreateDirectory(root & day.Substring(0, 6))
+        File.WriteAllText(root & day.Substring(0, 6) & "/" & day & ".rtf", "{\rtf1\ansi " & text & "\par }")
+    End Sub
+
+    ' Once the diary popup (005 FrmPopup) has grown, notes its owner, day and page, and closes it.
+    Private Sub WhenPopupShown()
+        WhenShown(Of LordaDor.NX.FrmPopup)(Sub(p)
+                                               popupOwner = p.Owner
+                                               popupSeen = p.PopupDate.ToString("yyyy/MM/dd") & " " & C(Of RichTextBox)(p, "RichTextBox1").Text.Trim()
+                                               p.Close()
+                                           End Sub, Function(p) CBool(Member(p, "LoadSw")))
     End Sub
 
     Private Function Lines(day As String) As String()

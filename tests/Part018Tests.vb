@@ -381,6 +381,22 @@ Public Class Part018Tests
     End Sub
 
     <Fact>
+    Public Sub Search_DateClickOpensTheDaysPopup_WhoseNextStepsTheFoundDays()
+        RunFromDiary(Of frmSearchView)(Sub(f)
+                                             Search(f, "snow lake")
+                                             Raise(f, "lblDate_LinkClicked", CType(Member(f, "LblDate"), LinkLabel())(0), EventArgs.Empty)
+                                             Dim p = Application.OpenForms.OfType(Of LordaDor.NX.FrmPopup).Single()
+                                             WaitFor(Function() CType(Member(p, "ToolStrip1"), ToolStrip).Visible)
+                                             Assert.Equal({"2023/12/30", "Cleaned the house."}, {p.PopupDate.ToString("yyyy/MM/dd"), Text(p, "RichTextBox1").Trim()})
+                                             Assert.False(CType(Member(f, "SearchBtn"), Button).Enabled)
+                                             Click(p, "tsNext")
+                                             Assert.Equal({"2024/05/03", "Walked around the lake."}, {p.PopupDate.ToString("yyyy/MM/dd"), Text(p, "RichTextBox1").Trim()})
+                                             p.Close()
+                                             Assert.True(CType(Member(f, "SearchBtn"), Button).Enabled)
+                                         End Sub)
+    End Sub
+
+    <Fact>
     Public Sub Settings_FrmTool2_SetsTheCap()
         Dim errors As New List(Of Exception), shownValue As Decimal
         RunFromDiary(Of frmSearchView)(Sub(f)

@@ -17,7 +17,7 @@ Public Class Part019Tests
     Private ReadOnly boxes As New Timer With {.Interval = 50}
     Private ReadOnly timers As New List(Of Timer) From {boxes}
     Private failure As Exception
-    Private popups As Integer
+    Private ReadOnly popups As New List(Of String)
 
     Public Sub New()
         For Each section In {"cWeather1", "cWeather2"}
@@ -113,15 +113,16 @@ Public Class Part019Tests
     <Fact>
     Public Sub ListOpensTheDiaryPopupOnlyOnADayWithADiary()
         WriteDiary()
-        OpenList(Sub(l)
-                     Dim g As DataGridView = l.DataGridView1
-                     ' The day before has no diary: a click on it opens nothing.
-                     CountDiaryPopups()
-                     HoverAndClick(g, 16, 55)
-                     Assert.Equal(0, popups)
-                     HoverAndClick(g, 16, 59)
-                     Assert.Equal(1, popups)
-                 End Sub)
+        FromWeatherInput(Of frmList)(Day, "tsList",
+                                     Sub(l)
+                                         Dim g As DataGridView = l.DataGridView1
+                                         ' The day before has no diary: a click on it opens nothing.
+                                         CountDiaryPopups()
+                                         HoverAndClick(g, 16, 55)
+                                         Assert.Empty(popups)
+                                         HoverAndClick(g, 16, 59)
+                                         Assert.Equal({"2025/01/15 Snow all morning"}, popups)
+                                     End Sub)
     End Sub
 
     <Fact>
@@ -178,7 +179,8 @@ Public Class Part019Tests
 
     <Fact>
     Public Sub DateLabelOpensTheDaysWeatherPopupWhichStepsThroughTheDays()
-        OpenGraph(Day.AddDays(1), Sub(gr)
+        WriteDiary()
+        FromWeatherInput(Of frmGraph)(Day.AddDays(1), "tsGraph", Sub(gr)
                                       WhenShown(Of FrmWeatherPop)(Sub(p)
                                                                       Assert.StartsWith("2025/01/15", p.GroupBox1.Text)
                                                                       Assert.Equal({"-3.2", "0", "5.5", "8.4", ""}, {p.Label2_0, p.Label2_1, p.Label2_2, p.Label2_3, p.Label2_4}.Select(Function(x) x.Text))
@@ -198,7 +200,7 @@ Public Class Part019Tests
                                       Dim label As Label = gr.Panel1.Controls.OfType(Of Label)().First(Function(x) Equals(x.Tag, "2025/01/15"))
                                       Raise(label, "OnMouseClick", New MouseEventArgs(MouseButtons.Left, 1, 2, 2, 0))
                                   End Sub)
-        Assert.Equal(1, popups)
+        Assert.Equal({"2025/01/15 Snow all morning"}, popups)
     End Sub
 
     <Fact>
@@ -214,7 +216,7 @@ Public Class Part019Tests
                      Click(l, "tsTool")
                      CountDiaryPopups()
                      HoverAndClick(l.DataGridView1, 16, 59)
-                     Assert.Equal(0, popups)
+                     Assert.Empty(popups)
                  End Sub)
         Assert.Equal({"0", "2"}, {GetSetting("TALNOREL_Diary.NP", "cWeather1", "Popup1"), GetSetting("TALNOREL_Diary.NP", "cWeather1", "sPosition")})
         ' Mono's grid keeps the first row it is given without scrolling to it (README).
@@ -267,15 +269,39 @@ Public Class Part019Tests
 
     Private Sub WriteDiary()
         Directory.CreateDirectory(Root & "202501")
-        File.WriteAllText(Root & "202501" & Path.DirectorySeparatorChar & "20250115.rtf", "{\rtf1 day}")
+        File.WriteAllText(Root & "202501" & Path.DirectorySeparatorChar & "20250115.rtf", "{\rtf1 Snow all morning\par }")
     End Sub
 
-    ''' <summary>Counts the diary popups (005 FrmPopup) that open, closing each.</summary>
+    ''' <summary>Notes the day and page of the diary popup (005 FrmPopup) that opens, and closes it.</summary>
     Private Sub CountDiaryPopups()
         WhenShown(Of LordaDor.NX.FrmPopup)(Sub(p)
-                                               popups += 1
+                                               popups.Add(p.PopupDate.ToString("yyyy/MM/dd ") & p.Controls.Find("RichTextBox1", True)(0).Text.Trim())
                                                p.Close()
                                            End Sub)
+    End Sub
+
+    ''' <summary>
+    ''' Opens the diary on d, from its ToolStrip3 button the day's weather input (013) and there the
+    ''' list or the graph (tsList, tsGraph); runs act on that window.
+    ''' </summary>
+    Private Sub FromWeatherInput(Of T As Form)(d As Date, item As String, act As Action(Of T))
+        Dim diary As New TRZR_Diary.NX.Form1
+        diary.Show()
+        CType(diary.Controls.Find("DateTimePicker1", True)(0), DateTimePicker).Value = d
+        WhenShown(Of T)(Sub(f)
+                            Try
+                                act(f)
+                            Finally
+                                f.Close()
+                            End Try
+                        End Sub)
+        WhenShown(Of TelveVex.NX.frmWeatherInput)(Sub(w)
+                                                      Click(w, item)
+                                                      w.Close()
+                                                  End Sub)
+        CType(diary.Controls.Find("ToolStrip3", True)(0), ToolStrip).Items("WeatherButton013").PerformClick()
+        diary.Close()
+        Rethrow()
     End Sub
 
     Private Sub OpenList(act As Action(Of frmList))

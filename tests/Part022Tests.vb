@@ -200,6 +200,10 @@ Public Class Part022Tests
 
     <Fact>
     Public Sub DateLabel_OpensTheDaysPopup_AndClosesItAgain()
+        For Each d In {"20240514", "20240515"}
+            Directory.CreateDirectory(Root & "202405")
+            File.WriteAllText(Path.Combine(Root & "202405", d & ".rtf"), "{\rtf1\ansi Diary of " & d & "\par }")
+        Next
         OpenFromDiary(
             Sub(f)
                 f.Panel1.Refresh()
@@ -208,7 +212,17 @@ Public Class Part022Tests
                 Dim popup = Application.OpenForms.OfType(Of LordaDor.NX.FrmPopup).Single()
                 Assert.Same(f, popup.Owner)
                 Assert.Equal({29, 0}, {f.DateIdx, If(Ctl(Of ToolStrip)(f, "ToolStrip1").Enabled, 1, 0)})
-                Raise(f, "DateLbl_MouseClick", f.DateLbl(29), click)
+                Dim limit As Date = Now.AddSeconds(5)
+                Do Until Ctl(Of ToolStrip)(popup, "ToolStrip1").Visible OrElse Now > limit
+                    Application.DoEvents()
+                Loop
+                Dim shown = Function() popup.PopupDate.ToString("yyyy/MM/dd ") & Ctl(Of RichTextBox)(popup, "RichTextBox1").Text.Trim()
+                Assert.Equal("2024/05/15 Diary of 20240515", shown())
+                ' The popup's back button steps the viewer's date label with it.
+                ClickItem(popup, "tsBack")
+                Assert.Equal("2024/05/14 Diary of 20240514", shown())
+                Assert.Equal({28, Color.Black.ToArgb()}, {f.DateIdx, f.DateLbl(28).BackColor.ToArgb()})
+                Raise(f, "DateLbl_MouseClick", f.DateLbl(28), click)
                 Assert.Empty(Application.OpenForms.OfType(Of LordaDor.NX.FrmPopup))
                 Assert.Equal({-1, 1}, {f.DateIdx, If(Ctl(Of ToolStrip)(f, "ToolStrip1").Enabled, 1, 0)})
             End Sub)

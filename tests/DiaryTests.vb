@@ -38,7 +38,7 @@ Public Class DiaryTests
         Using f As New Form1
             f.Show()
             f.DateTimePicker1.Value = #12/5/2026#
-            Assert.Equal("バラの日", f.Topics1.Text.Trim(ControlChars.Lf))
+            Assert.Equal("バラの日", f.Topics1.Text)
             Assert.Equal("庭の手入れ", f.Body1.Text.TrimEnd(Chr(0), ControlChars.Lf))
             Assert.NotNull(f.WeatherPicture.Image)
             Assert.Equal("2.5 / 11.0 ℃", f.KionLabel.Text)

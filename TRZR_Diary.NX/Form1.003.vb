@@ -44,21 +44,7 @@ Partial Class Form1
                     k += 1
                     name = Path.GetFileNameWithoutExtension(orgName) & "_" & k & Path.GetExtension(orgName)
                 End While
-                Dim fmt As ImageFormat = ImageFormat.Jpeg
-                Select Case Path.GetExtension(name).ToLower
-                    Case ".png" : fmt = ImageFormat.Png
-                    Case ".gif" : fmt = ImageFormat.Gif
-                    Case ".bmp" : fmt = ImageFormat.Bmp
-                End Select
-                ' Streams, so the "\" paths resolve under Mono as well (MONO_IOMAP).
-                Using fs As New FileStream(picFolder & name, FileMode.Create)
-                    img.Save(fs, fmt)
-                End Using
-                Dim r As Double = Math.Min(1, 160 / Math.Max(img.Width, img.Height))
-                Using thumb As New Bitmap(img, Math.Max(1, CInt(img.Width * r)), Math.Max(1, CInt(img.Height * r))),
-                      fs As New FileStream(thumbsFolder & name, FileMode.Create)
-                    thumb.Save(fs, fmt)
-                End Using
+                PhotoSaveSub(img, picFolder, thumbsFolder, name)
                 If frm.picCommentArrayLink(i) <> "" Then WritePrivateProfileString("記念写真コメント", name, frm.picCommentArrayLink(i), iniFile)
                 names.Add(name)
             Next
@@ -68,6 +54,28 @@ Partial Class Form1
             Next
         End If
         frm.Dispose()
+    End Sub
+
+    ''' <summary>
+    ''' Saves a photo of the day as picFolder\name in the format its extension names (JPEG otherwise),
+    ''' and its thumbnail (at most 160 px a side) as thumbsFolder\name. 014's photo list saves through it too.
+    ''' </summary>
+    Private Sub PhotoSaveSub(img As Image, picFolder As String, thumbsFolder As String, name As String)
+        Dim fmt As ImageFormat = ImageFormat.Jpeg
+        Select Case Path.GetExtension(name).ToLower
+            Case ".png" : fmt = ImageFormat.Png
+            Case ".gif" : fmt = ImageFormat.Gif
+            Case ".bmp" : fmt = ImageFormat.Bmp
+        End Select
+        ' Streams, so the "\" paths resolve under Mono as well (MONO_IOMAP).
+        Using fs As New FileStream(picFolder & name, FileMode.Create)
+            img.Save(fs, fmt)
+        End Using
+        Dim r As Double = Math.Min(1, 160 / Math.Max(img.Width, img.Height))
+        Using thumb As New Bitmap(img, Math.Max(1, CInt(img.Width * r)), Math.Max(1, CInt(img.Height * r))),
+              fs As New FileStream(thumbsFolder & name, FileMode.Create)
+            thumb.Save(fs, fmt)
+        End Using
     End Sub
 End Class
 End Namespace

@@ -59,25 +59,10 @@ Partial Class Form1
                 File.Delete(picFolder & name)
                 File.Delete(thumbsFolder & name)
             Next
-            ' Edited photos and their thumbnails are written again (streams, so "\" paths resolve under Mono).
+            ' Edited photos and their thumbnails are written again.
             Directory.CreateDirectory(thumbsFolder)
             For i As Integer = 0 To n - 1
-                If Not frm.ImageUpdateFlagArrayLink(i) Then Continue For
-                Dim img As Image = frm.ImageArrayLink(i)
-                Dim fmt As ImageFormat = ImageFormat.Jpeg
-                Select Case Path.GetExtension(newNames(i)).ToLower
-                    Case ".png" : fmt = ImageFormat.Png
-                    Case ".gif" : fmt = ImageFormat.Gif
-                    Case ".bmp" : fmt = ImageFormat.Bmp
-                End Select
-                Using fs As New FileStream(picFolder & newNames(i), FileMode.Create)
-                    img.Save(fs, fmt)
-                End Using
-                Dim r As Double = Math.Min(1, 160 / Math.Max(img.Width, img.Height))
-                Using thumb As New Bitmap(img, Math.Max(1, CInt(img.Width * r)), Math.Max(1, CInt(img.Height * r))),
-                      fs As New FileStream(thumbsFolder & newNames(i), FileMode.Create)
-                    thumb.Save(fs, fmt)
-                End Using
+                If frm.ImageUpdateFlagArrayLink(i) Then PhotoSaveSub(frm.ImageArrayLink(i), picFolder, thumbsFolder, newNames(i))
             Next
             ' The order and the comments are written anew.
             Dim iniFile As String = picFolder & hizuke & ".txt"

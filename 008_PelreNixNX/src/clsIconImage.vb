@@ -1,11 +1,10 @@
-Imports System.IO
-Imports System.Xml
+Imports SyviLia.NX
 Namespace PelreNix.NX
 
 ''' <summary>
 ''' Reads the icon palette: IconImageXmlFile (Shift_JIS, IconImageRoot/IconImageData with FileName,
-''' 意味 and 表示) and each listed image from the icon folder, as the memo's Mdアイコン画像 does. The
-''' four arrays have equal length and are Nothing when no image could be read.
+''' 意味 and 表示) and each listed image from the icon folder, through the memo's reader (011
+''' Mdアイコン画像). The four arrays have equal length and are Nothing when no image could be read.
 ''' </summary>
 Public Class clsIconImage
 
@@ -40,50 +39,13 @@ Public Class clsIconImage
 
     'アイコン画像をすべて読み込む（imgFolderは区切り文字で終わること）
     Public Sub IconImageRead(ByVal imgFolder As String, ByVal xmlFile As String)
-        Dim i As Integer = -1
-        Try
-            Dim xmlIconImageDoc As New XmlDocument
-            xmlIconImageDoc.Load(xmlFile)
-            Dim xmlIconImageRoot As XmlElement = xmlIconImageDoc.DocumentElement
-            If xmlIconImageRoot.ChildNodes.Count > 0 Then
-                ReDim IconImageImg(xmlIconImageRoot.ChildNodes.Count - 1)
-                ReDim IconImageName(xmlIconImageRoot.ChildNodes.Count - 1)
-                ReDim IconImageComment(xmlIconImageRoot.ChildNodes.Count - 1)
-                ReDim IconImageDisplay(xmlIconImageRoot.ChildNodes.Count - 1)
-                For Each xmlElm As XmlElement In xmlIconImageRoot.ChildNodes
-                    Dim sFname As String = xmlElm.Item("FileName").InnerText
-                    Dim sIgi As String = xmlElm.Item("意味").InnerText
-                    '表示の無い古いデータは表示とする
-                    Dim sDisplay As String = If(xmlElm.Item("表示") Is Nothing, "True", xmlElm.Item("表示").InnerText)
-                    'ファイルをロックしないようにストリームから読む（読めない画像は飛ばす）
-                    Try
-                        Using fs As New FileStream(imgFolder & sFname, FileMode.Open, FileAccess.Read)
-                            IconImageImg(i + 1) = Image.FromStream(fs, True, True)
-                        End Using
-                        i = i + 1
-                        IconImageName(i) = sFname
-                        IconImageComment(i) = sIgi
-                        IconImageDisplay(i) = CBool(sDisplay)
-                    Catch ex As Exception
-                    End Try
-                Next
-            End If
-        Catch ex As Exception
-            MsgBox("アイコン画像XMLファイルが壊れているようです。アイコン画像を利用することができません。" & vbCrLf & vbCrLf & ex.ToString, MsgBoxStyle.Exclamation, "徒然Diary.NX")
-            i = -1
-        End Try
-
-        If i >= 0 Then
-            ReDim Preserve IconImageImg(i)
-            ReDim Preserve IconImageName(i)
-            ReDim Preserve IconImageComment(i)
-            ReDim Preserve IconImageDisplay(i)
-        Else
-            IconImageImg = Nothing
-            IconImageName = Nothing
-            IconImageComment = Nothing
-            IconImageDisplay = Nothing
-        End If
+        Mdアイコン画像.IconImageFolder = imgFolder
+        Mdアイコン画像.IconImageXmlFile = xmlFile
+        Mdアイコン画像.IconImageReadSub()
+        IconImageImg = Mdアイコン画像.IconImageImg
+        IconImageName = Mdアイコン画像.IconImageName
+        IconImageComment = Mdアイコン画像.IconImageComment
+        IconImageDisplay = Mdアイコン画像.IconImageDisplay
     End Sub
 
 End Class

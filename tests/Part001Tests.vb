@@ -15,7 +15,6 @@ Public Class Part001Tests
     Private Const Flags As BindingFlags = BindingFlags.Instance Or BindingFlags.Static Or BindingFlags.Public Or BindingFlags.NonPublic
     Private Shared ReadOnly SJis As Encoding = Encoding.GetEncoding("shift_jis")
     Private ReadOnly Messages As New List(Of String)
-    Private Answer As DialogResult = DialogResult.Yes
 
     Public Sub New()
         TRZR_Diary.NX.Form1.StartUpSettingSub()
@@ -64,12 +63,6 @@ Public Class Part001Tests
     Private Shared Function Invoke(obj As Object, name As String, ParamArray args() As Object) As Object
         Return obj.GetType.GetMethod(name, Flags).Invoke(obj, args)
     End Function
-
-    ''' <summary>A click on a tool strip button; Mono's PerformClick doesn't raise the strip's ItemClicked.</summary>
-    Private Shared Sub ClickTool(f As Form, item As String)
-        Dim strip As ToolStrip = CType(f.Controls.Find("ToolStrip1", True)(0), ToolStrip)
-        GetType(ToolStrip).GetMethod("OnItemClicked", Flags).Invoke(strip, {New ToolStripItemClickedEventArgs(strip.Items(item))})
-    End Sub
 
     ''' <summary>A click on one of the tree's nodes.</summary>
     Private Shared Function Pick(f As WelroZo.NX.Form1, ParamArray names() As String) As TreeNode
@@ -120,19 +113,13 @@ Public Class Part001Tests
 
     ''' <summary>
     ''' Opens the notebook from the diary's Tools menu (or with a link path) and runs act on it; message
-    ''' boxes get Answer and their texts go to Messages.
+    ''' boxes are answered Yes and their texts go to Messages.
     ''' </summary>
     Private Sub Notebook(act As Action(Of WelroZo.NX.Form1), Optional linkPath As String = Nothing)
         Dim errors As New List(Of Exception)
         WhenShown(Of WelroZo.NX.Form1)(Function(f) CBool(Member(f, "loadSw")), act, errors)
         Using guard As New Timer With {.Interval = 100}
-            AddHandler guard.Tick, Sub()
-                                       For Each box As Form In Application.OpenForms.Cast(Of Form).Where(Function(o) o.GetType.Name = "MessageBoxForm" AndAlso o.Visible).ToList()
-                                           Messages.Add(CStr(box.GetType.GetField("msgbox_text", Flags).GetValue(box)))
-                                           box.DialogResult = Answer
-                                       Next
-                                   End Sub
-            guard.Start()
+            AnswerYes(guard, Messages)
             If linkPath IsNot Nothing Then
                 Call New WelroZo.NX.Form1(linkPath).Dispose()
             Else
@@ -150,7 +137,7 @@ Public Class Part001Tests
         Dim errors As New List(Of Exception)
         ' A window that ignores clicks until it is shown (loadSw) is waited for.
         WhenShown(Of T)(Function(w) w.GetType.GetField("loadSw", Flags) Is Nothing OrElse CBool(Member(w, "loadSw")), act, errors)
-        ClickTool(f, item)
+        ClickItem(f, item)
         If errors.Count > 0 Then ExceptionDispatchInfo.Capture(errors(0)).Throw()
     End Sub
 
@@ -249,7 +236,7 @@ Public Class Part001Tests
                      Pick(f, "季節", "春")
                      ' Mono opens no document with Process.Start (Win32Exception "Access denied"), once the file is written.
                      Try
-                         ClickTool(f, "tsEditor")
+                         ClickItem(f, "tsEditor")
                      Catch ex As TargetInvocationException
                      End Try
                      written = CStr(Member(f, "DataFile"))
@@ -318,7 +305,7 @@ Public Class Part001Tests
                                                              t.TextBox2.Text = "12"
                                                              t.Label8.BackColor = Color.Blue
                                                              t.Radio2_1.PerformClick()
-                                                             ClickTool(t, "tsSave")
+                                                             ClickItem(t, "tsSave")
                                                          End Sub))
         Assert.Equal("1", GetSetting("WelroZo.NP", "Startup", "EditorType", ""))
         Assert.Equal("12", GetSetting("WelroZo.NP", "Startup", "fontSize1", ""))

@@ -152,16 +152,6 @@ Public Class Part011Tests
                                             End Function).ToArray()
     End Function
 
-    Private Shared Function Waits(condition As Func(Of Boolean), seconds As Integer) As Boolean
-        Dim limit As Date = Now.AddSeconds(seconds)
-        Do Until condition()
-            If Now > limit Then Return False
-            Threading.Thread.Sleep(200)
-            Application.DoEvents()
-        Loop
-        Return True
-    End Function
-
     ' ---- One test a job ----
 
     <Fact>
@@ -169,7 +159,7 @@ Public Class Part011Tests
         Dim first As Process = Process.Start(New ProcessStartInfo("mono", """" & Memo() & """") With {.UseShellExecute = False})
         Try
             ' The start makes the memo folder under the diary's data root.
-            Assert.True(Waits(Function() Directory.Exists(Root & "MemoFolder"), 60))
+            WaitFor(Function() Directory.Exists(Root & "MemoFolder"), 60)
             Threading.Thread.Sleep(1000)
             Dim second As Process = Process.Start(New ProcessStartInfo("mono", """" & Memo() & """") With {.UseShellExecute = False})
             Assert.True(second.WaitForExit(30000))
@@ -187,7 +177,7 @@ Public Class Part011Tests
         Dim diary As New TRZR_Diary.NX.Form1
         Try
             diary.Show()
-            Assert.True(Waits(Function() MemoProcesses().Length > 0 AndAlso Directory.Exists(Root & "MemoFolder"), 60))
+            WaitFor(Function() MemoProcesses().Length > 0 AndAlso Directory.Exists(Root & "MemoFolder"), 60)
         Finally
             diary.Close()
             For Each p As Process In MemoProcesses()

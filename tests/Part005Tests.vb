@@ -95,15 +95,6 @@ Public Class Part005Tests
         Raise(f, strip & "_ItemClicked", s, New ToolStripItemClickedEventArgs(s.Items(item)))
     End Sub
 
-    Private Shared Sub WaitFor(cond As Func(Of Boolean), Optional seconds As Double = 5)
-        Dim until As Date = Date.Now.AddSeconds(seconds)
-        Do Until cond() OrElse Date.Now > until
-            Application.DoEvents()
-            Threading.Thread.Sleep(10)
-        Loop
-        Assert.True(cond())
-    End Sub
-
     ''' <summary>Runs act once a visible form whose class is named name (or full name) is up; a failure closes it and is rethrown by Done.</summary>
     Private Sub WhenShown(name As String, act As Action(Of Form))
         Dim h As EventHandler = Nothing

@@ -79,12 +79,6 @@ Public Class Part014Tests
         f.GetType().GetMethod(handler, Hidden).Invoke(f, args)
     End Sub
 
-    ''' <summary>A click on a tool strip button (Mono's PerformClick doesn't raise the strip's ItemClicked).</summary>
-    Private Shared Sub ClickItem(f As Form, name As String)
-        Dim strip = CType(f.Controls.Find("ToolStrip1", True)(0), ToolStrip)
-        Raise(f, "ToolStrip1_ItemClicked", strip, New ToolStripItemClickedEventArgs(strip.Items(name)))
-    End Sub
-
     Private Shared Function Diary() As TRZR_Diary.NX.Form1
         Dim d As New TRZR_Diary.NX.Form1
         d.Show()

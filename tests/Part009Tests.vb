@@ -1,7 +1,6 @@
 ' Tests of the photo viewer (part 009), opened from the diary's window on a day the test makes:
 ' IMAGE\20240502 with c.gif, a.jpg (EXIF) and b.png, thumbnails, and the INI with order and captions.
 Imports System.Drawing.Imaging
-Imports System.Reflection
 Imports System.Text
 
 Public Class Part009Tests
@@ -77,11 +76,6 @@ Public Class Part009Tests
     ''' <summary>Clicks a tool strip button: its strip's ItemClicked, which Mono's PerformClick does not raise.</summary>
     Private Shared Sub ClickItem(f As Form, name As String)
         Raise(f, "ToolStrip1_ItemClicked", Item(f, name).Owner, New ToolStripItemClickedEventArgs(Item(f, name)))
-    End Sub
-
-    ''' <summary>Calls one of the form's event handlers as its event would.</summary>
-    Private Shared Sub Raise(f As Form, handler As String, sender As Object, e As EventArgs)
-        f.GetType().GetMethod(handler, BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(f, {sender, e})
     End Sub
 
     Private Shared Function Shown(f As Form) As String

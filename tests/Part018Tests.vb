@@ -77,15 +77,6 @@ Public Class Part018Tests
         Return CType(Member(f, item), Object).Text
     End Function
 
-    Private Shared Sub WaitFor(cond As Func(Of Boolean), Optional seconds As Double = 5)
-        Dim until = Date.Now.AddSeconds(seconds)
-        Do Until cond() OrElse Date.Now > until
-            Application.DoEvents()
-            Threading.Thread.Sleep(10)
-        Loop
-        Assert.True(cond())
-    End Sub
-
     ''' <summary>Once a window of type T has been shown, act runs on it once; then it is closed.</summary>
     Private Shared Sub WhenShown(Of T As Form)(act As Action(Of T), errors As List(Of Exception))
         Dim acting As New Timer With {.Interval = 50}

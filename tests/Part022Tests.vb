@@ -69,18 +69,6 @@ Public Class Part022Tests
         If err IsNot Nothing Then Throw New Exception(err.Message, err)
     End Sub
 
-    ''' <summary>Runs act on the first visible form of type T (that pick takes) once the message loop is idle.</summary>
-    Private Shared Sub OnShown(Of T As Form)(act As Action(Of T), Optional pick As Func(Of T, Boolean) = Nothing)
-        Dim h As EventHandler = Nothing
-        h = Sub()
-                Dim f = Application.OpenForms.OfType(Of T)().FirstOrDefault(Function(x) x.Visible AndAlso (pick Is Nothing OrElse pick(x)))
-                If f Is Nothing Then Return
-                RemoveHandler Application.Idle, h
-                act(f)
-            End Sub
-        AddHandler Application.Idle, h
-    End Sub
-
     ''' <summary>Opens a dialog of type T from the viewer's tool strip and runs act on it.</summary>
     Private Shared Sub FromToolStrip(Of T As Form)(f As Form, item As String, act As Action(Of T))
         Dim err As Exception = Nothing
@@ -99,12 +87,6 @@ Public Class Part022Tests
     Private Shared Function Ctl(Of T As Control)(f As Control, name As String) As T
         Return CType(f.Controls.Find(name, True)(0), T)
     End Function
-
-    ''' <summary>Clicks a tool strip button: its strip's ItemClicked, which Mono's PerformClick does not raise.</summary>
-    Private Shared Sub ClickItem(f As Form, name As String)
-        Dim bar As ToolStrip = Ctl(Of ToolStrip)(f, "ToolStrip1")
-        Raise(f, "ToolStrip1_ItemClicked", bar, New ToolStripItemClickedEventArgs(bar.Items(name)))
-    End Sub
 
     ''' <summary>Calls one of the form's own methods as its event would.</summary>
     Private Shared Function Raise(f As Object, method As String, ParamArray args As Object()) As Object

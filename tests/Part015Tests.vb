@@ -119,7 +119,7 @@ Public Class Part015Tests
               End Sub, Answer)
         ClickTool(diary, "tsPOP3")
         Assert.StartsWith("Walk in the park" & vbLf & "We walked in the park.", DayText("20261211"))
-        Assert.True(File.Exists(root & "202612\20261213.rtf"))
+        Assert.StartsWith("今日の日記" & vbLf & "桜が咲きました。", DayText("20261213"))
     End Sub
 
     <Fact>

@@ -225,6 +225,27 @@ Public Class Part005Tests
     End Sub
 
     <Fact>
+    Public Sub PopupLinks_ShowTheDaysLinks_AndADateLinkOpensItsDay()
+        Directory.CreateDirectory(Root & "FileLinkFolder")
+        File.WriteAllText(Root & "FileLinkFolder/20240305.txt", "diary" & vbTab & "雨の日" & vbTab & "2024/03/10" & vbCrLf, SJis)
+        Dim p As FrmPopup = OpenPopup(Day5)
+        Dim link As LinkLabel = Find(Of LinkLabel)(p, "LinkLabel1_0")
+        Assert.Equal("雨の日", link.Text)
+        Dim opened As Date
+        Dim h As EventHandler = Nothing
+        h = Sub()
+                Dim d As FrmPopup = Application.OpenForms.OfType(Of FrmPopup).FirstOrDefault(Function(x) x IsNot p AndAlso x.Visible)
+                If d Is Nothing Then Return
+                RemoveHandler Application.Idle, h
+                opened = d.PopupDate
+                d.Close()
+            End Sub
+        AddHandler Application.Idle, h
+        Raise(p, "LinkLabel1_LinkClicked", link, New LinkLabelLinkClickedEventArgs(link.Links(0), MouseButtons.Left))
+        Assert.Equal(Day10, opened)
+    End Sub
+
+    <Fact>
     Public Sub PopupCopy_PutsTheWholeBodyOnTheClipboard()
         Dim p As FrmPopup = OpenPopup(Day5)
         Dim menu As ContextMenuStrip = CType(Member(p, "ContextMenuStrip3"), ContextMenuStrip)

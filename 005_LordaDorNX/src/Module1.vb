@@ -100,7 +100,7 @@ Module Module1
     Public Sub PathSetSub()
         ImageFolder = TALNOREL_Path & "IMAGE\"
         ThumbsFolder = TALNOREL_Path & "IMAGE\Thumbs\"
-        FileLinkFolder = TALNOREL_Path & "FileLinkfolder\"
+        FileLinkFolder = TALNOREL_Path & "FileLinkFolder\"
         weatherFile = TALNOREL_Path & "Weather.dat"
         KionFile = TALNOREL_Path & "Kion.dat"
 

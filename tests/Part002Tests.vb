@@ -155,14 +155,18 @@ Public Class Part002Tests
         Assert.True(PrintsAPdf(Sub() FromDiary(Sub(f)
                                                    Ctl(Of DateTimePicker)(f, "DateTimePicker1").Value = #12/12/2026#
                                                    Ctl(Of DateTimePicker)(f, "DateTimePicker2").Value = #12/12/2026#
+                                                   Ctl(Of CheckBox)(f, "Check1").Checked = True
+                                                   Ctl(Of TextBox)(f, "Text2").Text = "5"
                                                    Dim errors As New List(Of Exception)
-                                                   WhenShown("PrintPreviewDialog", Function(p) True, Sub(p)
+                                                   WhenShown("PrintPreviewDialog", Function(p) CShort(Member(f, "pageCtr")) = 5, Sub(p)
                                                                                                           Dim bar As ToolBar = p.Controls.OfType(Of ToolBar).First
                                                                                                           Dim button As ToolBarButton = bar.Buttons.Cast(Of ToolBarButton).First(Function(b) Equals(b.Tag, 0))
                                                                                                           GetType(ToolBar).GetMethod("OnButtonClick", Flags).Invoke(bar, {New ToolBarButtonClickEventArgs(button)})
                                                                                                       End Sub, errors)
                                                    ClickTool(f, "tsPreview")
                                                    If errors.Count > 0 Then ExceptionDispatchInfo.Capture(errors(0)).Throw()
+                                                   ' The printed page is numbered from 5 again, not on from the preview's page.
+                                                   Assert.Equal(5S, Member(f, "pageCtr"))
                                                End Sub)))
     End Sub
 

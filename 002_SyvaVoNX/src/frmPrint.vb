@@ -883,6 +883,8 @@ tsPageSet.MouseLeave, tsExit.MouseLeave, tsHelp.MouseLeave
 
         'ドキュメントの印刷開始時、全てのページの開始時に実行される
         printPosition = 0
+        ' A print from the preview's button numbers its pages from Text2 again, as the preview did.
+        If Check1.CheckState = CheckState.Checked Then pageCtr = CShort(Int(Val(Text2.Text)) - 1)
 
 
         RichTextBoxCls2 = New RichTextBoxCls2

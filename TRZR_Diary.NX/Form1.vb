@@ -35,6 +35,15 @@ Public Class Form1
         ActiveCtl = CType(sender, RichTextBox)
     End Sub
 
+    ''' <summary>The side strip widens to its widest caption: the day's controls keep 12 px right of it.</summary>
+    Private Sub ToolStrip3_SizeChanged(sender As Object, e As EventArgs) Handles ToolStrip3.SizeChanged
+        Dim shift As Integer = ToolStrip3.Right + 12 - DateTimePicker1.Left
+        For Each c As Control In {DateTimePicker1, WeatherPicture, KionLabel, Topics1, Body1}
+            c.Left += shift
+            If (c.Anchor And AnchorStyles.Right) <> 0 Then c.Width -= shift
+        Next
+    End Sub
+
     ''' <summary>Shows the day's topics and first page, and its weather mark and temperatures.</summary>
     Private Sub DayDispSub()
         Dim dayFile As String = TALNOREL_Path & CurDate.ToString("yyyyMM") & "\" & CurDate.ToString("yyyyMMdd")

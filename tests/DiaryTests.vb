@@ -42,6 +42,7 @@ Public Class DiaryTests
             Assert.Equal("庭の手入れ", f.Body1.Text.TrimEnd(Chr(0), ControlChars.Lf))
             Assert.NotNull(f.WeatherPicture.Image)
             Assert.Equal("2.5 / 11.0 ℃", f.KionLabel.Text)
+            Assert.All(New Control() {f.DateTimePicker1, f.Topics1, f.Body1}, Sub(c) Assert.True(c.Left > f.ToolStrip3.Right, c.Name & " under the side strip"))
             f.Body1.Focus()
             f.Topics1.Focus()
             Assert.Same(f.Topics1, f.ActiveCtl)

@@ -49,4 +49,17 @@ Public Class DiaryTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub DarkModeKeepsTheDateReadable()
+        Form1.StartUpSettingSub()
+        SaveSetting("TALNOREL_Diary.NP", "StartUp", "DarkMode", "True")
+        Using f As New Form1
+            f.Show()
+            Assert.Equal(Color.White, f.Topics1.ForeColor)
+            ' Mono draws the picker's date in its ForeColor on the system's window colour.
+            Assert.NotEqual(SystemColors.Window.ToArgb, f.DateTimePicker1.ForeColor.ToArgb)
+        End Using
+        SaveSetting("TALNOREL_Diary.NP", "StartUp", "DarkMode", "False")
+    End Sub
+
 End Class

@@ -32,7 +32,9 @@ Public Class DarkMode
             ElseIf TypeOf c Is Panel OrElse TypeOf c Is GroupBox OrElse TypeOf c Is TabControl OrElse TypeOf c Is SplitContainer Then
                 c.BackColor = If(dark, baseMiddle, baseLight)
             End If
-            c.ForeColor = fore
+            ' A date picker keeps the system's text colour: Windows draws its date field in system colours whatever is set; Mono draws
+            ' the date in ForeColor on the system's window colour, so white would vanish.
+            c.ForeColor = If(TypeOf c Is DateTimePicker, SystemColors.WindowText, fore)
             If c.HasChildren AndAlso Not TypeOf c Is DataGridView Then
                 ControlsColorSub(dark, c, baseMiddle, baseMiddle2, baseLight)
             End If

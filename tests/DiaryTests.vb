@@ -42,10 +42,24 @@ Public Class DiaryTests
             Assert.Equal("庭の手入れ", f.Body1.Text.TrimEnd(Chr(0), ControlChars.Lf))
             Assert.NotNull(f.WeatherPicture.Image)
             Assert.Equal("2.5 / 11.0 ℃", f.KionLabel.Text)
+            Assert.All(New Control() {f.DateTimePicker1, f.Topics1, f.Body1}, Sub(c) Assert.True(c.Left > f.ToolStrip3.Right, c.Name & " under the side strip"))
             f.Body1.Focus()
             f.Topics1.Focus()
             Assert.Same(f.Topics1, f.ActiveCtl)
         End Using
+    End Sub
+
+    <Fact>
+    Public Sub DarkModeKeepsTheDateReadable()
+        Form1.StartUpSettingSub()
+        SaveSetting("TALNOREL_Diary.NP", "StartUp", "DarkMode", "True")
+        Using f As New Form1
+            f.Show()
+            Assert.Equal(Color.White, f.Topics1.ForeColor)
+            ' Mono draws the picker's date in its ForeColor on the system's window colour.
+            Assert.NotEqual(SystemColors.Window.ToArgb, f.DateTimePicker1.ForeColor.ToArgb)
+        End Using
+        SaveSetting("TALNOREL_Diary.NP", "StartUp", "DarkMode", "False")
     End Sub
 
 End Class

@@ -13,9 +13,18 @@ Public Module MonoRtf
     Public Sub Install()
         If installed Then Exit Sub
         installed = True
-        Dim target = GetType(RichTextBox).GetMethod("EmitEscapedUnicode", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
-        If target Is Nothing Then Exit Sub
-        Call New Harmony("TRZR_Diary.NX.MonoRtf").Patch(target, prefix:=New HarmonyMethod(GetType(MonoRtf).GetMethod(NameOf(EmitEscapedUnicode), Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static)))
+        If GetType(RichTextBox).GetMethod("EmitEscapedUnicode", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance) Is Nothing Then Exit Sub
+        Dim harmony As New Harmony("TRZR_Diary.NX.MonoRtf")
+        For Each name In {NameOf(EmitEscapedUnicode), NameOf(GenerateRTF)}
+            harmony.Patch(GetType(RichTextBox).GetMethod(name, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance), prefix:=New HarmonyMethod(GetType(MonoRtf).GetMethod(name, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static)))
+        Next
+    End Sub
+
+    ''' <summary>Before Mono writes a range, joins the tags of its last line that share one format. Mono's reader
+    ''' keeps a line that holds "\uN?" in pieces, its line end in a tag of its own, and Mono's writer ends the
+    ''' range with that line's "\par" only when the tag of the range's last character reaches the line's end.</summary>
+    Private Sub GenerateRTF(end_line As Object, ___document As Object)
+        Traverse.Create(end_line).Method("Streamline", Traverse.Create(___document).Property("Lines").GetValue()).GetValue()
     End Sub
 
     ''' <summary>Appends text with every character past ASCII as \uN? (N a signed 16-bit number).</summary>

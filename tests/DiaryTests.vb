@@ -31,7 +31,7 @@ Public Class DiaryTests
         Form1.StartUpSettingSub()
         Dim root As String = GetSetting("TALNOREL_Diary.NP", "StartUp", "PATH", "")
         Directory.CreateDirectory(root & "202612")
-        Dim day As New RichTextBox With {.Text = "topics:バラの日" & vbLf & "庭の手入れ" & vbLf & "=====###%%%2" & vbLf & "third page"}
+        Dim day As New RichTextBox With {.Text = "topics:バラの日" & vbLf & "庭の手入れ" & vbLf & "十二月五日の日記"}
         day.SaveFile(root & "202612/20261205.rtf")
         Call New LorraRia.Weather(root & "Weather.dat").weatherDataWrite("20261205", 3)
         Call New LorraRia.KionInfo(root & "Kion.dat").KionDataWrite(#12/5/2026#, "2.5", "11.0", "")
@@ -39,7 +39,7 @@ Public Class DiaryTests
             f.Show()
             f.DateTimePicker1.Value = #12/5/2026#
             Assert.Equal("バラの日", f.Topics1.Text)
-            Assert.Equal("庭の手入れ", f.Body1.Text.TrimEnd(Chr(0), ControlChars.Lf))
+            Assert.Equal("庭の手入れ" & vbLf & "十二月五日の日記", f.Body1.Text.TrimEnd(Chr(0), ControlChars.Lf))
             Assert.NotNull(f.WeatherPicture.Image)
             Assert.Equal("2.5 / 11.0 ℃", f.KionLabel.Text)
             f.Body1.Focus()

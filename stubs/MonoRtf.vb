@@ -1,8 +1,9 @@
 ' Stand-in for the RTF writer of Windows' RichTextBox: Mono's RichTextBox writes each character beyond
 ' ASCII as "\'" and its hex code (an invalid escape for anything past Latin-1), so Japanese text is lost
-' whenever a rich text passes through .Rtf, SelectedRtf or SaveFile. Install() replaces that one Mono
+' whenever a rich text passes through .Rtf, SelectedRtf or SaveFile. Install() replaces that Mono
 ' method, through the Lib.Harmony package, with one that writes RTF's Unicode escape "\uN?", which
-' Mono's own reader takes. The programs call it at their start.
+' Mono's own reader takes, and has Mono's writer end a range of such text as one in ASCII (GenerateRTF).
+' The programs call it at their start.
 Imports System.Text
 Imports HarmonyLib
 

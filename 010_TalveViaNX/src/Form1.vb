@@ -542,6 +542,17 @@ Public Class Form1
         End If
     End Sub
 
+    ' Mono reads the cells of the new row as empty and makes it a row only as its edit ends, after
+    ' CellEndEdit has formatted the amount just typed from that empty value (Windows makes the row
+    ' as the typing starts). So an edit of the new row is ended as it begins, and begun again. It is
+    ' declared after the handler above so that it runs after it: CellEndEdit needs its DGVTextBox.
+    Private Sub DataGridView2_EditingControlShowing_NewRow(sender As Object, e As DataGridViewEditingControlShowingEventArgs) Handles DataGridView2.EditingControlShowing
+        If Type.GetType("Mono.Runtime") Is Nothing OrElse Not DataGridView2.CurrentRow.IsNewRow Then Exit Sub
+        Dim cell As DataGridViewCell = DataGridView2.CurrentCell
+        DataGridView2.EndEdit()
+        DataGridView2.CurrentCell = cell
+    End Sub
+
     '入力域で半角数字のみ入力可能に
     Private Sub DGVTextBox_KeyPress(sender As Object, e As KeyPressEventArgs)
         ' Any key, even one rejected below, marks the day as changed and enables the save button.

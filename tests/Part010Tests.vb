@@ -158,17 +158,12 @@ Public Class Part010Tests
                                       End Sub)
     End Function
 
-    ' Types a row's amounts and memo: entering a cell of the new row adds the row, as the picker's
-    ' {RIGHT} does.
-    Private Shared Sub Amounts(grid As DataGridView, row As Integer, income As String, expense As String, memo As String)
-        grid.CurrentCell = grid(3, row)
+    ' Types a row's spending into its cell and ends the edit, as Tab does.
+    Private Shared Sub Spending(grid As DataGridView, row As Integer, amount As String)
+        grid.CurrentCell = grid(2, row)
         grid.BeginEdit(True)
-        grid.EditingControl.Text = memo
+        grid.EditingControl.Text = amount
         grid.EndEdit()
-        grid(1, row).Value = income
-        grid(2, row).Value = expense
-        grid(3, row).Value = memo
-        DirectCast(grid.FindForm(), TalveVia.NX.Form1).InputDataCheckSub()
     End Sub
 
     ' ---- one test a job ----
@@ -182,11 +177,11 @@ Public Class Part010Tests
                              End Sub),
                 PickReason(0, 0),
                 [Step](Book, Sub(f)
-                                 Amounts(grid, 0, "", "1,200", "昼食")
+                                 Spending(grid, 0, "1200")
                                  ClickItem(f, "tsSave")
                                  f.Close()
                              End Sub))
-        Assert.Equal("00004" & vbTab & "飲食費－お昼代" & vbTab & "0" & vbTab & "1200" & vbTab & "昼食" & vbLf, ReadDay(1, Day))
+        Assert.Equal(Lunch & vbLf, ReadDay(1, Day))
     End Sub
 
     <Fact>
@@ -348,7 +343,7 @@ Public Class Part010Tests
                 [Step](Book, Sub(f) ClickCell(Ctl(Of DataGridView)(f, "DataGridView2"), 0, 0)),
                 PickReason(0, 1),
                 [Step](Book, Sub(f)
-                                 Amounts(Ctl(Of DataGridView)(f, "DataGridView2"), 0, "", "300", "")
+                                 Spending(Ctl(Of DataGridView)(f, "DataGridView2"), 0, "300")
                                  ClickItem(f, "tsSave")
                                  f.Close()
                              End Sub))

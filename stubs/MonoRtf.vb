@@ -1,8 +1,9 @@
 ' Stand-in for the RTF writer of Windows' RichTextBox: Mono's RichTextBox writes each character beyond
 ' ASCII as "\'" and its hex code (an invalid escape for anything past Latin-1), so Japanese text is lost
-' whenever a rich text passes through .Rtf, SelectedRtf or SaveFile. Install() replaces that Mono
-' method, through the Lib.Harmony package, with one that writes RTF's Unicode escape "\uN?", which
-' Mono's own reader takes, and has Mono's writer end a range of such text as one in ASCII (GenerateRTF).
+' whenever a rich text passes through .Rtf, SelectedRtf or SaveFile. Install() replaces Mono's writer
+' of a run of text, through the Lib.Harmony package, with one that writes RTF's Unicode escape "\uN?",
+' which Mono's own reader takes, and escapes "\", "{" and "}" where they stand, and has Mono's writer
+' end a range of such text as one in ASCII (GenerateRTF).
 ' The programs call it at their start.
 Imports System.Text
 Imports HarmonyLib
@@ -14,9 +15,9 @@ Public Module MonoRtf
     Public Sub Install()
         If installed Then Exit Sub
         installed = True
-        If GetType(RichTextBox).GetMethod("EmitEscapedUnicode", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance) Is Nothing Then Exit Sub
+        If GetType(RichTextBox).GetMethod("EmitRTFText", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance) Is Nothing Then Exit Sub
         Dim harmony As New Harmony("TRZR_Diary.NX.MonoRtf")
-        For Each name In {NameOf(EmitEscapedUnicode), NameOf(GenerateRTF)}
+        For Each name In {NameOf(EmitRTFText), NameOf(GenerateRTF)}
             harmony.Patch(GetType(RichTextBox).GetMethod(name, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance), prefix:=New HarmonyMethod(GetType(MonoRtf).GetMethod(name, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static)))
         Next
     End Sub
@@ -28,14 +29,16 @@ Public Module MonoRtf
         Traverse.Create(end_line).Method("Streamline", Traverse.Create(___document).Property("Lines").GetValue()).GetValue()
     End Sub
 
-    ''' <summary>Appends text with every character past ASCII as \uN? (N a signed 16-bit number).</summary>
-    Private Function EmitEscapedUnicode(sb As StringBuilder, text As String) As Boolean
+    ''' <summary>Appends text with every character past ASCII as \uN? (N a signed 16-bit number) and "\", "{", "}"
+    ''' escaped. Mono's own EmitRTFText escapes those three afterwards over the text's length, not the length written.</summary>
+    Private Function EmitRTFText(rtf As StringBuilder, text As String) As Boolean
         For Each c As Char In text
             Dim code As Integer = AscW(c)
             If code < 128 Then
-                sb.Append(c)
+                If "\{}".IndexOf(c) >= 0 Then rtf.Append("\"c)
+                rtf.Append(c)
             Else
-                sb.Append("\u").Append(If(code > 32767, code - 65536, code)).Append("?"c)
+                rtf.Append("\u").Append(If(code > 32767, code - 65536, code)).Append("?"c)
             End If
         Next
         Return False

@@ -32,10 +32,10 @@ Public Class LorraRiaTests
     <Fact>
     Public Sub DiaryRtf_SavesAndLoadsBack_PlainTextFallback()
         Dim rw As New DiaryReadWrite
-        rw.diarySave(Rtb("Sunny, a walk"), 0, Dir & "d.rtf", Dir & "d.dat")
+        rw.diarySave(Rtb("Sunny, a walk 散歩{x}\y"), 0, Dir & "d.rtf", Dir & "d.dat")
         Dim back As New RichTextBox
         rw.diaryLoad(back, Dir & "d.rtf", Dir & "d.dat")
-        Assert.Equal("Sunny, a walk", back.Text.TrimEnd(ControlChars.Lf))
+        Assert.Equal("Sunny, a walk 散歩{x}\y", back.Text.TrimEnd(ControlChars.Lf))
         Assert.False(File.Exists(Dir & "d.dat"))
 
         ' A .rtf that holds plain text is still shown, as text.

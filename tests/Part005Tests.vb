@@ -232,15 +232,10 @@ Public Class Part005Tests
         Dim link As LinkLabel = Find(Of LinkLabel)(p, "LinkLabel1_0")
         Assert.Equal("雨の日", link.Text)
         Dim opened As Date
-        Dim h As EventHandler = Nothing
-        h = Sub()
-                Dim d As FrmPopup = Application.OpenForms.OfType(Of FrmPopup).FirstOrDefault(Function(x) x IsNot p AndAlso x.Visible)
-                If d Is Nothing Then Return
-                RemoveHandler Application.Idle, h
-                opened = d.PopupDate
-                d.Close()
-            End Sub
-        AddHandler Application.Idle, h
+        OnShown(Of FrmPopup)(Sub(d)
+                                 opened = d.PopupDate
+                                 d.Close()
+                             End Sub, Function(x) x IsNot p)
         Raise(p, "LinkLabel1_LinkClicked", link, New LinkLabelLinkClickedEventArgs(link.Links(0), MouseButtons.Left))
         Assert.Equal(Day10, opened)
     End Sub

@@ -158,9 +158,9 @@ Public Class Part010Tests
                                       End Sub)
     End Function
 
-    ' Types a row's spending into its cell and ends the edit, as Tab does.
-    Private Shared Sub Spending(grid As DataGridView, row As Integer, amount As String)
-        grid.CurrentCell = grid(2, row)
+    ' Types an amount where the keys go, the cell after the reason once it is picked, and ends the
+    ' edit, as Tab does.
+    Private Shared Sub Typed(grid As DataGridView, amount As String)
         grid.BeginEdit(True)
         grid.EditingControl.Text = amount
         grid.EndEdit()
@@ -177,11 +177,11 @@ Public Class Part010Tests
                              End Sub),
                 PickReason(0, 0),
                 [Step](Book, Sub(f)
-                                 Spending(grid, 0, "1200")
+                                 Typed(grid, "1200")
                                  ClickItem(f, "tsSave")
                                  f.Close()
                              End Sub))
-        Assert.Equal(Lunch & vbLf, ReadDay(1, Day))
+        Assert.Equal("00004" & vbTab & "飲食費－お昼代" & vbTab & "1200" & vbTab & "0" & vbTab & vbLf, ReadDay(1, Day))
     End Sub
 
     <Fact>
@@ -343,7 +343,7 @@ Public Class Part010Tests
                 [Step](Book, Sub(f) ClickCell(Ctl(Of DataGridView)(f, "DataGridView2"), 0, 0)),
                 PickReason(0, 1),
                 [Step](Book, Sub(f)
-                                 Spending(Ctl(Of DataGridView)(f, "DataGridView2"), 0, "300")
+                                 Typed(Ctl(Of DataGridView)(f, "DataGridView2"), "300")
                                  ClickItem(f, "tsSave")
                                  f.Close()
                              End Sub))

@@ -553,6 +553,22 @@ Public Class Form1
         DataGridView2.CurrentCell = cell
     End Sub
 
+    ' Mono sends frmBunruiSel's {RIGHT} at once to the picker itself (Windows queues it for this grid,
+    ' active again once the picker has closed), so the amount typed next went to the reason cell. So a
+    ' pick (it sets the Tag) moves on and edits here, as EditOnEnter would; Mono begins no edit on
+    ' entering the new row. SplitContainer1_GotFocus gives this grid the keys.
+    Private Sub DataGridView2_CellClick_Picked(sender As Object, e As DataGridViewCellEventArgs) Handles DataGridView2.CellClick
+        If Type.GetType("Mono.Runtime") Is Nothing OrElse e.RowIndex < 0 OrElse e.ColumnIndex <> 0 OrElse DataGridView2.CurrentCell.Tag Is Nothing Then Exit Sub
+        DataGridView2.CurrentCell = DataGridView2(1, e.RowIndex)
+        DataGridView2.BeginEdit(True)
+    End Sub
+
+    ' When the window is active again (after the picker or a message box), Mono gives the focus to
+    ' SplitContainer1 itself, having ended the edit of the grid in it; Windows gives it back to the grid.
+    Private Sub SplitContainer1_GotFocus(sender As Object, e As EventArgs) Handles SplitContainer1.GotFocus
+        If Type.GetType("Mono.Runtime") IsNot Nothing Then DataGridView2.Focus()
+    End Sub
+
     '入力域で半角数字のみ入力可能に
     Private Sub DGVTextBox_KeyPress(sender As Object, e As KeyPressEventArgs)
         ' Any key, even one rejected below, marks the day as changed and enables the save button.

@@ -1,9 +1,11 @@
-' Stand-in for the RTF writer of Windows' RichTextBox: Mono's RichTextBox writes each character beyond
-' ASCII as "\'" and its hex code (an invalid escape for anything past Latin-1), so Japanese text is lost
-' whenever a rich text passes through .Rtf, SelectedRtf or SaveFile. Install() replaces Mono's writer
-' of a run of text, through the Lib.Harmony package, with one that writes RTF's Unicode escape "\uN?",
-' which Mono's own reader takes, and escapes "\", "{" and "}" where they stand, and has Mono's writer
-' end a range of such text as one in ASCII (GenerateRTF).
+' Stand-in for the RTF writer and reader of Windows' RichTextBox where Mono's differ. Mono's RichTextBox
+' writes each character beyond ASCII as "\'" and its hex code (an invalid escape for anything past
+' Latin-1), so Japanese text is lost whenever a rich text passes through .Rtf, SelectedRtf or SaveFile.
+' Install() replaces Mono's writer of a run of text, through the Lib.Harmony package, with one that
+' writes RTF's Unicode escape "\uN?", which Mono's own reader takes, and escapes "\", "{" and "}" where
+' they stand, and has Mono's writer end a range of such text as one in ASCII (GenerateRTF). It also sets
+' SelectedRtf as Windows does (SetSelectedRtf, SelectAll), and keeps a text read whole (.Rtf, LoadFile)
+' from gaining a line at each save and load (ReadWhole).
 ' The programs call it at their start.
 Imports System.Text
 Imports HarmonyLib
@@ -11,6 +13,8 @@ Imports HarmonyLib
 Public Module MonoRtf
 
     Private installed As Boolean
+    ''' <summary>The box whose whole text SelectAll selected last, and its length then.</summary>
+    Private selectedAll As TextBoxBase, selectedAllLength As Integer
 
     Public Sub Install()
         If installed Then Exit Sub
@@ -20,13 +24,71 @@ Public Module MonoRtf
         For Each name In {NameOf(EmitRTFText), NameOf(GenerateRTF)}
             harmony.Patch(GetType(RichTextBox).GetMethod(name, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance), prefix:=New HarmonyMethod(GetType(MonoRtf).GetMethod(name, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static)))
         Next
+        harmony.Patch(GetType(RichTextBox).GetProperty("SelectedRtf").SetMethod, prefix:=New HarmonyMethod(GetType(MonoRtf).GetMethod(NameOf(SetSelectedRtf), Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static)))
+        harmony.Patch(GetType(TextBoxBase).GetMethod(NameOf(SelectAll)), prefix:=New HarmonyMethod(GetType(MonoRtf).GetMethod(NameOf(SelectAll), Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static)))
+        harmony.Patch(GetType(RichTextBox).GetMethod("InsertRTFFromStream", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance, Nothing, {GetType(IO.Stream), GetType(Integer), GetType(Integer)}, Nothing), postfix:=New HarmonyMethod(GetType(MonoRtf).GetMethod(NameOf(ReadWhole), Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static)))
     End Sub
 
     ''' <summary>Before Mono writes a range, joins the tags of its last line that share one format. Mono's reader
     ''' keeps a line that holds "\uN?" in pieces, its line end in a tag of its own, and Mono's writer ends the
-    ''' range with that line's "\par" only when the tag of the range's last character reaches the line's end.</summary>
+    ''' range with that line's "\par" only when the tag of the range's last character reaches the line's end.
+    ''' A text's last line that Mono marks as wrapped (where 004's page split overwrote its line end) is unmarked,
+    ''' so that the text ends with its "\par" as on Windows.</summary>
     Private Sub GenerateRTF(end_line As Object, ___document As Object)
         Traverse.Create(end_line).Method("Streamline", Traverse.Create(___document).Property("Lines").GetValue()).GetValue()
+        Dim ending As Reflection.FieldInfo = AccessTools.Field(end_line.GetType(), "ending")
+        If CInt(ending.GetValue(end_line)) = 1 AndAlso Traverse.Create(end_line).Field("line_no").GetValue().Equals(Traverse.Create(___document).Property("Lines").GetValue()) Then ending.SetValue(end_line, [Enum].ToObject(ending.FieldType, 0))
+    End Sub
+
+    ''' <summary>SelectedRtf as Windows sets it: what goes in stands at the selection with its line breaks (Mono
+    ''' put them after the rest of the line, so what went in at a line's start or inside it joined that line),
+    ''' and the caret after it (Mono's stood one character short at the text's end). A "\par" that ends the text
+    ''' gives its line break and an empty last line, where the next text goes, unless SelectAll selected the
+    ''' whole text, whose end that "\par" then is.</summary>
+    Private Function SetSelectedRtf(value As String, __instance As RichTextBox, ___document As Object, ByRef ___reuse_line As Boolean) As Boolean
+        Dim whole As Boolean = __instance Is selectedAll AndAlso __instance.TextLength = selectedAllLength
+        selectedAll = Nothing
+        Dim doc As Traverse = Traverse.Create(___document)
+        If CBool(doc.Field("selection_visible").GetValue()) Then doc.Method("ReplaceSelection", "", False).GetValue()
+        Dim line As Traverse = doc.Field("selection_start").Field("line")
+        Dim lineNo As Integer = CInt(line.Field("line_no").GetValue()), pos As Integer = CInt(doc.Field("selection_start").Field("pos").GetValue())
+        If pos > 0 AndAlso RegularExpressions.Regex.IsMatch(value, "\\par(?![a-z])") Then doc.Method("Split", lineNo, pos).GetValue()
+        ___reuse_line = lineNo = CInt(doc.Property("Lines").GetValue()) AndAlso line.Field("text").GetValue().ToString() = ""
+        Dim args As Object() = {New IO.MemoryStream(Encoding.ASCII.GetBytes(value)), pos, lineNo, 0, 0, 0}
+        AccessTools.Method(GetType(RichTextBox), "InsertRTFFromStream", {GetType(IO.Stream), GetType(Integer), GetType(Integer), GetType(Integer).MakeByRefType(), GetType(Integer).MakeByRefType(), GetType(Integer).MakeByRefType()}).Invoke(__instance, args)
+        Dim toX As Integer = CInt(args(3)), toY As Integer = CInt(args(4))
+        If toY > CInt(doc.Property("Lines").GetValue()) Then
+            If whole Then
+                toY -= 1
+                toX = doc.Method("GetLine", toY).Field("text").GetValue().ToString().Length - 1
+            Else
+                doc.Method("Add", toY, "", __instance.Font, __instance.ForeColor, [Enum].ToObject(AccessTools.Field(doc.Method("GetLine", 1).GetValue().GetType(), "ending").FieldType, 0)).GetValue()
+            End If
+        End If
+        Dim caret As Object = doc.Method("GetLine", toY).GetValue()
+        doc.Method("SetSelection", caret, toX).GetValue()
+        doc.Method("PositionCaret", caret, toX).GetValue()
+        __instance.ScrollToCaret()
+        Traverse.Create(__instance).Method("OnTextChanged", EventArgs.Empty).GetValue()
+        Return False
+    End Function
+
+    ''' <summary>Notes the box for SetSelectedRtf, and drops the selection first: Mono's SelectAll selects nothing
+    ''' where the text ends in an empty line and the selection already ends there.</summary>
+    Private Sub SelectAll(__instance As TextBoxBase, ___document As Object)
+        selectedAll = __instance
+        selectedAllLength = __instance.TextLength
+        Traverse.Create(___document).Method("SetSelection", Traverse.Create(___document).Method("GetLine", 1).GetValue(), 0).GetValue()
+    End Sub
+
+    ''' <summary>After Mono reads a whole text (.Rtf, LoadFile), takes back the line break it made of the final
+    ''' "\par" where the text before it already ends with one (so a text that ends with a line break is
+    ''' written), so a save and load no longer adds a line. After a text that does not, Mono's line break
+    ''' stays: 004's page split counts on it for a day of one page.</summary>
+    Private Sub ReadWhole(___document As Object)
+        Dim doc As Traverse = Traverse.Create(___document)
+        Dim n As Integer = CInt(doc.Property("Lines").GetValue())
+        If n > 2 AndAlso doc.Method("GetLine", n).Field("text").GetValue().ToString() = "" AndAlso doc.Method("GetLine", n - 1).Field("text").GetValue().ToString() = vbLf Then doc.Method("Combine", n - 1, n).GetValue()
     End Sub
 
     ''' <summary>Appends text with every character past ASCII as \uN? (N a signed 16-bit number) and "\", "{", "}"

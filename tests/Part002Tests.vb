@@ -145,7 +145,7 @@ Public Class Part002Tests
         Assert.DoesNotContain("2026/12/14", text)
         Assert.DoesNotContain("Outside the range", text)
         Assert.Contains("Walk to the lake", text)
-        Assert.Contains("Birds seen.", text)
+        Assert.Contains("Morning walk." & vbLf & "【Birds】" & vbLf & "Birds seen.", text)
         Assert.Contains("Read a book.Wrote letters.", text)
         Assert.Equal(1, pages.Count)
     End Sub

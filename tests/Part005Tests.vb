@@ -170,6 +170,8 @@ Public Class Part005Tests
                      Find(Of TabControl)(p, "TabControl1").TabPages.Cast(Of TabPage).Select(Function(t) t.Text).ToArray())
         Raise(p, "frmPopup_KeyDown", p, New KeyEventArgs(Keys.F2))
         Assert.StartsWith("Shopping: bread", Body(p))
+        Raise(p, "frmPopup_KeyDown", p, New KeyEventArgs(Keys.F4))
+        Assert.Equal("", Body(p).Trim())
         Raise(p, "frmPopup_KeyDown", p, New KeyEventArgs(Keys.F1))
         ' Right and left walk the days that hold a diary; the first day stops back.
         Raise(p, "frmPopup_KeyDown", p, New KeyEventArgs(Keys.Right))

@@ -257,7 +257,7 @@ Public Class Part012Tests
     End Sub
 
     <Fact>
-    Public Sub Export_WritesOneTextFile_AndOneRtfPerDay()
+    Public Sub Export_WritesOneRtfFile_AndOneTextPerDay()
         Diary(#12/1/2026#, "topics:Market" & vbLf & "Bought pears")
         Diary(#12/3/2026#, "Rain all day")
         Diary(#11/30/2026#, "Outside the range")
@@ -268,12 +268,13 @@ Public Class Part012Tests
             Sub(f)
                 Field(Of DateTimePicker)(f, "DateTimePicker1").Value = #12/1/2026#
                 Field(Of DateTimePicker)(f, "DateTimePicker2").Value = #12/5/2026#
-                ClickItem(Field(Of ToolStripButton)(f, "tsStart"))
-                Field(Of RadioButton)(f, "Radio2").Checked = True
                 Field(Of RadioButton)(f, "Radio4").Checked = True
                 ClickItem(Field(Of ToolStripButton)(f, "tsStart"))
+                Field(Of RadioButton)(f, "Radio2").Checked = True
+                Field(Of RadioButton)(f, "Radio3").Checked = True
+                ClickItem(Field(Of ToolStripButton)(f, "tsStart"))
             End Sub,
-            Sub(dlg) SaveAs(dlg, Root & "all.txt"),
+            Sub(dlg) SaveAs(dlg, Root & "all.rtf"),
             Sub(msg) Press(msg, "OK"),
             Sub(dlg)
                 ' Mono's folder dialog: Personal (the home folder), then the folder.
@@ -286,14 +287,12 @@ Public Class Part012Tests
             End Sub,
             Sub(msg) Press(msg, "Yes"),
             Sub(msg) Press(msg, "OK"))
-        ' One file: each day with a heading "■yyyy/MM/dd (ddd)" (Mono writes plain text as ASCII, so
-        ' the mark and the weekday come out as "?"), then its topics and pages.
-        Dim all As String = File.ReadAllText(Root & "all.txt")
-        Assert.Matches("^.2026/12/01 \(.\)\r?\nTopics:Market\s+Bought pears\s+.2026/12/03 \(.\)\r?\nRain all day\s*$", all)
-        Assert.Equal({"20261201.rtf", "20261203.rtf"}, Directory.GetFiles(folder).Select(Function(p) Path.GetFileName(p)).OrderBy(Function(n) n))
-        Dim day As New RichTextBox
-        day.LoadFile(Path.Combine(folder, "20261203.rtf"))
-        Assert.Equal("Rain all day", day.Text.Trim())
+        ' One file: each day with a heading "■yyyy/MM/dd (ddd)" on a line of its own, then its topics and pages.
+        Dim all As New RichTextBox
+        all.LoadFile(Root & "all.rtf")
+        Assert.Matches("^■2026/12/01 \(火\)\s+Topics:Market\s+Bought pears\s+■2026/12/03 \(木\)\s+Rain all day\s*$", all.Text)
+        Assert.Equal({"20261201.txt", "20261203.txt"}, Directory.GetFiles(folder).Select(Function(p) Path.GetFileName(p)).OrderBy(Function(n) n))
+        Assert.Equal("Rain all day", File.ReadAllText(Path.Combine(folder, "20261203.txt")).Trim())
         Directory.Delete(folder, True)
     End Sub
 

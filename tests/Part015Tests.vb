@@ -131,8 +131,7 @@ Public Class Part015Tests
         Steps(PocketInput, Answer)
         ClickTool(diary, "tsPocket")
         Dim t As String = DayText("20261201")
-        Assert.True(t.IndexOf("page one") < t.IndexOf("From the pocket"))
-        Assert.True(t.IndexOf("From the pocket") < t.IndexOf("=====###%%%1 page two"))
+        Assert.Matches("^page one\nFrom the pocket\n+=====###%%%1 page two", t)
     End Sub
 
     <Fact>
@@ -166,7 +165,7 @@ Public Class Part015Tests
         ExternalImport(diary, ext, False)
         Assert.StartsWith("plain line", DayText("20261205"))
         Dim t As String = DayText("20261206")
-        Assert.True(t.IndexOf("rich line") >= 0 AndAlso t.IndexOf("rich line") < t.IndexOf("kept"))
+        Assert.Matches("^rich line\n+kept", t)
     End Sub
 
     <Fact>

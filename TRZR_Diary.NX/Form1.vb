@@ -60,11 +60,6 @@ Public Class Form1
                           CInt(GetSetting("TALNOREL_Diary.NP", "StartUp", "fontSize1", "10")), Nothing, 0)
         End If
         Topics1.Rtf = topics.Rtf
-        ' The topics box is one line: the line ends the rich text carries are left out.
-        Do While Topics1.Text.EndsWith(vbLf)
-            Topics1.Select(Topics1.TextLength - 1, 1)
-            Topics1.SelectedText = ""
-        Loop
         Body1.Rtf = buffer(0).Rtf
         WeatherMarkAndKionEditSub_Form1()
     End Sub

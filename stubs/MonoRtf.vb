@@ -84,11 +84,17 @@ Public Module MonoRtf
     ''' <summary>After Mono reads a whole text (.Rtf, LoadFile), takes back the line break it made of the final
     ''' "\par" where the text before it already ends with one (so a text that ends with a line break is
     ''' written), so a save and load no longer adds a line. After a text that does not, Mono's line break
-    ''' stays: 004's page split counts on it for a day of one page.</summary>
-    Private Sub ReadWhole(___document As Object)
+    ''' stays: 004's page split counts on it for a day of one page. A box that is not Multiline keeps its first
+    ''' line, as Windows' one-line box does (Mono showed the line breaks after it as marks: 005's topics).</summary>
+    Private Sub ReadWhole(___document As Object, __instance As RichTextBox)
         Dim doc As Traverse = Traverse.Create(___document)
         Dim n As Integer = CInt(doc.Property("Lines").GetValue())
         If n > 2 AndAlso doc.Method("GetLine", n).Field("text").GetValue().ToString() = "" AndAlso doc.Method("GetLine", n - 1).Field("text").GetValue().ToString() = vbLf Then doc.Method("Combine", n - 1, n).GetValue()
+        Dim lineEnd As Integer = __instance.Text.IndexOf(vbLf)
+        If Not __instance.Multiline AndAlso lineEnd >= 0 Then
+            __instance.Select(lineEnd, __instance.TextLength - lineEnd)
+            __instance.SelectedText = ""
+        End If
     End Sub
 
     ''' <summary>Appends text with every character past ASCII as \uN? (N a signed 16-bit number) and "\", "{", "}"

@@ -163,7 +163,7 @@ Public Class Part005Tests
     Public Sub PopupShowsTheDiarysDay_StepsOverDaysWithADiary_AndKeepsItsPlace()
         Dim p As FrmPopup = OpenPopup(Day5)
         Assert.Equal(Day5, p.PopupDate)
-        Assert.Equal("Trip to the sea", Find(Of RichTextBox)(p, "RichTextBox2").Text.Trim)
+        Assert.Equal("Trip to the sea", Find(Of RichTextBox)(p, "RichTextBox2").Text)
         Assert.StartsWith("Went to the beach.", Body(p))
         Assert.Equal("最低:8.5℃、最高:17.0℃", Find(Of Label)(p, "Label6").Text)
         Assert.Equal({"トピックス/本文(F1)", "Plans(F2)", "Money(F3)", "4(F4)", "5(F5)"},

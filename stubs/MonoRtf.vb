@@ -5,7 +5,8 @@
 ' writes RTF's Unicode escape "\uN?", which Mono's own reader takes, and escapes "\", "{" and "}" where
 ' they stand, and has Mono's writer end a range of such text as one in ASCII (GenerateRTF). It also sets
 ' SelectedRtf as Windows does (SetSelectedRtf, SelectAll), and keeps a text read whole (.Rtf, LoadFile)
-' from gaining a line at each save and load (ReadWhole).
+' from gaining a line at each save and load (ReadWhole), and has Mono's reader keep a format set on one
+' character, as on each Japanese one (InsertString).
 ' The programs call it at their start.
 Imports System.Text
 Imports HarmonyLib
@@ -27,6 +28,7 @@ Public Module MonoRtf
         harmony.Patch(GetType(RichTextBox).GetProperty("SelectedRtf").SetMethod, prefix:=New HarmonyMethod(GetType(MonoRtf).GetMethod(NameOf(SetSelectedRtf), Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static)))
         harmony.Patch(GetType(TextBoxBase).GetMethod(NameOf(SelectAll)), prefix:=New HarmonyMethod(GetType(MonoRtf).GetMethod(NameOf(SelectAll), Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static)))
         harmony.Patch(GetType(RichTextBox).GetMethod("InsertRTFFromStream", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance, Nothing, {GetType(IO.Stream), GetType(Integer), GetType(Integer)}, Nothing), postfix:=New HarmonyMethod(GetType(MonoRtf).GetMethod(NameOf(ReadWhole), Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static)))
+        harmony.Patch(AccessTools.Method(GetType(RichTextBox).Assembly.GetType("System.Windows.Forms.Line"), "InsertString", {GetType(Integer), GetType(String)}), prefix:=New HarmonyMethod(GetType(MonoRtf).GetMethod(NameOf(InsertString), Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static)))
     End Sub
 
     ''' <summary>Before Mono writes a range, joins the tags of its last line that share one format. Mono's reader
@@ -96,6 +98,15 @@ Public Module MonoRtf
             __instance.SelectedText = ""
         End If
     End Sub
+
+    ''' <summary>Puts a text inserted in a line (as Mono's reader does with each run it reads) in the tag of the character
+    ''' before it. Mono's Line.FindTag takes a position at the line's end for one character short, so a run read after
+    ''' a run of one character went into the tag before that one, and moved it past itself, where the run's own format
+    ''' then overwrote it: a colour or font set on one character, and so on each Japanese character, was lost.</summary>
+    Private Function InsertString(pos As Integer, s As String, __instance As Object) As Boolean
+        Traverse.Create(__instance).Method("InsertString", pos, s, AccessTools.Method(GetType(RichTextBox).Assembly.GetType("System.Windows.Forms.LineTag"), "FindTag").Invoke(Nothing, {__instance, pos})).GetValue()
+        Return False
+    End Function
 
     ''' <summary>Appends text with every character past ASCII as \uN? (N a signed 16-bit number) and "\", "{", "}"
     ''' escaped. Mono's own EmitRTFText escapes those three afterwards over the text's length, not the length written.</summary>

@@ -324,11 +324,16 @@ Public Class Part012Tests
     End Sub
 
     <Fact>
-    Public Sub Search_PrintsTheResultPage()
-        Diary(#12/1/2026#, "Bought apples")
+    Public Sub Search_MarksEachHitRed_AndPrintsTheResultPage()
+        Diary(#12/1/2026#, "Bought apples on a 散歩")
         Open("全文検索",
             Sub(f)
-                Search(f, "apples")
+                Search(f, "散歩")
+                Dim box = Field(Of RichTextBox)(f, "RichTextBox1")
+                For Each i In {0, 1}
+                    box.Select(box.Text.IndexOf("散歩") + i, 1)
+                    Assert.Equal(Color.Red.ToArgb(), box.SelectionColor.ToArgb())
+                Next
                 Dim doc = Field(Of Printing.PrintDocument)(f, "PrintDocument1")
                 Dim preview As New Printing.PreviewPrintController
                 doc.PrintController = preview

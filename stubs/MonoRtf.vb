@@ -102,9 +102,14 @@ Public Module MonoRtf
     ''' <summary>Puts a text inserted in a line (as Mono's reader does with each run it reads) in the tag of the character
     ''' before it. Mono's Line.FindTag takes a position at the line's end for one character short, so a run read after
     ''' a run of one character went into the tag before that one, and moved it past itself, where the run's own format
-    ''' then overwrote it: a colour or font set on one character, and so on each Japanese character, was lost.</summary>
+    ''' then overwrote it: a colour or font set on one character, and so on each Japanese character, was lost. Where the
+    ''' two tags have one format Mono's stays, so a run of Japanese text keeps one tag: with one for each character, Mono's
+    ''' word wrap split a line with the tag at the wrap for the one at the split and left tags past the line's end, which
+    ''' threw in LineTag.Draw (002's preview of a long day).</summary>
     Private Function InsertString(pos As Integer, s As String, __instance As Object) As Boolean
-        Traverse.Create(__instance).Method("InsertString", pos, s, AccessTools.Method(GetType(RichTextBox).Assembly.GetType("System.Windows.Forms.LineTag"), "FindTag").Invoke(Nothing, {__instance, pos})).GetValue()
+        Dim tag = AccessTools.Method(GetType(RichTextBox).Assembly.GetType("System.Windows.Forms.LineTag"), "FindTag").Invoke(Nothing, {__instance, pos})
+        If tag Is Nothing OrElse tag.Equals(Traverse.Create(__instance).Method("FindTag", pos).GetValue()) Then Return True
+        Traverse.Create(__instance).Method("InsertString", pos, s, tag).GetValue()
         Return False
     End Function
 

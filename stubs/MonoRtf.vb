@@ -23,12 +23,12 @@ Public Module MonoRtf
         If GetType(RichTextBox).GetMethod("EmitRTFText", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance) Is Nothing Then Exit Sub
         Dim harmony As New Harmony("TRZR_Diary.NX.MonoRtf")
         For Each name In {NameOf(EmitRTFText), NameOf(GenerateRTF)}
-            harmony.Patch(GetType(RichTextBox).GetMethod(name, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance), prefix:=New HarmonyMethod(GetType(MonoRtf).GetMethod(name, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static)))
+            harmony.Patch(AccessTools.Method(GetType(RichTextBox), name), prefix:=New HarmonyMethod(GetType(MonoRtf), name))
         Next
-        harmony.Patch(GetType(RichTextBox).GetProperty("SelectedRtf").SetMethod, prefix:=New HarmonyMethod(GetType(MonoRtf).GetMethod(NameOf(SetSelectedRtf), Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static)))
-        harmony.Patch(GetType(TextBoxBase).GetMethod(NameOf(SelectAll)), prefix:=New HarmonyMethod(GetType(MonoRtf).GetMethod(NameOf(SelectAll), Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static)))
-        harmony.Patch(GetType(RichTextBox).GetMethod("InsertRTFFromStream", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance, Nothing, {GetType(IO.Stream), GetType(Integer), GetType(Integer)}, Nothing), postfix:=New HarmonyMethod(GetType(MonoRtf).GetMethod(NameOf(ReadWhole), Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static)))
-        harmony.Patch(AccessTools.Method(GetType(RichTextBox).Assembly.GetType("System.Windows.Forms.Line"), "InsertString", {GetType(Integer), GetType(String)}), prefix:=New HarmonyMethod(GetType(MonoRtf).GetMethod(NameOf(InsertString), Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static)))
+        harmony.Patch(AccessTools.PropertySetter(GetType(RichTextBox), "SelectedRtf"), prefix:=New HarmonyMethod(GetType(MonoRtf), NameOf(SetSelectedRtf)))
+        harmony.Patch(AccessTools.Method(GetType(TextBoxBase), NameOf(SelectAll)), prefix:=New HarmonyMethod(GetType(MonoRtf), NameOf(SelectAll)))
+        harmony.Patch(AccessTools.Method(GetType(RichTextBox), "InsertRTFFromStream", {GetType(IO.Stream), GetType(Integer), GetType(Integer)}), postfix:=New HarmonyMethod(GetType(MonoRtf), NameOf(ReadWhole)))
+        harmony.Patch(AccessTools.Method(GetType(RichTextBox).Assembly.GetType("System.Windows.Forms.Line"), "InsertString", {GetType(Integer), GetType(String)}), prefix:=New HarmonyMethod(GetType(MonoRtf), NameOf(InsertString)))
     End Sub
 
     ''' <summary>Before Mono writes a range, joins the tags of its last line that share one format. Mono's reader
@@ -64,7 +64,7 @@ Public Module MonoRtf
                 toY -= 1
                 toX = doc.Method("GetLine", toY).Field("text").GetValue().ToString().Length - 1
             Else
-                doc.Method("Add", toY, "", __instance.Font, __instance.ForeColor, [Enum].ToObject(AccessTools.Field(doc.Method("GetLine", 1).GetValue().GetType(), "ending").FieldType, 0)).GetValue()
+                doc.Method("Add", toY, "", __instance.Font, __instance.ForeColor, [Enum].ToObject(GetType(RichTextBox).Assembly.GetType("System.Windows.Forms.LineEnding"), 0)).GetValue()
             End If
         End If
         Dim caret As Object = doc.Method("GetLine", toY).GetValue()

@@ -37,9 +37,10 @@ Public Module MonoRtf
     ''' A text's last line that Mono marks as wrapped (where 004's page split overwrote its line end) is unmarked,
     ''' so that the text ends with its "\par" as on Windows.</summary>
     Private Sub GenerateRTF(end_line As Object, ___document As Object)
-        Traverse.Create(end_line).Method("Streamline", Traverse.Create(___document).Property("Lines").GetValue()).GetValue()
-        Dim ending As Reflection.FieldInfo = AccessTools.Field(end_line.GetType(), "ending")
-        If CInt(ending.GetValue(end_line)) = 1 AndAlso Traverse.Create(end_line).Field("line_no").GetValue().Equals(Traverse.Create(___document).Property("Lines").GetValue()) Then ending.SetValue(end_line, [Enum].ToObject(ending.FieldType, 0))
+        Dim lines As Object = Traverse.Create(___document).Property("Lines").GetValue(), line As Traverse = Traverse.Create(end_line)
+        line.Method("Streamline", lines).GetValue()
+        Dim ending As Object = line.Field("ending").GetValue()
+        If CInt(ending) = 1 AndAlso line.Field("line_no").GetValue().Equals(lines) Then line.Field("ending").SetValue([Enum].ToObject(ending.GetType(), 0))
     End Sub
 
     ''' <summary>SelectedRtf as Windows sets it: what goes in stands at the selection with its line breaks (Mono

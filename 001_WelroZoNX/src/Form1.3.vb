@@ -129,6 +129,10 @@ Partial Public Class Form1
 
         If kinds = 1 Then       'フォルダー
             Rename(strCurrent, strChenge)
+            If Strings.Left(currentSheetPath, Len(strCurrent) + 1) = strCurrent & "\" Then
+                currentSheetPath = strChenge & Mid(currentSheetPath, Len(strCurrent) + 1)
+                ssLabel1.Text = currentSheetPath
+            End If
         Else                    'シート
             System.IO.Directory.Move(strCurrent, strChenge)    'シートを移動（シート名を変える）
             ssLabel1.Text = strChenge
@@ -150,6 +154,9 @@ Partial Public Class Form1
 
         If nd.Tag = "Fold" Then         'フォルダー
             System.IO.Directory.Delete(GetFolderFullPath(nd), True)
+            If Strings.Left(currentSheetPath, Len(GetFolderFullPath(nd)) + 1) = GetFolderFullPath(nd) & "\" Then
+                currentSheetPath = ""
+            End If
 
         Else                            '管理ﾌｧｲﾙ
             ' The folder removed is currentSheetPath, not a path built from nd. This relies on the
@@ -241,7 +248,7 @@ Partial Public Class Form1
                 Dim drp = DirectCast(sender, TreeView).GetNodeAt(pos.X, pos.Y)
                 Dim drg = CType(e.Data.GetData("System.Windows.Forms.TreeNode"), TreeNode)
 
-                If drp.Tag = "Fold" Then    'ドロップ先がフォルダなら（ファイルならドロップ不可）
+                If drp IsNot Nothing AndAlso drp.Tag = "Fold" Then    'ドロップ先がフォルダなら（ファイルならドロップ不可）
                     If Not drp Is drg.Parent Then   '現在の親フォルダにはドロップ不可
                         If drg.Tag = "File" Then     'ドラッグ先がファイルなら
                             e.Effect = DragDropEffects.Copy     'ドラッグ＆ドロップ許可
@@ -555,7 +562,7 @@ Partial Public Class Form1
 
         End If
         ' A registry setting decides whether the clipboard is emptied after each paste.
-        If CBool(GetSetting("TALNOREL_Diary.NP", "StartUp", "ClipBoardClear", "")) Then
+        If CBool(GetSetting("TALNOREL_Diary.NP", "StartUp", "ClipBoardClear", "False")) Then
             Clipboard.Clear()   '貼り付け元のクリップボードクリア
         End If
     End Sub
@@ -575,7 +582,10 @@ Partial Public Class Form1
                 Using MyFs As New FileStream(openPhotoFileDialog.FileName, FileMode.Open, FileAccess.Read)
                     ' This local shadows the PhotoImage field, so picking a file here does not
                     ' change what cmPhotoPaste2 pastes.
-                    Dim PhotoImage = Image.FromStream(MyFs, True, True)
+                    Dim MyMs As New MemoryStream()
+                    MyFs.CopyTo(MyMs)
+                    MyMs.Position = 0
+                    Dim PhotoImage = Image.FromStream(MyMs, True, True)
 
                     '切り取り範囲ウィンドウオープン
                     Dim MyF1 As Form = Me

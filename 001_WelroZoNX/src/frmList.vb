@@ -172,8 +172,8 @@ Public Class frmList
                 If LCase(Path.GetExtension(fileNm)) = ".rtf" Then
                     ' The file name must be a whole number, as only numbered entries belong in the
                     ' list.
-                    Dim fileNoExt As Integer = Path.GetFileNameWithoutExtension(fileNm)
-                    If IsNumeric(fileNoExt) Then
+                    Dim fileNoExt As Integer
+                    If Integer.TryParse(Path.GetFileNameWithoutExtension(fileNm), fileNoExt) Then
 
                         Call DataGetSub(fileNm, TempRtb)
                         ' Trailing line feeds are stripped so entries are not followed by blank

@@ -159,7 +159,7 @@ Public Class frmSearch
         ' Full-width spaces become half-width so that either kind separates terms in the split
         ' below.
         ComboBox1.Text = Replace(Trim(ComboBox1.Text), "　", " ")
-        For I = 1 To 50
+        For I = 50 To 2 Step -1
             ComboBox1.Text = Replace(ComboBox1.Text, Space(I), " ")
         Next
         PictureBox2.Visible = False
@@ -404,6 +404,13 @@ Public Class frmSearch
         ' deleted. SynchronizingObject makes the handler run on the form's thread.
         pr_TextRtf.EnableRaisingEvents = True         '終了した際にExitedイベントが発生するようにする
         pr_TextRtf.SynchronizingObject = Me           'フォームに制御
+        Dim startedTemp As String = TempFile
+        Dim startedData As String = DataFile
+        AddHandler pr_TextRtf.Exited, Sub(s As Object, ev As EventArgs)
+                                          DirectCast(s, Process).Close()
+                                          IO.File.Delete(startedTemp)
+                                          IO.File.Delete(startedData)
+                                      End Sub
     End Sub
 
     ''' <summary>

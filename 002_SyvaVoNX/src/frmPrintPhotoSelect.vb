@@ -108,6 +108,7 @@ Public Class frmPrintPhotoSelect
                     Call DateLabelReadySub()
 
                     DateCtr += 1
+                    Dim dayIdx As Integer = 0
                     For ii = 0 To picKensu - 1 Step 1
                         If picThumbs(ii) Is Nothing = False Then
                             ' This must run first: PhotoSizeFit and ThumbsPositioningSub use
@@ -118,7 +119,7 @@ Public Class frmPrintPhotoSelect
 
                             ' Positioning uses the width PhotoSizeFit just set, so the fit comes
                             ' first.
-                            Call ThumbsPositioningSub(ii)  '今回の縮小画像の表示位置を決定する
+                            Call ThumbsPositioningSub(dayIdx)  '今回の縮小画像の表示位置を決定する
 
                             PicBox(picBoxIdx).Image = picImage(ii)
                             SelBox(picBoxIdx).Visible = True
@@ -129,10 +130,11 @@ Public Class frmPrintPhotoSelect
                             ImageDate(picBoxIdx) = curDate
                             ImageName(picBoxIdx) = picFileName(ii)
                             ImageComment(picBoxIdx) = picComment(ii)
+                            picBoxIdx += 1 'すべての日付を対象にしたカウンタ
+                            dayIdx += 1
                         End If
-
-                        picBoxIdx += 1 'すべての日付を対象にしたカウンタ
                     Next ii
+                    picMaisu(DateCtr - 1) = dayIdx
                 End If
             End If
             curDate = curDate.AddDays(1)
@@ -426,7 +428,9 @@ Public Class frmPrintPhotoSelect
     Private Sub PicBox_MouseLeave(sender As Object, e As EventArgs)
         ' Nothing was saved on the uncounted first enter, so then the preview is only hidden.
         If tempImage Is Nothing = False Then
+            Dim dimImage As Image = CType(sender, PictureBox).Image
             CType(sender, PictureBox).Image = tempImage
+            If dimImage IsNot Nothing AndAlso dimImage IsNot tempImage Then dimImage.Dispose()
             tempImage = Nothing
         End If
         Panel3.Visible = False

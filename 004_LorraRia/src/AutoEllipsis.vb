@@ -35,11 +35,12 @@ Public Class AutoEllipsis
         Using g As Drawing.Graphics = pictureBox1.CreateGraphics
             If orgText.Length > 0 Then
                 For Len1 = 0 To Len(orgText) - 1
-                    If g.MeasureString(orgText.Substring(0, Len1 + 1), orgFont).Width > tarWidth Then
+                    If g.MeasureString(orgText.Substring(0, Len1 + 1) + "...", orgFont).Width > tarWidth Then
                         Flg = True
                         Exit For
                     End If
                 Next
+                If Flg AndAlso g.MeasureString(orgText, orgFont).Width <= tarWidth Then Flg = False
             End If
         End Using
         pictureBox1.Dispose()

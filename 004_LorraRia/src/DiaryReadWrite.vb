@@ -26,6 +26,7 @@ Public Class DiaryReadWrite
         RTB1.SaveFile(cryptWorkFile)
 
         fLen = FileLen(cryptWorkFile)
+        System.IO.File.Delete(fName)    ' すでに存在していれば削除する
 
         ' ファイルの中身を符号化する
         If fLen > 0 Then

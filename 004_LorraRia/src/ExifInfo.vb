@@ -104,7 +104,7 @@ Public Class ExifInfo
                 ' This is a relative path, resolved against the current directory. If the file is
                 ' missing, the constructor throws, the Catch below swallows it, and SrcImage is
                 ' unchanged.
-                Dim PhotoForExif As New Bitmap("PhotoForExif.jpg")
+                Using PhotoForExif As New Bitmap("PhotoForExif.jpg")
                 If Not (PhotoForExif.PropertyItems Is Nothing) Then
                     If PhotoForExif.PropertyItems.Length > 0 Then
                         Dim ArrayPosition As Integer = Array.IndexOf(PhotoForExif.PropertyIdList, PropatyID)
@@ -118,7 +118,7 @@ Public Class ExifInfo
                         End If
                     End If
                 End If
-                PhotoForExif.Dispose()
+                End Using
             End If
         Catch ex As Exception
 
@@ -166,7 +166,7 @@ Public Class ExifInfo
                     End Select
 
                 Case 4                      'LONG
-                    Dim v As Long = CLng(pt.Value(0) + pt.Value(1) * 256 + pt.Value(2) * 65536.0 + pt.Value(3) * 4294967296.0)
+                    Dim v As Long = CLng(pt.Value(0) + pt.Value(1) * 256 + pt.Value(2) * 65536.0 + pt.Value(3) * 16777216.0)
                     Select Case pt.Id
                         Case &HA002         '画像の幅 (ピクセル単位)
                             mImageWidth = v
@@ -182,7 +182,9 @@ Public Class ExifInfo
                     Select Case pt.Id
                         Case &H829A         'シャッタースピード
                             ' 1/250 shows as "1/250秒". 5/2 is over one second and shows as "2.5秒".
-                            If v1 <= v2 Then
+                            If v1 = 0 Then
+                                mExposure = "0秒"
+                            ElseIf v1 <= v2 Then
                                 mExposure = "1/" & CStr(CInt(v2 / v1)) & "秒"
                             Else
                                 mExposure = (v1 / v2).ToString("#.#") & "秒"

@@ -28,7 +28,7 @@ Public Class PictureReadAndDisp2
                 picFileName(nnn) = Path.GetFileName(picPath(nnn))
                 NormalPicGetSub(picPath(nnn), picImage(nnn))
                 ThumbsPicGetSub(ThumbsPath, picPath(nnn), picThumbs(nnn), picImage(nnn))
-                PicCommentGetSub(picFileName(nnn), picComment(nnn), picFolder & Hizuke & ".txt")
+                PicCommentGetSub(picFileName(nnn), picComment(nnn), picFolder & Hizuke.Replace("/", "").Replace("-", "") & ".txt")
             Next nnn
         End If
 
@@ -111,9 +111,8 @@ Public Class PictureReadAndDisp2
         '指定された写真を読んで値を返す
 
         Try
-            Dim fs As New FileStream(picpath, FileMode.Open, FileAccess.Read)
-            picImage = System.Drawing.Image.FromStream(fs, True, True)
-            fs.Close()
+            Dim ms As New MemoryStream(File.ReadAllBytes(picpath))
+            picImage = System.Drawing.Image.FromStream(ms, True, True)
         Catch ex As Exception
             picImage = My.Resources.loadFail
         End Try
@@ -128,9 +127,8 @@ Public Class PictureReadAndDisp2
         fileName = ThumbsPathW & Path.GetFileName(picpath)
         If File.Exists(fileName) Then
             Try
-                Dim fs As New FileStream(fileName, FileMode.Open, FileAccess.Read)
-                picThumbs = System.Drawing.Image.FromStream(fs, True, True)
-                fs.Close()
+                Dim ms As New MemoryStream(File.ReadAllBytes(fileName))
+                picThumbs = System.Drawing.Image.FromStream(ms, True, True)
             Catch ex As Exception
                 picThumbs = My.Resources.loadFail
             End Try

@@ -50,6 +50,7 @@ Public Class Weather
         If File.Exists(weatherFile) = False Then Exit Sub
 
         weatherFileOpenSub()
+        Try
         ' The string is parsed as a date. 1/1/2001 itself gives 0 and is skipped. For example,
         ' 2001/01/31 gives record 30.
         weatherFileRecNo = DateDiff(DateInterval.Day, #1/1/2001#, CDate(yyyymmdd))
@@ -77,13 +78,16 @@ Public Class Weather
                 End If
             End If
         End If
-        weatherFileCloseSub()
+        Finally
+            weatherFileCloseSub()
+        End Try
     End Sub
 
     Public Sub weatherDataWrite(ByRef yyyymmdd As String, ByRef weathersave As Integer)
         Dim wNum As Integer
 
         weatherFileOpenSub()
+        Try
 
         ' "yyyymmdd" becomes "yyyy/mm/dd" before DateDiff. For example, "20010131" gives record
         ' 30.
@@ -105,7 +109,9 @@ Public Class Weather
             FilePut(weatherFileNo, weatherFileRec, weatherFileRecNo)
 
         End If
-        weatherFileCloseSub()
+        Finally
+            weatherFileCloseSub()
+        End Try
     End Sub
 
     Public Sub weatherFileOpenSub()

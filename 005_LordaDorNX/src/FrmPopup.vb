@@ -383,8 +383,8 @@ Partial Public Class FrmPopup
             Me.Location = New Point(targetLeft, targetTop)
             Me.ResumeLayout()
             Me.MinimumSize = New Point(536, 500)
-            Me.TabControl1.Visible = True
-            Me.GroupBox1.Visible = True
+            Me.TabControl1.Visible = (Me.TabControlFlag = 1)
+            Me.GroupBox1.Visible = (curTabIdx = 0)
             Me.RichTextBox1.Visible = True
             Me.Panel2.Visible = True
             Me.ToolStrip1.Visible = True
@@ -425,6 +425,7 @@ Partial Public Class FrmPopup
         Dim rkey2 As Microsoft.Win32.RegistryKey
 
         '位置とサイズ
+        If Me.LoadSw Then
         Select Case DataType
             Case 1
                 Call SaveSetting("TALNOREL_Diary.NP", "Popup", "meBound1", CStr(Me.Width & "," & Me.Height))
@@ -457,6 +458,7 @@ Partial Public Class FrmPopup
                 Call SaveSetting("TALNOREL_Diary.NP", "Popup", "meBound10", CStr(Me.Width & "," & Me.Height))
                 Call SaveSetting("TALNOREL_Diary.NP", "Popup", "meLocation10", CStr(Me.Left & "," & Me.Top))
         End Select
+        End If
 
         'v1.06 Args Popup delete
         rkey1 = Microsoft.Win32.Registry.CurrentUser.OpenSubKey(
@@ -662,7 +664,7 @@ Partial Public Class FrmPopup
                 If TabControlFlag = 1 Then
                     ' "F3" gives index 2. Tabs with an empty title are padding and are skipped.
                     Dim i As Integer = CInt(eKeyData.ToString.Substring(1)) - 1
-                    If i <> Me.TabControl1.SelectedIndex Then
+                    If i < Me.TabControl1.TabCount AndAlso i <> Me.TabControl1.SelectedIndex Then
                         If Not Me.TabControl1.TabPages(i).Text = "" Then
                             Me.TabControl1.SelectTab(i)
                         End If
@@ -1017,8 +1019,10 @@ Partial Public Class FrmPopup
     End Sub
     Private Sub PictureBox2_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs)
         If Not tempImage Is Nothing Then
+            Dim halfImage As Image = CType(sender, PictureBox).Image
             CType(sender, PictureBox).Image = tempImage
             tempImage = Nothing
+            If Not halfImage Is Nothing Then halfImage.Dispose()
         End If
 
         Me.Panel3.Visible = False

@@ -165,6 +165,7 @@ Public Class frmFavorite
         favoriteXmlFile = TALNOREL_Path + "favoriteXmlFile.xml"
         favoriteXmlBackupFile = TALNOREL_Path + "favoriteXmlBackupFile.txt"
         favoriteXmlInitializeSub()
+        If xmlFvRoot Is Nothing Then Exit Sub
         ' Nodes sort by text within each parent, so "yyyy/MM/dd" entries sort by date. Back/next
         ' stepping follows this order, not the XML order.
         TreeView1.Sorted = True
@@ -197,6 +198,12 @@ Public Class frmFavorite
     End Sub
 
     Private Sub frmFavorite_Shown(sender As Object, e As EventArgs) Handles MyBase.Shown
+        ' The file could not be read, so Load stopped. The window closes here: Mono disposes a form
+        ' closed in Load while it still makes its handle.
+        If xmlFvRoot Is Nothing Then
+            Close()
+            Exit Sub
+        End If
         ' Owner must be set. When opened from frmSearch, the saved selection is not restored and
         ' the content panels stay hidden.
         If (Owner.Name <> "frmSearch") Then
@@ -516,7 +523,7 @@ Public Class frmFavorite
         For Each nd As TreeNode In TgtNode.Nodes
             If nd.Tag = "Date" Then
                 If nd.Text.Substring(0, 12) = DataStr.Substring(0, 12) Then
-                    MsgBox("この日付とページの組み合わせは登録済みです" + vbCrLf + "他のフォルダならば登録できます", CType(MsgBoxStyle.MsgBoxSetForeground + MsgBoxStyle.Critical + MsgBoxStyle.Question, MsgBoxStyle), "徒然Diary.NX")
+                    MsgBox("この日付とページの組み合わせは登録済みです" + vbCrLf + "他のフォルダならば登録できます", CType(MsgBoxStyle.MsgBoxSetForeground + MsgBoxStyle.Critical, MsgBoxStyle), "徒然Diary.NX")
                     Exit Sub
                 End If
             End If
@@ -620,7 +627,8 @@ Public Class frmFavorite
         Dim StrTitle As String = favTitleForm.StrTitleLink.Trim
         Dim btnType As String = favTitleForm.BtnTypeLink
         favTitleForm.Dispose()
-        If btnType = "OK" Then
+        If btnType = "OK" AndAlso StrTitle <> "" AndAlso StrTitle <> strFolder Then
+            If FolderNameCheckSub(StrTitle, TreeView1.SelectedNode.Parent.FullPath + "\" + StrTitle, TreeView1.SelectedNode.Parent) Then Exit Sub
             ' Renaming the node first changes FullPath. The last path element is put back to the
             ' old name because the XML element still carries the old ID.
             TreeView1.SelectedNode.Text = StrTitle
@@ -910,9 +918,9 @@ Public Class frmFavorite
 
         'お気に入りXmlを読み込む
         Try
-            Dim strXml As New StreamReader(favoriteXmlFile, System.Text.Encoding.GetEncoding("SHIFT_JIS"))
-            xmlFvDoc.Load(strXml)
-            strXml.Close()
+            Using strXml As New StreamReader(favoriteXmlFile, System.Text.Encoding.GetEncoding("SHIFT_JIS"))
+                xmlFvDoc.Load(strXml)
+            End Using
             xmlFvRoot = xmlFvDoc.DocumentElement
         Catch ex As Exception
             MsgBox("お気に入りXMLファィルが壊れているようです。" + vbCrLf + vbCrLf + ex.ToString, CType(MsgBoxStyle.Exclamation, MsgBoxStyle), "徒然Diary.NX")
@@ -1145,8 +1153,10 @@ Public Class frmFavorite
 
     Private Sub PictureBox2_MouseLeave(sender As Object, e As EventArgs)
         If tempImage IsNot Nothing Then
+            Dim hoverImage As Image = CType(sender, PictureBox).Image
             CType(sender, PictureBox).Image = tempImage
             tempImage = Nothing
+            If hoverImage IsNot Nothing Then hoverImage.Dispose()
         End If
         Panel3.Visible = False
         Panel4.Invalidate()

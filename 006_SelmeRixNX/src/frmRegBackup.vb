@@ -122,10 +122,11 @@ Public Class frmRegBackup
         Me.Close()
     End Sub
     Private Sub ExportEngineSub()
+        Dim wFile As StreamWriter = Nothing
         Try
             ' The file is overwritten, not appended, and written in Shift_JIS, so a restore must
             ' read it with the same encoding.
-            Dim wFile As StreamWriter = New StreamWriter(FileName, False, System.Text.Encoding.GetEncoding("Shift_JIS"))
+            wFile = New StreamWriter(FileName, False, System.Text.Encoding.GetEncoding("Shift_JIS"))
 
             'キー一覧を取得
             Dim regKey As RegistryKey = Registry.CurrentUser.OpenSubKey("Software\VB and VBA Program Settings\" & "TALNOREL_Diary.NP", False)
@@ -152,7 +153,7 @@ Public Class frmRegBackup
                     regKey2.Close()
                 Next
             End If
-            regKey.Close()
+            If Not regKey Is Nothing Then regKey.Close()
 
             wFile.Close()
             MsgResult = MsgBox("レジストリ情報のバックアップが正常に終了しました。", MsgBoxStyle.OkOnly Or
@@ -161,6 +162,7 @@ Public Class frmRegBackup
             MsgResult = MsgBox("レジストリ情報のバックアップ中に異常が発生しました。" & Chr(13) & Chr(10) &
                                  "原因を修復後、再度処理を行って下さい。", MsgBoxStyle.OkOnly Or
                                  MsgBoxStyle.Critical, "徒然Diary.NX")
+            If Not wFile Is Nothing Then wFile.Close()
             Exit Sub
         End Try
     End Sub

@@ -347,9 +347,10 @@ Public Class frmSBackup
             'フォルダ内ファイル書き込み
             FolderFileCopySub(TALNOREL_Path)
         Catch ex As Exception
-            ' Copy errors are shown and absorbed here, so BackupGoSub still trims old generations
-            ' and shows its completion message.
+            ' Copy errors are shown here and passed on, so BackupGoSub does not trim old
+            ' generations or show its completion message.
             MsgBox("バックアップ中に異常が発生しました。OKボタンを押すと処理を続けます｡" & Chr(13) & Chr(10) & Chr(13) & Chr(10) & ex.ToString, MsgBoxStyle.Critical, "徒然Diary.NX")
+            Throw
         Finally
             tsLabel1.Text = ""
         End Try

@@ -89,6 +89,7 @@ Public Class frmSRestore
                 ' by the restore, and the tooltip shows it too.
                 TextBox1.Text = New CompactPath(folderName, TextBox1, Me).CompactPathStringPro
                 ToolTip1.SetToolTip(TextBox1, folderName)
+                tsStart.Enabled = True
             End If
         End Using
         DataGridView1.ClearSelection()
@@ -111,6 +112,7 @@ Public Class frmSRestore
         folderName = CStr(DataGridView1.Rows(e.RowIndex).Cells(1).Value)
         TextBox1.Text = New CompactPath(folderName, TextBox1, Me).CompactPathStringPro
         ToolTip1.SetToolTip(TextBox1, folderName)
+        tsStart.Enabled = True
     End Sub
     Private Sub SizeBtn_Click(sender As Object, e As EventArgs) Handles SizeBtn.Click
         ControlEnabledSub(False)
@@ -217,7 +219,7 @@ Public Class frmSRestore
         For Each fi As String In Directory.GetFiles(fo)
             ' Maps the source path onto the target, e.g. folderName "D:\Bk" and fo "D:\Bk\a" give
             ' TALNORELFolder & "\a". A folder without files is never created.
-            Dim c As String = TALNORELFolder & Mid(fo, Len(folderName) + 1)
+            Dim c As String = TALNORELFolder & Mid(fo, Len(folderName.TrimEnd("\"c)) + 1)
             If Directory.Exists(c) = False Then
                 Directory.CreateDirectory(c)
             End If

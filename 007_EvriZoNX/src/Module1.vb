@@ -66,7 +66,7 @@ Module Module1
                 Dim data As String = "<?xml version='1.0' encoding='shift_jis'?><VideoRoot></VideoRoot>"
                 xmlVideoDoc.LoadXml(data)
                 xmlVideoDoc.Save(videoXmlFile)
-            Catch ex As XmlException
+            Catch ex As Exception
                 MsgBox("動画用XMlの初期化の際にエラーが発生しました。" & vbCrLf & ex.ToString, Module1.mBoxStyle.Critical, "徒然Diary.NX")
                 Return False
             End Try
@@ -75,9 +75,9 @@ Module Module1
         Try
             ' Reading through a Shift-JIS reader makes the decoding independent of what the file
             ' declares.
-            Dim sr As New System.IO.StreamReader(videoXmlFile, System.Text.Encoding.GetEncoding("SHIFT_JIS"))
-            xmlVideoDoc.Load(sr)
-            sr.Close()
+            Using sr As New System.IO.StreamReader(videoXmlFile, System.Text.Encoding.GetEncoding("SHIFT_JIS"))
+                xmlVideoDoc.Load(sr)
+            End Using
 
             xmlVideoRoot = xmlVideoDoc.DocumentElement
             Return True
@@ -105,6 +105,10 @@ Module Module1
                     ReDim Preserve imgFNameArray(i)
                     ReDim Preserve videoTitleArray(i)
                     ReDim Preserve videoCommentArray(i)
+                    videoPathArray(i) = Nothing
+                    imgFNameArray(i) = Nothing
+                    videoTitleArray(i) = Nothing
+                    videoCommentArray(i) = Nothing
 
                     videoNameArray(i) = xe.GetAttribute("name").ToString
                     For Each xee As XmlElement In xe.ChildNodes

@@ -211,7 +211,9 @@ Public Class frmVideoList
                     ' The thumbnail is opened read-only and shared. A missing or unreadable image
                     ' shows the loadFail resource instead.
                     Using fs As New FileStream(vInfoFolder & "\" & imgFNameArray(kensuI), IO.FileMode.Open, IO.FileAccess.Read, IO.FileShare.ReadWrite)
-                        PictureBox1(kensuI).Image = System.Drawing.Image.FromStream(fs)
+                        Using img As System.Drawing.Image = System.Drawing.Image.FromStream(fs)
+                            PictureBox1(kensuI).Image = New Bitmap(img)
+                        End Using
                         ToolTip1.SetToolTip(PictureBox1(kensuI), "クリックすると再生します")
                     End Using
 
@@ -439,7 +441,7 @@ Public Class frmVideoList
                     End If
                 Next
 
-            Catch ex As XmlException
+            Catch ex As Exception
                 MsgBox("動画用XMLファイルの更新の際にエラーが発生しました。" & vbCrLf & ex.ToString, _
                        MsgBoxStyle.Critical + MsgBoxStyle.MsgBoxSetForeground, "徒然Diary.NX")
             End Try
@@ -538,6 +540,7 @@ Public Class frmVideoList
                 If nameREF = True Then
                     MsgBox("同名のビデオがあるため登録できません", MsgBoxStyle.Exclamation, "徒然Diary.NX")
                     Call EntryInitSub1()
+                    Timer2.Stop()
                     tsSave.Enabled = tsSaveEnabledSave
                 End If
 
@@ -567,6 +570,9 @@ Public Class frmVideoList
 
 
     Private Sub SaveBtn_Click(sender As Object, e As EventArgs) Handles SaveBtn.Click
+
+        ' The thumbnail capture must finish before an entry is stored.
+        If Timer2.Enabled Then Exit Sub
 
 
         'エラーチェック
@@ -770,14 +776,14 @@ Public Class frmVideoList
         Else
 
             ' When the last entry goes, slot 0 holds the designer-made controls, which are hidden
-            ' and disposed here.
+            ' here and detached from their handlers so they can be reused.
             GroupBox1(0).Visible = False
 
-            GroupBox1(0).Dispose()
-            Button1(0).Dispose()
-            Button2(0).Dispose()
-            PictureBox1(0).Dispose()
-            Label4(0).Dispose()
+            RemoveHandler PictureBox1(0).MouseEnter, AddressOf PictureBox1_MouseEnter
+            RemoveHandler PictureBox1(0).MouseLeave, AddressOf PictureBox1_MouseLeave
+            RemoveHandler PictureBox1(0).MouseUp, AddressOf PictureBox1_MouseUp
+            RemoveHandler Button1(0).MouseClick, AddressOf Button1_MouseClick
+            RemoveHandler Button2(0).MouseClick, AddressOf Button2_MouseClick
 
         End If
 
@@ -924,8 +930,9 @@ Public Class frmVideoList
             RemoveHandler TrackBar1.ValueChanged, AddressOf Me.TrackBar1_ValueChanged
             TrackBar1.Value = CInt((wmp.Ctlcontrols.currentPosition * TrackBar1.Maximum) _
                                    / wmp.currentMedia.duration)
-            AddHandler TrackBar1.ValueChanged, AddressOf Me.TrackBar1_ValueChanged
         Catch ex As Exception
+        Finally
+            AddHandler TrackBar1.ValueChanged, AddressOf Me.TrackBar1_ValueChanged
         End Try
     End Sub
 
@@ -966,9 +973,13 @@ Public Class frmVideoList
         ' A copy is stored so the capture bitmap can be disposed below without invalidating
         ' PictureBox4.Image.
         PictureBox4.Image = New Bitmap(bmp)
-        ' The thumbnail name is always the video's base name plus ".png". doAddSub and doMainteSub
-        ' take it from this Tag into imgFNameArray.
+        ' The thumbnail name is the video's base name plus ".png". doAddSub and doMainteSub take it
+        ' from this Tag into imgFNameArray. Where another entry of the day already has that name (a.mov
+        ' beside a.mp4), the file name with its extension is used instead, so neither overwrites the other.
         PictureBox4.Tag = Path.GetFileNameWithoutExtension(VideoFilePath) & ".png"
+        For k = 0 To VideoKensu - 1
+            If k <> SelVideoIdx AndAlso String.Compare(imgFNameArray(k), CStr(PictureBox4.Tag), True) = 0 Then PictureBox4.Tag = Path.GetFileName(VideoFilePath) & ".png"
+        Next
 
         g.Dispose()
         bmp.Dispose()
@@ -1237,9 +1248,9 @@ Public Class frmVideoList
             Try
                 ' The keyword file is read as Shift_JIS. A parse failure leaves an empty document,
                 ' so the root is Nothing and no keywords are shown.
-                Dim xmlfile As StreamReader = New System.IO.StreamReader(PhotoKeywordXmlFile, Encoding.GetEncoding("SHIFT_JIS"))
-                xmlPhotoKeywordDoc.Load(xmlfile)
-                xmlfile.Close()
+                Using xmlfile As StreamReader = New System.IO.StreamReader(PhotoKeywordXmlFile, Encoding.GetEncoding("SHIFT_JIS"))
+                    xmlPhotoKeywordDoc.Load(xmlfile)
+                End Using
             Catch ex As Exception
                 MsgBox("写真検索キーワードXMLデータが壊れているようです。" & vbCrLf & vbCrLf & _
                        ex.ToString, MsgBoxStyle.Exclamation, "徒然Diary.NX")

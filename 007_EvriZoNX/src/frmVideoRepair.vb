@@ -215,9 +215,9 @@ Public Class frmVideoRepair
                 Try
                     ' The records are read as Shift_JIS. Save later writes them in the encoding
                     ' named by the document's XML declaration.
-                    Dim sr As StreamReader = New StreamReader(Folders, System.Text.Encoding.GetEncoding("SHIFT_JIS"))
-                    xmlVideoDoc.Load(sr)
-                    sr.Close()
+                    Using sr As StreamReader = New StreamReader(Folders, System.Text.Encoding.GetEncoding("SHIFT_JIS"))
+                        xmlVideoDoc.Load(sr)
+                    End Using
                     xmlVideoRoot = xmlVideoDoc.DocumentElement
                     VideoKensu = VideoXmlReadFunction()
                     For ctr As Integer = 0 To VideoKensu - 1
@@ -245,7 +245,7 @@ Public Class frmVideoRepair
                     Next ctr
                 Catch ex As Exception
                     MsgBox("動画用XMLファイル（" & Folders & "）が壊れています" & vbCrLf & vbCrLf & ex.ToString, MsgBoxStyle.MsgBoxSetForeground Or
-                            MsgBoxStyle.Critical Or MsgBoxStyle.Question, "徒然Diary.NX")
+                            MsgBoxStyle.Critical, "徒然Diary.NX")
                 End Try
             End If
         Next
@@ -382,6 +382,7 @@ Public Class frmVideoRepair
         For Each ElemVideoData As XmlElement In xmlVideoRoot.SelectNodes("VideoData")
             If ElemVideoData IsNot Nothing Then
                 Dim videoName As String = ElemVideoData.GetAttribute("name").ToString
+                imageFileName = ""
                 Dim ImageFileNameNode As XmlNode = ElemVideoData.SelectSingleNode("ImageFileName")     ' M.O.Pの画像ファイル
                 If ImageFileNameNode IsNot Nothing Then
                     imageFileName = ImageFileNameNode.InnerText
@@ -542,12 +543,12 @@ Public Class frmVideoRepair
         Next
 
         GuideLabel.Text = ""
+        tsReset.Enabled = False
+        tsRepair.Enabled = False
         SearchSub()
         GuideLabel.Text = repCtr & "件のリンク情報を修復しました。一括修復を継続できます。修復方法を選択し直すこともできます"
         GroupBox1.Enabled = True
         RadioBackColorSetSub(Color.Transparent)
-        tsReset.Enabled = False
-        tsRepair.Enabled = False
         DataGridView1.Enabled = True
         DataGridView1.ClearSelection()       'データグリッドビューの選択を解除する
         Label1.Text = ""
@@ -583,12 +584,12 @@ Public Class frmVideoRepair
         xmlVideoDoc.Save(xmlFilePath)
 
         GuideLabel.Text = ""
+        tsReset.Enabled = False
+        tsRepair.Enabled = False
         SearchSub()
         GuideLabel.Text = "動画情報を修復しました。ファイルパスの修復を継続できます。修復方法を選択し直すこともできます"
         GroupBox1.Enabled = True
         RadioBackColorSetSub(Color.Transparent)
-        tsReset.Enabled = False
-        tsRepair.Enabled = False
         DataGridView1.Enabled = True
         DataGridView1.ClearSelection()       'データグリッドビューの選択を解除する
         Label1.Text = ""

@@ -260,7 +260,13 @@ Public Class frmVideoSearch
             RichTextBox1(0).Clear()
             ' This counts down to 1 so slot 0 is never disposed. It holds the designer controls
             ' that later slots copy their properties from.
+            If PictureBox1(0).Image IsNot Nothing Then
+                Dim tmpImg As Image = PictureBox1(0).Image
+                PictureBox1(0).Image = Nothing
+                tmpImg.Dispose()
+            End If
             For ii = Panel2.GetUpperBound(0) To 1 Step -1
+                If PictureBox1(ii).Image IsNot Nothing Then PictureBox1(ii).Image.Dispose()
                 Panel2(ii).Dispose()
                 PictureBox1(ii).Dispose()
                 Label1(ii).Dispose()
@@ -275,7 +281,7 @@ Public Class frmVideoSearch
 
         ComboBox1.Text = Trim(ComboBox1.Text)
         ComboBox1.Text = Replace(ComboBox1.Text, "　", " ")
-        dataTbl = Split(ComboBox1.Text, " ")
+        dataTbl = ComboBox1.Text.Split(New Char() {" "c}, StringSplitOptions.RemoveEmptyEntries)
         For ii = 0 To dataTbl.GetUpperBound(0)
             dataTbl(ii) = Trim(dataTbl(ii))
         Next
@@ -576,6 +582,10 @@ Public Class frmVideoSearch
 
         ' Names follow the designer pattern with three digits, so index 7 becomes PictureBox1_007.
         PictureBox1(Idx).Name = "PictureBox1_" + Idx.ToString("000")
+        RemoveHandler PictureBox1(Idx).MouseEnter, AddressOf PictureBox1_MouseEnter
+        RemoveHandler PictureBox1(Idx).MouseLeave, AddressOf PictureBox1_MouseLeave
+        RemoveHandler PictureBox1(Idx).MouseUp, AddressOf PictureBox1_MouseUp
+        RemoveHandler RichTextBox1(Idx).GotFocus, AddressOf RichTextBox1_GotFocus
         AddHandler PictureBox1(Idx).MouseEnter, AddressOf PictureBox1_MouseEnter
         AddHandler PictureBox1(Idx).MouseLeave, AddressOf PictureBox1_MouseLeave
         AddHandler PictureBox1(Idx).MouseUp, AddressOf PictureBox1_MouseUp

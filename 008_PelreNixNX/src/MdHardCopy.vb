@@ -38,6 +38,8 @@ Module MdHardCopy
         ' Both handles must be released before either Graphics is used again, because a Graphics
         ' cannot draw while its HDC is held.
         hg.ReleaseHdc(dgh)
+        hg.Dispose()
+        g.Dispose()
     End Sub
 End Module
 End Namespace

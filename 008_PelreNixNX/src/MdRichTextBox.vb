@@ -152,8 +152,8 @@ Module MdRichTextBox
 
     Public Function GetLineHeightFunction(fontName As String, fontSize As Single) As Integer
 
-        Using RTBL As New RichTextBox With {.BorderStyle = BorderStyle.None}
-            RTBL.Font = New Font(fontName, fontSize)
+        Using LF As New Font(fontName, fontSize), RTBL As New RichTextBox With {.BorderStyle = BorderStyle.None}
+            RTBL.Font = LF
             RTBL.Text = "あ" & ControlChars.Lf & "い" & ControlChars.Lf & "う"
             RTBL.SelectAll()
             ' SelectAll makes the spacing apply to all three paragraphs.

@@ -66,7 +66,7 @@ Module Module1
                     ia2.SetColorMatrix(cm2)
 
                     'ImageAttributesを使用して描画
-                    gr.DrawImage(bmp1, New Rectangle(0, 0, PicBox.Width, PicBox.Height), 0, 0, bmp1.Width + 2, bmp1.Height + 2, GraphicsUnit.Pixel, ia2)
+                    gr.DrawImage(bmp1, New Rectangle(0, 0, bmp1.Width + 2, bmp1.Height + 2), 0, 0, bmp1.Width + 2, bmp1.Height + 2, GraphicsUnit.Pixel, ia2)
 
                     g.DrawImage(b, 0, 0)
 
@@ -77,6 +77,7 @@ Module Module1
                 b.Dispose()
 
             End Using
+            bmp1.Dispose()
         Catch ex As Exception
 
         End Try

@@ -351,12 +351,14 @@ Public Class frmIconImageAdd
 
     '他のフォームから画像をドラッグ＆ドロップ←このフォームに画像追加
     Private Sub PicBoxArray_DragLeave(sender As Object, e As EventArgs)
+        If OperationFlag = "" Then Dropping = False
         tsLabel1.Text = "登録数:" & FlowLayoutPanel1.Controls.Count & "件"
         tsLabel1.ForeColor = IIf(DarkMode, Color.White, Color.Black)
     End Sub
 
     '他のフォームから画像をドラッグ＆ドロップ←このフォームに画像追加
     Private Sub FlowLayoutPanel1_DragLeave(sender As Object, e As EventArgs) Handles FlowLayoutPanel1.DragLeave
+        If OperationFlag = "" Then Dropping = False
         tsLabel1.Text = "登録数:" & FlowLayoutPanel1.Controls.Count & "件"
         tsLabel1.ForeColor = IIf(DarkMode, Color.White, Color.Black)
     End Sub
@@ -365,6 +367,11 @@ Public Class frmIconImageAdd
     Private Function doDragEnter(ByVal e As DragEventArgs) As Boolean
         Dim FileListOk As Boolean = True
         Dim stFilePath As String
+        If e.Data.GetDataPresent(DataFormats.FileDrop) = False Then
+            tsLabel1.Text = "画像ではないデータを含んでいます"
+            tsLabel1.ForeColor = Color.Red
+            Return False
+        End If
         For Each stFilePath In CType(e.Data.GetData(DataFormats.FileDrop), String())
             Dim Extline As String = Path.GetExtension(stFilePath).ToLower
             '画像ファイルか判定
@@ -405,15 +412,16 @@ Public Class frmIconImageAdd
                 '画像かを厳密にチェック
                 Try
                     Using FS As New System.IO.FileStream(stFilePath, IO.FileMode.Open, IO.FileAccess.Read)
-                        Dim Image As Image = System.Drawing.Image.FromStream(FS, True, True)
-                        'イメージのサイズをチェック(128Pixelを超えるならNG）
-                        If Image.Size.Width > 128 Or
-                           Image.Size.Height > 128 Then
-                            FileListOk = False
-                            tsLabel1.Text = "画像のｻｲｽﾞが大きすぎます(128Pixel以上)"
-                            tsLabel1.ForeColor = Color.Red
-                            GoTo Koko
-                        End If
+                        Using Image As Image = System.Drawing.Image.FromStream(FS, True, True)
+                            'イメージのサイズをチェック(128Pixelを超えるならNG）
+                            If Image.Size.Width > 128 Or
+                               Image.Size.Height > 128 Then
+                                FileListOk = False
+                                tsLabel1.Text = "画像のｻｲｽﾞが大きすぎます(128Pixel以上)"
+                                tsLabel1.ForeColor = Color.Red
+                                GoTo Koko
+                            End If
+                        End Using
                     End Using
                 Catch ex As Exception
                     FileListOk = False
@@ -447,7 +455,10 @@ Koko:
                     ' remaining files are still added.
                     Try
                         Using FS As New System.IO.FileStream(stFilePath, IO.FileMode.Open, IO.FileAccess.Read)
-                            Image = System.Drawing.Image.FromStream(FS, True, True)
+                            Dim MS As New MemoryStream()
+                            FS.CopyTo(MS)
+                            MS.Position = 0
+                            Image = System.Drawing.Image.FromStream(MS, True, True)
                         End Using
 
                         '新しい美術**********************************************************************
@@ -564,10 +575,19 @@ Koko:
 
             Case "csPaste" 'アイコン画像の貼り付け
                 Dim stFilePath As String = Clipboard.GetFileDropList()(0)
-                Dim Image As Image
-                Using FS As New System.IO.FileStream(stFilePath, IO.FileMode.Open, IO.FileAccess.Read)
-                    Image = System.Drawing.Image.FromStream(FS, True, True)
-                End Using
+                Dim Image As Image = Nothing
+                Try
+                    Using FS As New System.IO.FileStream(stFilePath, IO.FileMode.Open, IO.FileAccess.Read)
+                        Dim MS As New MemoryStream()
+                        FS.CopyTo(MS)
+                        MS.Position = 0
+                        Image = System.Drawing.Image.FromStream(MS, True, True)
+                    End Using
+                Catch ex As Exception
+                    ToolTip1.Show("画像ではないデータを含んでいます", FlowLayoutPanel1, Pointw, 2000)
+                    tsLabel1.Text = ""
+                    Exit Select
+                End Try
 
                 'イメージのサイズをチェック(128Pixelを超えるならNG）
                 If Image.Size.Width > 128 OrElse
@@ -773,7 +793,9 @@ Koko:
                 ' copied.
                 If Path.GetDirectoryName(stFilePath) <> Path.GetDirectoryName(IconImageFolder) Then
                     'フォルダにコピーする
-                    File.Copy(stFilePath, IconImageFolder & Path.GetFileName(stFilePath))
+                    If File.Exists(IconImageFolder & Path.GetFileName(stFilePath)) = False Then
+                        File.Copy(stFilePath, IconImageFolder & Path.GetFileName(stFilePath))
+                    End If
                 End If
             Next
 
@@ -806,10 +828,12 @@ Koko:
 
             Try
                 ' Resetting the attributes clears read-only so Save can overwrite the file.
-                File.SetAttributes(IconImageXmlFile, FileAttributes.Normal)
-                File.SetAttributes(IconImageXmlFile, FileAttributes.Archive)
+                If File.Exists(IconImageXmlFile) Then
+                    File.SetAttributes(IconImageXmlFile, FileAttributes.Normal)
+                    File.SetAttributes(IconImageXmlFile, FileAttributes.Archive)
+                End If
                 Doc.Save(IconImageXmlFile)
-            Catch ex As System.Xml.XmlException
+            Catch ex As Exception
                 MsgBox("アイコン画像XMLファイルの更新の際エラーが発生しました。" & vbCrLf &
                         ex.ToString, vbCritical, "徒然Diary.NX")
             End Try

@@ -555,7 +555,9 @@ Public Class Form1
     Private Sub PictureBox1_MouseLeave(sender As Object, e As EventArgs)
         Dim Index As Integer = Strings.Right(sender.name, 3)
 
+        Dim oldImg As Image = CType(sender, PictureBox).Image
         CType(sender, PictureBox).Image = photoImage(Index)
+        If oldImg IsNot Nothing AndAlso oldImg IsNot photoImage(Index) Then oldImg.Dispose()
 
     End Sub
 
@@ -768,6 +770,9 @@ Public Class Form1
             ' The photo is scaled to the box once, so each fade tick only blends and does not
             ' resize. fadeGr draws straight onto the control and the control does not keep it, so
             ' Timer3 assigns the real Image when the fade ends.
+            If fadeGr IsNot Nothing Then fadeGr.Dispose()
+            If fadeBmp IsNot Nothing Then fadeBmp.Dispose()
+            If tmpImgData2 IsNot Nothing Then tmpImgData2.Dispose()
             tmpImgData2 = New Bitmap(tmpImgData, PictureBox6.Width, PictureBox6.Height)
             fadeBmp = New Bitmap(tmpImgData2.Width, tmpImgData2.Height)
             fadeGr = PictureBox6.CreateGraphics
@@ -791,11 +796,12 @@ Public Class Form1
         Else
             ' 対応するイメージを取り出して PictureBox に設定する
             PictureBox6.Image = tmpImgData
-            ' The fade buffer and the screen Graphics are disposed only when the fade is complete,
-            ' and the caption waits until then too.
+            ' The fade buffer, the scaled photo and the screen Graphics are disposed when the fade
+            ' is complete, and the caption waits until then too.
             Timer3.Enabled = False
             fadeBmp.Dispose()
             fadeGr.Dispose()
+            tmpImgData2.Dispose()
             CmtDispSub()
 
         End If

@@ -308,8 +308,8 @@ Public Class Form1
 
     End Sub
 
-    Private Sub TabControl1_Click(sender As Object, e As EventArgs) Handles TabControl1.Click
-        If LoadSw = True Then
+    Private Sub TabControl1_Click(sender As Object, e As EventArgs) Handles TabControl1.SelectedIndexChanged
+        If LoadSw = True AndAlso TabControl1.SelectedIndex <> CurTabIndex Then
             ' On an error the selection is put back to CurTabIndex, so the input area stays on the
             ' wallet whose data it holds.
             If ErrFlag Then                     '入力域にエラーがある時は
@@ -442,6 +442,7 @@ Public Class Form1
         DataGridView2.Item(4, RowIdx).Value = ""                             '[クリア]ボタン
         DataGridView2.Item(4, RowIdx).ToolTipText = ""                       'この行をクリアします
         DataGridView2.Rows(RowIdx).DefaultCellStyle.BackColor = IIf(DarkMode, BaseMiddleColor, Color.White)    '背景色
+        InputDataCheckSub()                                                 '他の行のエラーを再判定
         TojitsuSummarySub()                                                 '当日データのサマリー処理
         updateFlag = True                                                   '書き換えフラグ
         tsSave.Enabled = True
@@ -591,7 +592,7 @@ Public Class Form1
         If DGVTextBox IsNot Nothing Then
             DGVTextBox = Nothing
             If EditingColumn = 1 OrElse EditingColumn = 2 Then '収入欄、支出欄
-                If DataGridView2.Item(EditingColumn, EditingRow).Value <> "" Then    '空でない時は
+                If DataGridView2.Item(EditingColumn, EditingRow).Value <> "" AndAlso IsNumeric(DataGridView2.Item(EditingColumn, EditingRow).Value) Then    '空でなく数値の時は
                     ' The "#" format drops a zero entirely. "1234567" becomes "1,234,567", but "0"
                     ' becomes an empty string, so a typed 0 counts as no amount in the check that
                     ' follows.

@@ -386,6 +386,7 @@ Public Class frmCatMainte
             Case 1
                 ' This adds a clone under the new category and then removes the original. The
                 ' clone carries the same tag, so the moved reason keeps its key.
+                dragNode.BackColor = Color.White
                 targetNode.Nodes.Add(dragNode.Clone)
                 targetNode.Expand()
                 dragNode.Remove()
@@ -412,7 +413,7 @@ Public Class frmCatMainte
     Handles TreeView1.DragLeave
 
         'ドラッグ元ノードの背景色を白に戻す
-        nodeSave.BackColor = Color.White
+        If nodeSave IsNot Nothing Then nodeSave.BackColor = Color.White
         'drag中の挿入点表示バーを隠す
         hBar.Visible = False
 
@@ -477,6 +478,7 @@ Public Class frmCatMainte
             ' Any failure ends loading here and leaves the tree built so far. This includes a
             ' missing key or 親key attribute, or a child that is not an element.
             MsgBox("分類の読み込みで異常が発生しました", MsgBoxStyle.OkOnly, "徒然マネー")
+            TreeView1.Enabled = False
         End Try
 
         wrkNode = Nothing
@@ -529,14 +531,15 @@ Public Class frmCatMainte
 
         Try
             ' Setting Normal first clears read-only, hidden and similar attributes before the file
-            ' is overwritten. Only XmlException is caught here.
+            ' is overwritten. XmlException, IOException and UnauthorizedAccessException are caught here.
             IO.File.SetAttributes(MoneyCatXmlFile,
                 IO.FileAttributes.Normal)
             IO.File.SetAttributes(MoneyCatXmlFile,
                 IO.FileAttributes.Archive)
             xmlDoc.Save(MoneyCatXmlFile)
 
-        Catch ex As XmlException
+        Catch ex As Exception When TypeOf ex Is XmlException OrElse TypeOf ex Is IOException _
+            OrElse TypeOf ex Is UnauthorizedAccessException
             MsgBox("分類用Xmlファイルの更新の際エラーが発生しました。" _
             & ControlChars.NewLine & ex.ToString,
             MsgBoxStyle.Critical, "徒然マネー")
@@ -556,9 +559,9 @@ Public Class frmCatMainte
                 Xatr.Value = Xtn.Tag.ToString.Substring(2)
                 Dim Xatrb As XmlAttribute = xmlDoc.CreateAttribute("親key")
 
-                ' Children of the root are recognised by the root's text 分類 and get an empty 親key.
+                ' Children of the root are recognised by the root's tag Root and get an empty 親key.
                 ' Reasons get their category's key.
-                If Xtn.Parent.Text = "分類" Then
+                If Xtn.Parent.Tag.ToString = "Root" Then
                     Xatrb.Value = ""
                 Else
                     Xatrb.Value = Xtn.Parent.Tag.ToString.Substring(2)
@@ -586,11 +589,19 @@ Public Class frmCatMainte
 
         Call TreeViewReadSub(TreeView1.Nodes, MaxKey)
 
+        If KoIdArray IsNot Nothing Then
+            For Each Id As String In KoIdArray
+                Dim IdNum As Integer
+                If Integer.TryParse(Id, IdNum) AndAlso MaxKey < IdNum Then MaxKey = IdNum
+            Next
+        End If
+
         MaxKey = MaxKey + 1
 
-        ' This returns one more than the highest key in the tree, zero-padded to five digits. With
-        ' 00042 as the highest it returns "00043", and a tree with only the root gives "00001".
-        ' Deleting the highest entry makes its key available again.
+        ' This returns one more than the highest key in the tree or among the slip IDs, zero-padded
+        ' to five digits. With 00042 as the highest it returns "00043", and a tree with only the
+        ' root and no slips gives "00001".
+        ' Deleting the highest entry makes its key available again only when no slip uses it.
         Return MaxKey.ToString("00000")
 
     End Function

@@ -41,6 +41,8 @@ Module MdPrint
         ' HardCopyImage is the size of the whole form, but only the client-area size is copied
         ' from the origin, so the rest stays blank.
         memg.ReleaseHdc(dc2)
+        memg.Dispose()
+        g.Dispose()
 
 
     End Sub

@@ -165,7 +165,7 @@ Public Class frmBunruiConversion
         ComboBox2.Items.Clear()
 
         ' IdArray2 index i matches ComboBox2 item i.
-        For i As Integer = 0 To NameArray.GetUpperBound(0)
+        For i As Integer = 0 To IdCounter
             Dim StringArray() As String = NameArray(i).Split(vbTab)
             ReDim Preserve Me.IdArray2(0 To i)
             Me.IdArray2(i) = StringArray(1)
@@ -298,12 +298,12 @@ Public Class frmBunruiConversion
     End Sub
 
     ''' <summary>
-    ''' Every line is written back followed by LF, then encrypted to the same path.
+    ''' The lines are written back joined by LF, then encrypted to the same path.
     ''' </summary>
     Private Sub DataSaveSub(ByRef DataStringArray() As String, ByVal MoneyFile As String)
         Dim saveString As String = ""
         For i As Integer = 0 To DataStringArray.GetUpperBound(0)
-            saveString = saveString & DataStringArray(i) & vbLf
+            saveString = saveString & DataStringArray(i) & If(i < DataStringArray.GetUpperBound(0), vbLf, "")
         Next
         encryptSub(saveString, MoneyFile)
     End Sub

@@ -95,16 +95,20 @@ Public Class frmBunruiSel
             Case "tsCatMainte"
                 ' The index is taken before maintenance because DataGridViewSetSub rebuilds every
                 ' row.
-                Dim row As Integer = DataGridView1.CurrentCell.RowIndex
+                Dim row As Integer = If(DataGridView1.CurrentCell Is Nothing, 0, DataGridView1.CurrentCell.RowIndex)
                 Dim newFrm As New frmCatMainte
                 newFrm.ShowDialog()
                 newFrm.Dispose()
                 ' Reloads both lists so that changes made in maintenance show here.
                 Call DataGridViewSetSub()
-                DataGridView1.Rows.Item(row).Selected = True
-                If DataGridView1.CurrentCell.Value <> "" Then
-                    OyaName = DataGridView1.CurrentCell.Value
-                    MoneyCatReadEngineSub(DataGridView2, DataGridView1.Item(1, row).Value)
+                If row >= DataGridView1.Rows.Count Then row = DataGridView1.Rows.Count - 1
+                If row >= 0 Then
+                    DataGridView1.CurrentCell = DataGridView1.Item(0, row)
+                    DataGridView1.Rows.Item(row).Selected = True
+                    If DataGridView1.CurrentCell.Value <> "" Then
+                        OyaName = DataGridView1.CurrentCell.Value
+                        MoneyCatReadEngineSub(DataGridView2, DataGridView1.Item(1, row).Value)
+                    End If
                 End If
         End Select
     End Sub
@@ -205,7 +209,7 @@ Public Class frmBunruiSel
         Call DataGridViewInitSub2()
         ' Top-level categories are the elements whose 親key equals the passed key.
         Call MoneyCatReadEngineSub(DataGridView1, "")
-        If DataGridView1.Item(0, 0).Value <> "" Then
+        If DataGridView1.Rows.Count > 0 AndAlso DataGridView1.Item(0, 0).Value <> "" Then
             OyaName = DataGridView1.Item(0, 0).Value
             Call MoneyCatReadEngineSub(DataGridView2, DataGridView1.Item(1, 0).Value)
             DataGridView1.Rows.Item(0).Selected = True

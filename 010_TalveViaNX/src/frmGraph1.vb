@@ -409,7 +409,7 @@ Public Class frmGraph1
                 ' five digits, giving 13000.
                 Dim tmpMaxS As String = MaxValue.ToString
                 Dim tmpMaxV As String = (CInt(tmpMaxS.Substring(0, 2)) + 1).ToString
-                MaxValue = CLng(tmpMaxV.PadRight(tmpMaxS.Length, "0"))
+                MaxValue = CLng(tmpMaxV.PadRight(tmpMaxS.Length + tmpMaxV.Length - 2, "0"))
             End If
             If MinValue < 100 Then
                 MinValue = 0
@@ -821,6 +821,10 @@ SIBLING:
             tn = tn.NextNode
             bCtr += 1
             Call DGViewSetSub(tn)
+            If tn.GetNodeCount(False) > 0 Then
+                NodeChecksub(tn.FirstNode)
+                Exit Sub
+            End If
             GoTo SIBLING
         End If
 
@@ -885,6 +889,10 @@ SIBLING:
         If Not tn.NextNode Is Nothing Then
             tn = tn.NextNode
             tn.Checked = False
+            If tn.GetNodeCount(False) > 0 Then
+                TreeviewCheckResetSub(tn.FirstNode)
+                Exit Sub
+            End If
             GoTo SIBLING
         End If
 
@@ -899,7 +907,7 @@ SIBLING:
     ''' <remarks></remarks>
     Private Sub GraphDrawSub(ByRef e As System.Windows.Forms.PaintEventArgs)
         Dim dc As Graphics = e.Graphics
-        Dim p As Pen = IIf(DarkMode, New Pen(Color.Silver, 1), New Pen(Color.DimGray, 1))
+        Dim p As Pen = New Pen(If(DarkMode, Color.Silver, Color.DimGray), 1)
         Dim fontInfo As Font = New Font("MS UI Gothic", 9)
         Dim sb As SolidBrush = New SolidBrush(IIf(DarkMode, Color.Silver, Color.Black))
 

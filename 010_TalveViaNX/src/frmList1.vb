@@ -298,7 +298,7 @@ Public Class frmList1
     Private Sub DataGridView1_ColumnWidthChanged(sender As Object, e As DataGridViewColumnEventArgs) Handles DataGridView1.ColumnWidthChanged
 
         If LoadSw = True Then
-            If ColWidthChangeFlag = False Then
+            If ColWidthChangeFlag = False And e.Column.Index >= 2 Then
                 '列幅記録
                 Select Case tsComboBox1.Text
                     Case "日単位"
@@ -717,7 +717,7 @@ Public Class frmList1
         ' Row layout: 0 is the difference, 1 is a thin spacer, then come the income total, the
         ' income category rows, a spacer, the expense total and the expense category rows.
         DataGridView1.Rows.Clear()                                      'row数が一なのでクリア
-        DataGridView1.Rows.Add((bTableKey.Length) * 2 + 3)              '必要な行を追加
+        DataGridView1.Rows.Add((bTableKey.Length) * 2 + 5)              '必要な行を追加
 
         '差額
         row = 0

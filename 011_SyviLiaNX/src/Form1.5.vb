@@ -319,6 +319,7 @@ Partial Public Class Form1
 
         cFont = RichTextBox1.Font
         cHanwidth = aveCharWidth(ctrlGra, cFont)
+        ctrlGra.Dispose()
         RichTextBox1.Font = cFont
 
         ' Rounded up to whole pixels, e.g. an average width of 7.3 gives 8; with memoTab = 1 this
@@ -423,10 +424,11 @@ Partial Public Class Form1
         If File.Exists(wordXmlFile) Then
             Try
                 ' The word file must be Shift_JIS encoded.
-                Dim sr1 As New StreamReader(wordXmlFile,
+                Using sr1 As New StreamReader(wordXmlFile,
                     System.Text.Encoding.GetEncoding("SHIFT_JIS"))
-                xmlWordDoc.Load(sr1)
-                sr1.Close()
+                    xmlWordDoc.Load(sr1)
+                    sr1.Close()
+                End Using
 
                 rRtn = True
 
@@ -483,7 +485,9 @@ Partial Public Class Form1
         If IsNothing(rtb) = False Then
             '画像を挿入する
             '横幅をセット
-            InsertImageIntoRtb(rtb, New Bitmap(e.ClickedItem.Image), 0)
+            Using iconBmp As New Bitmap(e.ClickedItem.Image)
+                InsertImageIntoRtb(rtb, iconBmp, 0)
+            End Using
             rtb.Parent.Refresh()
 
         Else

@@ -8,6 +8,7 @@ Public Class Form2
     ''' </summary>
     Dim LoadSw As Boolean = False
     Dim memoEditorWork As Integer
+    Dim memoTabWork As Integer
     Private Sub Form2_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Dim dm As New DarkMode
         ' ダークモード適用
@@ -39,6 +40,7 @@ Public Class Form2
                 Radio2_1.Checked = True
         End Select
         memoEditorWork = memoEditor
+        memoTabWork = memoTab
 
         ' A memoTab outside 0 to 2 leaves no tab radio checked.
         Select Case memoTab
@@ -159,7 +161,7 @@ Public Class Form2
             End Using
         End If
     End Sub
-    Private Sub NumericUpDown1_Click(sender As Object, e As EventArgs) Handles NumericUpDown1.Click
+    Private Sub NumericUpDown1_Click(sender As Object, e As EventArgs) Handles NumericUpDown1.Click, NumericUpDown1.ValueChanged
         If LoadSw Then
             tsSave.Enabled = True
         End If
@@ -206,18 +208,18 @@ Public Class Form2
     End Sub
 
     ''' <summary>
-    ''' memoTab is written here as soon as a radio changes. Only its registry save waits for Apply.
+    ''' memoTabWork is written here as soon as a radio changes. Apply copies it to memoTab and saves it.
     ''' </summary>
     Private Sub RadioButton1_3_CheckedChanged(sender As Object, e As EventArgs) Handles RadioButton1.CheckedChanged, RadioButton2.CheckedChanged, RadioButton3.CheckedChanged
         If LoadSw Then
             If RadioButton1.Checked Then
-                memoTab = 0
+                memoTabWork = 0
             End If
             If RadioButton2.Checked Then
-                memoTab = 1
+                memoTabWork = 1
             End If
             If RadioButton3.Checked Then
-                memoTab = 2
+                memoTabWork = 2
             End If
             tsSave.Enabled = True
         End If
@@ -258,6 +260,7 @@ Public Class Form2
         ' Keeps the old sort setting so the folder tree is rebuilt only when the sort order
         ' actually changed.
         Dim memoSortWork As Integer = memoSort
+        memoTab = memoTabWork
         memoSort = Check2.CheckState                                         'メモとフォルダの構成を名称順に並べる否か
         TabStopFlag = Check3.CheckState                                       '入力域でタブキーを入力できるか否か
         memoCtrlChar = Check4.CheckState                                      '制御文字を目に見える文字にするか否か

@@ -34,6 +34,7 @@ Module Md暗号化復号化
                 Cursor.Current = Cursors.Default
             Catch ex As Exception
                 MsgBox("メモファイルの書き込み中に異常が発生しました。" & currentMemoPath & vbCrLf & vbCrLf & ex.ToString, MsgBoxStyle.Critical, "徒然メモ")
+                Return
             End Try
         End If
         updateMemoSw = False

@@ -48,7 +48,8 @@ Module Mdアイコン画像
                     Dim img As System.Drawing.Image = Nothing
                     Try
                         Using fs As FileStream = New FileStream(sFilePath, FileMode.Open, FileAccess.Read)
-                            img = System.Drawing.Image.FromStream(fs, True, True)
+                            Dim ms As New MemoryStream(New BinaryReader(fs).ReadBytes(CInt(fs.Length)))
+                            img = System.Drawing.Image.FromStream(ms, True, True)
                         End Using
                         i = i + 1
                         IconImageImg(i) = img

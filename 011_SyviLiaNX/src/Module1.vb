@@ -335,9 +335,9 @@ Module Module1
 
     Public Function GetLineHeightFunction(ByVal fontName As String, fontSize As Single) As Integer
 
-        Using rtb4 As New RichTextBox()
+        Using rtb4Font As New System.Drawing.Font(fontName, fontSize), rtb4 As New RichTextBox()
             rtb4.BorderStyle = BorderStyle.None
-            rtb4.Font = New System.Drawing.Font(fontName, fontSize)
+            rtb4.Font = rtb4Font
             rtb4.Text = "あ" & vbLf & "い" & vbLf & "う"
             rtb4.SelectAll()
             ' Spacing is applied before measuring so the pitch includes dySpaceBefore.

@@ -217,7 +217,7 @@ Public Class frmSearch
         ComboBox1.Text = Replace(Trim(ComboBox1.Text), "　", " ")
 
         For ii As Int32 = 1 To 50
-            ComboBox1.Text = Replace(ComboBox1.Text, Space(ii), " ")
+            ComboBox1.Text = Replace(ComboBox1.Text, Space(2), " ")
         Next
 
         If ComboBox1.Text = "" Then
@@ -416,7 +416,7 @@ Public Class frmSearch
                             If ix <> -1 Then
                                 'テキストを検知し赤色にする
                                 wk.SelectionStart = ix
-                                wk.SelectionLength = Len(dataTbl(ii))
+                                wk.SelectionLength = GetMatchLength(comp, wk.Text, ix, dataTbl(ii), If(Check1.CheckState = CheckState.Checked, CompareOptions.None, CompareOptions.IgnoreCase Or CompareOptions.IgnoreWidth Or CompareOptions.IgnoreKanaType))
                                 wk.SelectionFont = New Font("メイリオ", 9, FontStyle.Bold)
                                 wk.SelectionColor = Color.Red
                                 ' Restarting one character after the hit also finds overlapping
@@ -461,6 +461,13 @@ Public Class frmSearch
         ' stopFlag during the search.
         Application.DoEvents()
     End Sub
+
+    Private Function GetMatchLength(comp As CompareInfo, text As String, start As Int32, value As String, opt As CompareOptions) As Int32
+        For l As Int32 = 1 To text.Length - start
+            If comp.Compare(text, start, l, value, 0, value.Length, opt) = 0 Then Return l
+        Next
+        Return Len(value)
+    End Function
 
     Private Sub autoCompleteReadySub()
         ComboBox1.AutoCompleteMode = AutoCompleteMode.SuggestAppend

@@ -9,6 +9,10 @@ Public Class DataGridViewEx
         nMouseWheelScrollLines = SystemInformation.MouseWheelScrollLines
         ' Dividing the delta by the system line count (e.g. 120 / 3 = 40) makes each notch
         ' scroll one row.
+        If nMouseWheelScrollLines <= 0 Then
+            MyBase.OnMouseWheel(e)
+            Return
+        End If
         Dim newargs As New MouseEventArgs(e.Button, e.Clicks, e.X, e.Y, CInt(e.Delta / nMouseWheelScrollLines))
         MyBase.OnMouseWheel(newargs)
     End Sub

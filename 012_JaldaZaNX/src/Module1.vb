@@ -243,10 +243,13 @@ Module Module1
                     If Thumbs = 0 Then
                         PicBox(idx).Image = My.Resources.photoMask
                     Else
-                        Dim img As Image = Image.FromStream(File.OpenRead(wkStrName(k)), True, False)
-                        ' サムネイルを生成する
-                        PicBox(idx).Image = img.GetThumbnailImage(16, 16, Nothing,
-                                   System.IntPtr.Zero)
+                        Using fs As FileStream = File.OpenRead(wkStrName(k))
+                            Using img As Image = Image.FromStream(fs, True, False)
+                                ' サムネイルを生成する
+                                PicBox(idx).Image = img.GetThumbnailImage(16, 16, Nothing,
+                                           System.IntPtr.Zero)
+                            End Using
+                        End Using
                     End If
                 Catch ex As Exception
                     ' A file that cannot be read still gets a visible, clickable box with a
@@ -364,9 +367,10 @@ Module Module1
         '================================================================================================================
         Try
             ' The file is read as Shift_JIS to match the encoding declared in the template.
-            Dim videoXmlStream As New StreamReader(videoXmlFile, System.Text.Encoding.GetEncoding("SHIFT_JIS"))
-            xmlVideoDoc.Load(videoXmlStream)
-            videoXmlStream.Close()
+            Using videoXmlStream As New StreamReader(videoXmlFile, System.Text.Encoding.GetEncoding("SHIFT_JIS"))
+                xmlVideoDoc.Load(videoXmlStream)
+                videoXmlStream.Close()
+            End Using
         Catch ex As Exception
             MsgBox("動画用XMLデータが壊れているようです。" & vbNewLine & vbNewLine & ex.ToString, mBoxStyle.Exclamation, "徒然Diary.NX")
             Return False

@@ -36,6 +36,9 @@ Module Module5
         frm_gr.ReleaseHdc(frm_dc)
         ' Both device contexts are released before either Graphics object can be used again.
         bm_gr.ReleaseHdc(bm_dc)
+
+        bm_gr.Dispose()
+        frm_gr.Dispose()
     End Sub
 
 End Module

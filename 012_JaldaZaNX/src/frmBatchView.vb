@@ -11,6 +11,9 @@ Public Class frmBatchView
 
     Dim intColWidth(7) As Integer
 
+    Private Shared ReadOnly DayFontBold As New Font("メイリオ", 9.0!, FontStyle.Bold)
+    Private Shared ReadOnly DayFontRegular As New Font("メイリオ", 9.0!, FontStyle.Regular)
+
     Public LastDay As Integer
     Public RowIdx As Integer
     Public ColIdx As Integer
@@ -222,6 +225,8 @@ Public Class frmBatchView
     ''' </summary>
     Private Sub nextback_Sub(Index As Integer)
 
+        If ColIdx <> -1 Then Exit Sub
+
         Select Case Index
             Case 0
                 ' 当日に戻る
@@ -304,13 +309,13 @@ Public Class frmBatchView
             Select Case CDate(wRecordDateKey).ToString("ddd")
                 Case "日"
                     DataGridViewEx1(0, R).Style.ForeColor = Color.Red
-                    DataGridViewEx1(0, R).Style.Font = New Font("メイリオ", 9.0!, FontStyle.Bold)
+                    DataGridViewEx1(0, R).Style.Font = DayFontBold
                 Case "土"
                     DataGridViewEx1(0, R).Style.ForeColor = IIf(DarkMode, Color.Aqua, Color.Blue)
-                    DataGridViewEx1(0, R).Style.Font = New Font("メイリオ", 9.0!, FontStyle.Bold)
+                    DataGridViewEx1(0, R).Style.Font = DayFontBold
                 Case Else
                     DataGridViewEx1(0, R).Style.ForeColor = DataGridViewEx1.DefaultCellStyle.ForeColor
-                    DataGridViewEx1(0, R).Style.Font = New Font("メイリオ", 9.0!, FontStyle.Regular)
+                    DataGridViewEx1(0, R).Style.Font = DayFontRegular
             End Select
         Next
 
@@ -367,11 +372,13 @@ Public Class frmBatchView
 
             Case "Save"
                 ' 自レジストリに設定内容を保存する
-                SaveSetting("TALNOREL_Diary.NP", "BatchView", "wState", CStr(CInt(WindowState)))
-                SaveSetting("TALNOREL_Diary.NP", "BatchView", "LeftPos", CStr(Me.Left))
-                SaveSetting("TALNOREL_Diary.NP", "BatchView", "TopPos", CStr(Me.Top))
-                SaveSetting("TALNOREL_Diary.NP", "BatchView", "Width", CStr(Me.Width))
-                SaveSetting("TALNOREL_Diary.NP", "BatchView", "Height", CStr(Me.Height))
+                If WindowState <> FormWindowState.Minimized Then
+                    SaveSetting("TALNOREL_Diary.NP", "BatchView", "wState", CStr(CInt(WindowState)))
+                    SaveSetting("TALNOREL_Diary.NP", "BatchView", "LeftPos", CStr(Me.Left))
+                    SaveSetting("TALNOREL_Diary.NP", "BatchView", "TopPos", CStr(Me.Top))
+                    SaveSetting("TALNOREL_Diary.NP", "BatchView", "Width", CStr(Me.Width))
+                    SaveSetting("TALNOREL_Diary.NP", "BatchView", "Height", CStr(Me.Height))
+                End If
                 Dim coldata As String
                 coldata = DataGridViewEx1.Columns(1).Width
                 coldata += "/" & DataGridViewEx1.Columns(2).Width
@@ -510,9 +517,10 @@ Public Class frmBatchView
 
     Private Sub ToolTip1_Popup(sender As System.Object, e As System.Windows.Forms.PopupEventArgs) Handles ToolTip1.Popup
         ' ツールチップに設定するフォントを指定してツールチップのサイズを決定
-        Dim font As Font = New Font("メイリオ", 10)
-        ' ToolTip1 is owner-drawn, so its size is measured here in Meiryo 10.
-        e.ToolTipSize = TextRenderer.MeasureText(ToolTip1.GetToolTip(e.AssociatedControl), font)
+        Using font As Font = New Font("メイリオ", 10)
+            ' ToolTip1 is owner-drawn, so its size is measured here in Meiryo 10.
+            e.ToolTipSize = TextRenderer.MeasureText(ToolTip1.GetToolTip(e.AssociatedControl), font)
+        End Using
     End Sub
     Private Sub ToolTip2_Popup(sender As Object, e As PopupEventArgs) Handles ToolTip2.Popup
         e.ToolTipSize = New Size(500, 50)

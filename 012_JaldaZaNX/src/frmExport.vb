@@ -86,6 +86,10 @@ Public Class frmExport
 
     Private Sub frmExport_Closing(sender As Object, e As CancelEventArgs) _
             Handles MyBase.Closing
+        If Not tsStart.Enabled Then
+            e.Cancel = True
+            Exit Sub
+        End If
         ' fmExport is set in Load and cleared here so that other code can tell whether this window
         ' is open.
         fmExport.Dispose()
@@ -108,7 +112,7 @@ Public Class frmExport
             Handles Radio1.Click, Radio2.Click
         ' Changing the output form drops the previous path, so the editor button cannot open a
         ' file from the other mode.
-        If sender.Checked Then
+        If tsStart.Enabled AndAlso sender.Checked Then
             pathString = ""
             tsEditor.Enabled = False
         End If
@@ -393,7 +397,6 @@ Public Class frmExport
             If RtfBuffer2.Text <> "" And
                RtfBuffer2.Text <> vbCrLf Then
                 '
-                outCtr += 1
                 ' Heading is "■", the date, then the culture's abbreviated weekday in parentheses.
                 RtfBuffer3.Text = "■" & currentDate & " (" & CDate(currentDate).ToString("ddd") & ")" & vbCrLf
                 If Radio4.Checked Then
@@ -413,6 +416,7 @@ Public Class frmExport
                     RtfBuffer1.AppendText(RtfBuffer2.Text)
                     RtfBuffer1.AppendText(vbCrLf)
                 End If
+                outCtr += 1
             End If
 
         Catch ex As Exception

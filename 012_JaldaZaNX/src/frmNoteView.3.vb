@@ -222,7 +222,7 @@ Partial Public Class frmNoteView
     Private Sub DataGridView1_CellClick(sender As Object, e As DataGridViewCellEventArgs) Handles DataGridView1.CellClick
         ' Rows past the month's last day are blank and ignored.
         If CStr(DataGridView1.CurrentRow.Cells(0).Value) = "" Then Exit Sub
-        currDate = CDate(togetu & "/" & DataGridView1.CurrentRow.Cells(0).Value)
+        currDate = CDate(togetu & "/" & CStr(DataGridView1.CurrentRow.Cells(0).Value).Split("（"c)(0))
         StartDateCompSub()
         ' Both dates are rebuilt without their time part so the difference is a whole number of
         ' days. A click three days after startDate passes 3.
@@ -276,6 +276,7 @@ Partial Public Class frmNoteView
         Label3.Text = splLabel4(0)
 
         Dim PhotoSizeFit As New PhotoSizeFit
+        Dim oldImage As Image = PictureBox3.Image
         Try
             ' When any camera detail exists, room is reserved for Label5. Otherwise only a fixed
             ' 8-pixel margin is kept.
@@ -286,12 +287,14 @@ Partial Public Class frmNoteView
                 PhotoSizeFit.PhotoSizeFit(ThisImage, PictureBox3, Panel7.Width - 20, Panel7.Height - Label3.Height - Label4.Height - 8 - 4)
                 PictureBox3.Location = New Point((Panel7.Width - PictureBox3.Width) / 2, (Panel7.Height - 8 - PictureBox3.Height) / 2)
             End If
-            PictureBox3.Image = ThisImage
+            PictureBox3.Image = New Bitmap(ThisImage)
         Catch ex As Exception
             PictureBox3.Image = My.Resources.loadFail
             PictureBox3.Location = New Point((Panel7.Width - PictureBox3.Width) / 2, (Panel7.Height - 8 - PictureBox3.Height) / 2)
         End Try
         PhotoSizeFit = Nothing
+        ThisImage.Dispose()
+        If oldImage IsNot Nothing AndAlso oldImage IsNot PictureBox3.Image Then oldImage.Dispose()
 
         Label4.Top = PictureBox3.Bottom + 4
         Label4.Text = Replace(splLabel4(1), vbTab, " ")

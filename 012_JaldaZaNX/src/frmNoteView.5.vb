@@ -279,7 +279,7 @@ Partial Public Class frmNoteView
             Dim BashoY As Integer = CInt(DirectCast(sender, PictureBox).Name.Substring(7, 1))
             Dim startDt As Date = CDate(startDate)
             Dim DispDt As Date = startDt.AddDays(BashoY)
-            Dim ToolTipLocation As Point = DirectCast(sender, PictureBox).PointToClient(New Point(0, 0))
+            Dim ToolTipLocation As Point = New Point(DirectCast(sender, PictureBox).Width \ 2, DirectCast(sender, PictureBox).Height \ 2)
             Call WeatherToolTipSub(DispDt, DirectCast(sender, PictureBox), ToolTipLocation, ToolTip1)
 
         End If
@@ -322,9 +322,11 @@ Partial Public Class frmNoteView
     'JAN29
     Private Sub DataGridView1_CellMouseLeave(sender As Object, e As DataGridViewCellEventArgs) Handles DataGridView1.CellMouseLeave
 
-        DataGridView1.Item(0, e.RowIndex).Style.BackColor = DataGridView1.DefaultCellStyle.BackColor 'APR25
-        DataGridView1.Item(1, e.RowIndex).Style.BackColor = DataGridView1.DefaultCellStyle.BackColor 'APR25
-        DataGridView1.Item(2, e.RowIndex).Style.BackColor = DataGridView1.DefaultCellStyle.BackColor 'APR25
+        If e.RowIndex <> -1 Then
+            DataGridView1.Item(0, e.RowIndex).Style.BackColor = DataGridView1.DefaultCellStyle.BackColor 'APR25
+            DataGridView1.Item(1, e.RowIndex).Style.BackColor = DataGridView1.DefaultCellStyle.BackColor 'APR25
+            DataGridView1.Item(2, e.RowIndex).Style.BackColor = DataGridView1.DefaultCellStyle.BackColor 'APR25
+        End If
         ToolTip1.Hide(DataGridView1)
 
     End Sub 'JAN29
@@ -373,7 +375,7 @@ Partial Public Class frmNoteView
 
         If loadSw Then
             Dim BashoY As Integer = CInt(DirectCast(sender, PictureBox).Name.Substring(12, 1))
-            Dim ToolTipLocation As Point = DirectCast(sender, PictureBox).PointToClient(New Point(0, 0))
+            Dim ToolTipLocation As Point = New Point(DirectCast(sender, PictureBox).Width \ 2, DirectCast(sender, PictureBox).Height \ 2)
             ToolTip1.IsBalloon = True
             ToolTip1.ToolTipIcon = ToolTipIcon.None
             ToolTip1.ToolTipTitle = ""
@@ -575,8 +577,9 @@ Partial Public Class frmNoteView
     Private Sub ToolTip1_Popup(sender As Object, e As PopupEventArgs) Handles ToolTip1.Popup
 
         ' The tooltip is sized from its text measured in this font, so long texts are not cut off.
-        Dim f As New Font("メイリオ", 12)
-        e.ToolTipSize = TextRenderer.MeasureText(ToolTip1.GetToolTip(e.AssociatedControl), f)
+        Using f As New Font("メイリオ", 12)
+            e.ToolTipSize = TextRenderer.MeasureText(ToolTip1.GetToolTip(e.AssociatedControl), f)
+        End Using
 
     End Sub
 

@@ -244,9 +244,9 @@ Partial Public Class frmNoteView
     Public Sub Disp7Sub()
 
         Label8_0.Text = CDate(startDate).ToString("yyyy/M")
-        ' This label shows the month of the fifth shown day, so a week that crosses a month shows
+        ' This label shows the month of the last shown day, so a week that crosses a month shows
         ' both months.
-        Label8_1.Text = CDate(startDate).AddDays(4).ToString("yyyy/M")
+        Label8_1.Text = CDate(startDate).AddDays(6).ToString("yyyy/M")
 
         idx = 0
         Call Disp7EngineSub(idx)

@@ -567,6 +567,7 @@ Public Class frmSearch
 
 
         PgCtr = 0
+        curPage = 0
 
         Dim nations As String = ""
         Dim ctr_f As Integer = 0
@@ -781,6 +782,7 @@ Public Class frmSearch
                                         Dim maxIndex As Integer = HitPos.GetUpperBound(0) - 1
                                         ReDim Preserve HitPos(maxIndex)
                                         ReDim Preserve HitLength(maxIndex)
+                                        ctr -= 1
                                     End If
                                     ctr += 1
                                 Loop Until ctr >= HitPos.GetUpperBound(0)
@@ -1102,7 +1104,7 @@ Public Class frmSearch
         ' "□" that is part of the diary text, and "" is returned when no date is found.
         Dim Pos As Integer = RichTextBox1.Find("□", 0, RichTextBox1.SelectionStart, RichTextBoxFinds.Reverse Or RichTextBoxFinds.NoHighlight)
         If Pos <> -1 Then
-            Dim findString As String = Trim(RichTextBox1.Text.Substring(Pos + 1, 11))
+            Dim findString As String = Trim(Mid(RichTextBox1.Text, Pos + 2, 11))
             If Not IsDate(findString) Then
                 findString = ""
             End If
@@ -1371,6 +1373,7 @@ Public Class frmSearch
 
         gr.Dispose()
         font1.Dispose()
+        new_pen.Dispose()
 
     End Sub
 

@@ -573,7 +573,7 @@ Public Class frmWeatherView
         ' Calendar reveal: the panels shrink to 10 px and each 20 ms tick widens them by 50 px. A
         ' 570 px panel reaches 560 after 11 ticks, then the next tick sets it to 570.
         Timer1.Interval = 20
-        Panel1WidthSave = Panel1.Width
+        If Not Timer1.Enabled Then Panel1WidthSave = Panel1.Width
         Panel1.Width = 10
         Panel2.Width = 10
         Timer1.Start()
@@ -979,6 +979,7 @@ Public Class frmWeatherView
                 e.Graphics.DrawString(strHaki, New Font("Arial", 9), TmpBrush, New Point(xx, yy))
             End If
         Next
+        TmpBrush.Dispose()
 
         Using Pen2 As New Pen(Color.Gray, 1)
             Pen2.DashStyle = Drawing2D.DashStyle.Dash
@@ -1032,6 +1033,7 @@ Public Class frmWeatherView
             Case 3
                 e.Graphics.FillRectangle(Brush1, ChartLeft, ChartTop + 2 * RowHeight, ChartWidth, 4 * RowHeight)
         End Select
+        Brush1.Dispose()
 
         Using Pen1 As New Pen(Color.Gray)
             For ii = 1 To ColSu - 1
@@ -1164,6 +1166,7 @@ Public Class frmWeatherView
     ''' </summary>
     Private Sub GraphDrawCommonSub1(ByRef e As System.Windows.Forms.PaintEventArgs, ii As Integer, GColor As Color)
         Dim TmpBrush As SolidBrush = New SolidBrush(Color.FromArgb(200, GColor))
+        Dim Fnt1 As Font = New Font("Arial", 9)
         Dim Points(ColSu - 1) As Point
         Dim PtCtr As Integer = 0
         For jj = 0 To Data1.GetUpperBound(1)
@@ -1173,7 +1176,7 @@ Public Class frmWeatherView
                 If GraphAtai Then
                     Select Case GraphType
                         Case 0
-                            e.Graphics.DrawString(CStr(Math.Round(Data1(ii, jj))), New Font("Arial", 9), TmpBrush, New PointF(X - 10, Y - 22))
+                            e.Graphics.DrawString(CStr(Math.Round(Data1(ii, jj))), Fnt1, TmpBrush, New PointF(X - 10, Y - 22))
 
                         ' In the two-series modes, current-year values are labelled above the
                         ' point and prior-year values below, so the labels of the two lines don't
@@ -1181,10 +1184,10 @@ Public Class frmWeatherView
                         Case Else
                             Select Case ii
                                 Case 0, 1
-                                    e.Graphics.DrawString(CStr(Math.Round(Data1(ii, jj))), New Font("Arial", 9), TmpBrush, New PointF(X - 10, Y - 30))
+                                    e.Graphics.DrawString(CStr(Math.Round(Data1(ii, jj))), Fnt1, TmpBrush, New PointF(X - 10, Y - 30))
 
                                 Case Else
-                                    e.Graphics.DrawString(CStr(Math.Round(Data1(ii, jj))), New Font("Arial", 9), TmpBrush, New PointF(X - 10, Y + 25))
+                                    e.Graphics.DrawString(CStr(Math.Round(Data1(ii, jj))), Fnt1, TmpBrush, New PointF(X - 10, Y + 25))
                             End Select
                     End Select
                 End If
@@ -1193,6 +1196,7 @@ Public Class frmWeatherView
             End If
         Next
         TmpBrush.Dispose()
+        Fnt1.Dispose()
 
         Using Pen1 As New Pen(GColor)
             ' A single point gives no line, only its label.

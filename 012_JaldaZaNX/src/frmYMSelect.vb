@@ -91,7 +91,7 @@ Public Class frmYMSelect
     Private Sub closeBtn_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles closeBtn.Click
         Dim stResult As MsgBoxResult
 
-        stResult = MsgBox("選択を無視していいですか。", vbQuestion, "徒然Diary.NX")
+        stResult = MsgBox("選択を無視していいですか。", vbQuestion + vbOKCancel, "徒然Diary.NX")
         If stResult = MsgBoxResult.Ok Then
             newYYMM = ""
             Me.Close()

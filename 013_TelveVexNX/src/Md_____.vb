@@ -77,6 +77,7 @@ Friend Module Md健康の記録
             Des.Key = ResizeBytesArray(bKey, Des.Key.Length)
             Des.IV = ResizeBytesArray(bKey, Des.IV.Length)
             Fs = New System.IO.FileStream(fName, System.IO.FileMode.Open, System.IO.FileAccess.Read)
+            Try
             Icd = Des.CreateDecryptor()
             Ds = New System.Security.Cryptography.CryptoStream(Fs, Icd, System.Security.Cryptography.CryptoStreamMode.Read)
             ' Same code page as the Shift_JIS used when writing.
@@ -108,9 +109,14 @@ Friend Module Md健康の記録
                         RDCondition = Trim(Sr.ReadLine).Replace(vbTab, vbCrLf)
                 End Select
             Loop
-            Sr.Close()
-            Ds.Close()
-            Fs.Close()
+            Finally
+                Try
+                    If Sr IsNot Nothing Then Sr.Close()
+                    If Ds IsNot Nothing Then Ds.Close()
+                Finally
+                    Fs.Close()
+                End Try
+            End Try
         End If
     End Sub
 

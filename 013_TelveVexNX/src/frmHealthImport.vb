@@ -279,7 +279,7 @@ Public Class frmHealthImport
         sr.Close()
 
         DataGridView1.Rows.Clear()
-        DataGridView1.Rows.Add(RCount + 1)
+        If RCount >= 0 Then DataGridView1.Rows.Add(RCount + 1)
 
         Dim CellCount As Integer = -1
         For i As Integer = 0 To RCount

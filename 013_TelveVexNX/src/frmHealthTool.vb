@@ -17,6 +17,10 @@ Public Class frmHealthTool
     ''' 22 slots, indexes 0 to 21, filled in ControlInitSub from ComboBox10_00 to ComboBox10_21.
     ''' </summary>
     Private ComboBox10(21) As ComboBox
+    ''' <summary>
+    ''' The order number each ComboBox10 slot held before the latest change, 0 for "×".
+    ''' </summary>
+    Private mPrevOrder(21) As Integer
 
 
     Private Sub frmHealthTool_Load(sender As Object, e As EventArgs) Handles MyBase.Load
@@ -275,9 +279,9 @@ Public Class frmHealthTool
                     ' "ComboBox10_07" gives 7, so the "_NN" suffix must match the array slot.
                     Dim wSelectIndex As Integer = CInt(wCombo.Name.Substring(wCombo.Name.Length - 2, 2))
 
-                    ' The old position is read from CursorOrder, the values last loaded from the
-                    ' registry, where 0 means "×". It is not read from the combo's previous text.
-                    Dim wSrc As Integer = CursorOrder(wSelectIndex)
+                    ' The old position is read from mPrevOrder, the combo values as they stood
+                    ' before this change, where 0 means "×".
+                    Dim wSrc As Integer = mPrevOrder(wSelectIndex)
                     If wCombo.Text <> "×" Then
                         Dim wDst As Integer = wCombo.Text
                         ' If the item was "×" before, nothing is shifted, so the new number can
@@ -321,6 +325,10 @@ Public Class frmHealthTool
                     JumpSw = False
                 End If
             End If
+
+            For k As Integer = 0 To ComboBox10.GetUpperBound(0)
+                If Not Integer.TryParse(ComboBox10(k).Text, mPrevOrder(k)) Then mPrevOrder(k) = 0
+            Next
         End If
     End Sub
 
@@ -372,12 +380,17 @@ Public Class frmHealthTool
         If LoadSw Then
             tsSave.Enabled = True
 
-            ' This runs on every keystroke, so leading and trailing spaces can never be kept.
-            DGVTextBox.Text = Trim(DGVTextBox.Text)
-            DGVTextBox.Text = DGVTextBox.Text.Replace("/", "／")
+            ' Leading spaces are dropped as typed. Trailing spaces are trimmed when the edit ends.
+            Dim wText As String = LTrim(DGVTextBox.Text)
+            wText = wText.Replace("/", "／")
             ' Tabs and line breaks are removed so the stored value stays on one line.
             Dim r As New Regex("\t|\r\n|\r|\n")
-            DGVTextBox.Text = r.Replace(DGVTextBox.Text, "")
+            wText = r.Replace(wText, "")
+            If wText <> DGVTextBox.Text Then
+                Dim wPos As Integer = Math.Max(0, DGVTextBox.SelectionStart - (DGVTextBox.Text.Length - wText.Length))
+                DGVTextBox.Text = wText
+                DGVTextBox.SelectionStart = Math.Min(wPos, wText.Length)
+            End If
         End If
     End Sub
 
@@ -385,6 +398,10 @@ Public Class frmHealthTool
         Handles DataGridView1.CellEndEdit, DataGridView2.CellEndEdit, DataGridView3.CellEndEdit
         ' The editing control is reused between cells. Dropping the reference stops TextChanged
         ' from firing outside an edit.
+        Dim wGrid As DataGridView = CType(sender, DataGridView)
+        If TypeOf wGrid.Item(e.ColumnIndex, e.RowIndex).Value Is String Then
+            wGrid.Item(e.ColumnIndex, e.RowIndex).Value = RTrim(CStr(wGrid.Item(e.ColumnIndex, e.RowIndex).Value))
+        End If
         If DGVTextBox IsNot Nothing Then
             DGVTextBox = Nothing
         End If
@@ -527,6 +544,7 @@ Public Class frmHealthTool
                 ComboBox10(i).Items.Add(j)
             Next
             ComboBox10(i).Text = IIf(CursorOrder(i) = 0, "×", CursorOrder(i))
+            If Not Integer.TryParse(ComboBox10(i).Text, mPrevOrder(i)) Then mPrevOrder(i) = 0
         Next
 
     End Sub

@@ -388,7 +388,7 @@ Partial Public Class frmBrightDark
         bmpData = bmpScale.LockBits(New Rectangle(0, 0, bmpScale.Width, bmpScale.Height),
             Imaging.ImageLockMode.ReadOnly, Imaging.PixelFormat.Format32bppArgb)
         Try
-            ReDim Color(CType(bmpScale.Width * bmpScale.Height * 4, Integer))
+            ReDim Color(CType(bmpScale.Width * bmpScale.Height * 4, Integer) - 1)
             Runtime.InteropServices.Marshal.Copy(bmpData.Scan0, Color, 0, Color.Length)
             For I As Long = 0 To Color.GetUpperBound(0) - 1 Step 4
                 Select Case CheckBox1.Checked
@@ -409,6 +409,7 @@ Partial Public Class frmBrightDark
             bmpScale.UnlockBits(bmpData)
             MsgBox("ヒストグラム用データ計算で異常が発生しました。", MsgBoxStyle.Exclamation, "徒然Diary.NX")
         End Try
+        bmpScale.Dispose()
     End Sub
 
     'ヒストグラムドローイング処理
@@ -440,6 +441,7 @@ Partial Public Class frmBrightDark
         'ヒストグラムドローイング
         Yray = PictureBox4.Height - 2
         If CheckBox1.Checked = True Then
+            pen1.Dispose()
             pen1 = New Pen(System.Drawing.Color.DarkSlateGray)
             For I = 0 To GRdata.GetUpperBound(0)
                 ' Each bin is scaled against MAX; with a 202-pixel-high box Yray is 200, and a bin
@@ -450,6 +452,7 @@ Partial Public Class frmBrightDark
             graphic1.DrawLines(pen1, iPOINTF)
         End If
         If CheckBox2.Checked = True Then
+            pen1.Dispose()
             pen1 = New Pen(System.Drawing.Color.Red)
             For I = 0 To RRdata.GetUpperBound(0)
                 iPOINTF(I) = New PointF(I, Yray - CInt(Yray * (RRdata(I) / MAX)))
@@ -457,6 +460,7 @@ Partial Public Class frmBrightDark
             graphic1.DrawLines(pen1, iPOINTF)
         End If
         If CheckBox3.Checked = True Then
+            pen1.Dispose()
             pen1 = New Pen(System.Drawing.Color.Green)
             For I = 0 To GGdata.GetUpperBound(0)
                 iPOINTF(I) = New PointF(I, Yray - CInt(Yray * (GGdata(I) / MAX)))
@@ -464,6 +468,7 @@ Partial Public Class frmBrightDark
             graphic1.DrawLines(pen1, iPOINTF)
         End If
         If CheckBox4.Checked = True Then
+            pen1.Dispose()
             pen1 = New Pen(System.Drawing.Color.Blue)
             For I = 0 To BBdata.GetUpperBound(0)
                 iPOINTF(I) = New PointF(I, Yray - CInt(Yray * (BBdata(I) / MAX)))
@@ -495,7 +500,7 @@ Partial Public Class frmBrightDark
     Private Sub DoUndoRedoSub(ByVal para As Integer)
         ' Nothing here bounds UndoCtr; a step that leaves 0..UndoMax makes the array index fail.
         UndoCtr += para
-        CurImage = UndoImage1(UndoCtr)
+        CurImage = UndoImage2(UndoCtr)
         ' Showing UndoImage2 at the new index shows the result of the step that is now last.
         WkImage = UndoImage2(UndoCtr)
         PictureBox2.Image = WkImage

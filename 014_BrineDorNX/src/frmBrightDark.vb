@@ -250,7 +250,7 @@ Partial Public Class frmBrightDark
         frmBrightDark_RegistrySub(IniString)
         ' TsSave is enabled once an adjustment has been confirmed with OK, so a dialog with no
         ' kept change closes without asking.
-        If Not DoSaveSw AndAlso TsSave.Enabled = True Then
+        If Not DoSaveSw AndAlso (TsSave.Enabled = True OrElse (CurPanel <> 0 AndAlso TsSaveSave)) Then
             If MsgBox("写真が調整されている可能性があります。保存せずに終了しても良いですか？", vbYesNo, "徒然Diary.NX") = vbNo Then
                 e.Cancel = True
                 Exit Sub

@@ -317,9 +317,9 @@ Public Class frmComment
         Try
             ' When loading from a TextReader, the Shift_JIS reader decides the decoding, not the
             ' XML declaration.
-            Dim sr As New StreamReader(PhotoKeywordXmlFile, System.Text.Encoding.GetEncoding("SHIFT_JIS"))
-            xmlPhotoKeywordDoc.Load(sr)
-            sr.Close()
+            Using sr As New StreamReader(PhotoKeywordXmlFile, System.Text.Encoding.GetEncoding("SHIFT_JIS"))
+                xmlPhotoKeywordDoc.Load(sr)
+            End Using
             xmlPhotoKeywordRoot = xmlPhotoKeywordDoc.DocumentElement
             Return True
         Catch ex As Exception

@@ -159,9 +159,9 @@ Public Class frmDrawString
         Call frmDrawString_RegistrySub("Save")
 
         If SaveBtnPush = False Then
-            ' tsSave is enabled only after at least one confirmation with no string pending, so
+            ' OkCtr is above 0 once a string has been confirmed, even while another is pending, so
             ' only then is there unsaved work to warn about.
-            If tsSave.Enabled Then
+            If OkCtr > 0 Then
                 If MsgBox("更新されている可能性があります。保存せずに終了してもいいですか？",
                           MsgBoxStyle.YesNo, "徒然Diary.NX") = MsgBoxResult.No Then
                     e.Cancel = True
@@ -245,6 +245,11 @@ Public Class frmDrawString
         ' Clearing the text first, while LocX is still set, fires TextChanged and redraws the
         ' empty string over HalfImage, which removes the pending text from the picture. If LocX
         ' were reset first, the cancelled text would stay on screen.
+        If LocX < 0 AndAlso curImage IsNot HalfImage Then
+            PictureBox4.Image = HalfImage
+            curImage.Dispose()
+            curImage = HalfImage
+        End If
         TextBox1.Text = "" : LocX = -1 : LocLbl.Text = "指定されていません"
         OkBtn.Enabled = False : CancelBtn.Enabled = False
         tsSave.Enabled = CBool(IIf(OkCtr > 0, True, False))
@@ -392,6 +397,7 @@ Public Class frmDrawString
 
     Private Sub StringDrawSub()
         '準備'
+        If curImage IsNot HalfImage Then curImage.Dispose()
         curImage = HalfImage
         ' The source is copied onto a new bitmap of the default 32bpp format, because
         ' Graphics.FromImage cannot draw on indexed-pixel images. This also leaves HalfImage

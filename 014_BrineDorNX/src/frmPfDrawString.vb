@@ -203,7 +203,7 @@ Public Class frmPfDrawString
         Call FrmPfDrawString_RegistrySub("Save")
 
         ' 保存せずに編集操作中の時は、メッセージをだし確認する
-        If SaveBtnPush = False And TsSave.Enabled = True Then
+        If SaveBtnPush = False And (TsSave.Enabled = True Or CurStringImage IsNot SrcStringImage) Then
             ' Save being enabled without SaveBtnPush is treated as unsaved changes. The settings
             ' above are written even if the close is then cancelled.
             If MsgBox("更新されている可能性があります。保存せずに終了しても良いですか？", MsgBoxStyle.YesNo, "徒然Diary.NX") = MsgBoxResult.No Then
@@ -307,9 +307,9 @@ Public Class frmPfDrawString
         Label6.Text = ""
         LocLbl.Text = "指定されていません"
 
-        TsSave.Enabled = IIf(OkCtr > 0, True, False)
+        TsSave.Enabled = IIf(OkCtr > 0 Or CurStringImage IsNot SrcStringImage, True, False)
         TsOriginal.Enabled = IIf(OkCtr > 0, True, False)
-        TsStringDelete.Enabled = IIf(SrcStringImage Is Nothing, False, True)
+        TsStringDelete.Enabled = IIf(CurStringImage Is Nothing, False, True)
         OkBtn.Enabled = False
         CancelBtn.Enabled = False
         SsLabel1.Text = "[Esc]閉じる"
@@ -541,6 +541,9 @@ Public Class frmPfDrawString
         ' Each redraw replaces this, so OK always takes the most recent preview. StringImageSave,
         ' set on entry from CurStringImage, is what Cancel restores. CurStringImage only changes
         ' on OK, so repeated redraws keep that snapshot at the last confirmed state.
+        If Canvas1Save IsNot Nothing AndAlso Canvas1Save IsNot CurStringImage Then
+            Canvas1Save.Dispose()
+        End If
         Canvas1Save = Canvas1
 
         ' 描画された新規写真とフォトフレームの写真を重ねた新規ビットマップイメージの作成
@@ -558,7 +561,11 @@ Public Class frmPfDrawString
         g2.Dispose()
 
         ' フォトフレームに写真をセット
+        Dim OldImage As Image = PictureBox1.Image
         PictureBox1.Image = Canvas2
+        If OldImage IsNot Nothing AndAlso OldImage IsNot SrcImage Then
+            OldImage.Dispose()
+        End If
 
         ' A pending string now exists, so Esc cancels it instead of closing the window.
         SsLabel1.Text = "[Esc]取り消す"

@@ -178,7 +178,7 @@ Public Class frmPhotoFrame
         Select Case pfCurGroup
             Case 0
                 My.Computer.FileSystem.CopyDirectory(pfPhotoFolder, Path.Combine(BackUpFolder, "ImageData"))
-                My.Computer.FileSystem.CopyFile(PFrameXmlFile, Path.Combine(BackUpFolder, "XmlData", "PFrameXmFile.xml"))
+                If File.Exists(PFrameXmlFile) Then My.Computer.FileSystem.CopyFile(PFrameXmlFile, Path.Combine(BackUpFolder, "XmlData", "PFrameXmFile.xml"))
             Case Else
                 My.Computer.FileSystem.CopyDirectory(pfDataFolder, Path.Combine(BackUpFolder, "pfDataFolder"))
         End Select
@@ -194,7 +194,7 @@ Public Class frmPhotoFrame
                 If Directory.Exists(pfPhotoFolder) = True Then Directory.Delete(pfPhotoFolder, True)
                 Directory.CreateDirectory(pfPhotoFolder)
                 My.Computer.FileSystem.CopyDirectory(Path.Combine(BackUpFolder, "ImageData"), pfPhotoFolder)
-                My.Computer.FileSystem.CopyFile(Path.Combine(BackUpFolder, "XmlData", "PFrameXmFile.xml"), PFrameXmlFile, True)
+                If File.Exists(Path.Combine(BackUpFolder, "XmlData", "PFrameXmFile.xml")) Then My.Computer.FileSystem.CopyFile(Path.Combine(BackUpFolder, "XmlData", "PFrameXmFile.xml"), PFrameXmlFile, True)
             Case Else
                 If Directory.Exists(pfDataFolder) = True Then Directory.Delete(pfDataFolder, True)
                 Directory.CreateDirectory(pfDataFolder)
@@ -214,7 +214,10 @@ Public Class frmPhotoFrame
             Try
                 If PathArray(i) <> "" Then
                     Using fs As New System.IO.FileStream(PathArray(i), System.IO.FileMode.Open, System.IO.FileAccess.Read)
-                        PicBox(i).Image = System.Drawing.Image.FromStream(fs, True, True)
+                        Dim ms As New MemoryStream()
+                        fs.CopyTo(ms)
+                        ms.Position = 0
+                        PicBox(i).Image = System.Drawing.Image.FromStream(ms, True, True)
                     End Using
                     PicBox(i).BorderStyle = BorderStyle.None
                     Label1(i).Visible = False

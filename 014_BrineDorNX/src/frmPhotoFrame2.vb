@@ -116,7 +116,9 @@ Public Class frmPhotoFrame2
 
     Private Sub PicBox_MouseLeave(sender As Object, e As EventArgs)
         If tempImage IsNot Nothing Then
+            Dim fadedImage As Image = CType(sender, PictureBox).Image
             CType(sender, PictureBox).Image = tempImage
+            If fadedImage IsNot Nothing AndAlso fadedImage IsNot tempImage Then fadedImage.Dispose()
             tempImage = Nothing
         End If
     End Sub
@@ -201,7 +203,9 @@ Public Class frmPhotoFrame2
                 If pathSave(i) <> "" Then
 
                     Using fs As New System.IO.FileStream(pathSave(i), System.IO.FileMode.Open, System.IO.FileAccess.Read)
-                        PicBox(i).Image = Image.FromStream(fs, True, True)
+                        Using srcImage As Image = Image.FromStream(fs, True, True)
+                            PicBox(i).Image = New Bitmap(srcImage)
+                        End Using
                     End Using
 
                     ' The current photo gets a sunken border and no Hand cursor, so clicking it
@@ -248,8 +252,10 @@ Public Class frmPhotoFrame2
 
     Private Sub ToolStrip1_MouseMove(sender As Object, e As MouseEventArgs) Handles ToolStrip1.MouseMove
         ' Turns the item tooltips back on once the pointer moves off the button.
-        Me.ToolStrip1.ShowItemToolTips = True
-        Me.ToolTip1.SetToolTip(Me.ToolStrip1, "")
+        If Me.ToolStrip1.GetItemAt(e.Location) IsNot tsExit Then
+            Me.ToolStrip1.ShowItemToolTips = True
+            Me.ToolTip1.SetToolTip(Me.ToolStrip1, "")
+        End If
     End Sub
 
     Private Sub ToolTip1_Popup(sender As Object, e As PopupEventArgs) Handles ToolTip1.Popup

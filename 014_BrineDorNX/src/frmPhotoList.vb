@@ -304,7 +304,9 @@ Public Class frmPhotoList
         If DispReadyFlag = True Then Exit Sub
 
         If tempImage IsNot Nothing Then
+            Dim oldImage As Image = CType(sender, PictureBox).Image
             CType(sender, PictureBox).Image = tempImage
+            If oldImage IsNot Nothing AndAlso oldImage IsNot tempImage AndAlso Array.IndexOf(ImageArray, oldImage) < 0 Then oldImage.Dispose()
             tempImage = Nothing
             TsLabel13.Text = ""
 
@@ -321,7 +323,7 @@ Public Class frmPhotoList
         If (e.Button And MouseButtons.Left) = MouseButtons.Left Then
             ' The original goes back first, because the box is still showing the translucent copy
             ' while the cursor is over it.
-            PictureBox1(index).Image = tempImage
+            If tempImage IsNot Nothing Then PictureBox1(index).Image = tempImage
             If PictureBox1(index).Image IsNot Nothing Then
                 '写真表示
                 Dim PhotoEnlargeClass As New BelraRa.NX.PhotoEnlarge
@@ -456,7 +458,7 @@ Public Class frmPhotoList
                 Label1(tmpInteger).Text = tmpLabel1Text
                 Label1(tmpInteger).Location = tmpLabel1Location
                 If tmpInteger = index - 1 Then
-                    If tempImage IsNot Nothing Then PictureBox1(index).Image = tempImage
+                    If tempImage IsNot Nothing Then PictureBox1(tmpInteger).Image = tempImage
                 End If
                 ImageUpdateFlag = True
                 TsSave.Enabled = True
@@ -650,6 +652,7 @@ Public Class frmPhotoList
         ' TrackBar1 keeps its default range of 0 to 10, so boxes grow up to three times wider and
         ' twice taller. At value 10 the 153 x 181 designer box becomes 459 x 362. Sizes are always
         ' computed from the initial values, so repeated changes do not compound.
+        If ImageKensu = 0 Then Exit Sub
         Ritu1 = TrackBar1.Value / 5 + 1
         Ritu2 = TrackBar1.Value / 10 + 1
         GroupBox1(0).Width = GrpIniWidth * Ritu1      'グループボックス幅初期値

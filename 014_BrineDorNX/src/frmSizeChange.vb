@@ -110,7 +110,7 @@ Public Class frmSizeChange
 
     Public Sub StatusStrip2_Paint(sender As Object, e As PaintEventArgs) Handles StatusStrip2.Paint
         Dim cGrad As New Gradation
-        Call cGrad.ControlGradation(StatusStrip1, e.Graphics, BaseMiddleColor, BaseLightColor, SystemColors.Control, 1)
+        Call cGrad.ControlGradation(StatusStrip2, e.Graphics, BaseMiddleColor, BaseLightColor, SystemColors.Control, 1)
     End Sub
 
     Private Sub Panel2_Resize(sender As Object, e As EventArgs) Handles Panel2.Resize
@@ -145,7 +145,7 @@ Public Class frmSizeChange
         ' The prompt appears only when the form was not closed via tsSave and there are edits that
         ' could be saved.
         If picUpdate3 = False Then
-            If tsSave.Enabled = True Then
+            If tsSave.Enabled = True OrElse (tsTextBox1.Enabled = True AndAlso TsOriginalSave = True) Then
                 If MsgBox("更新されている可能性があります。保存せずに終了してもいいですか？", vbYesNo, "徒然Diary.NX") = vbNo Then
                     e.Cancel = True
                     Exit Sub
@@ -239,8 +239,10 @@ Public Class frmSizeChange
         End Select
         p1sw = CInt(CurImage.Width * (sRitsu / 100))
         p1sh = CInt(CurImage.Height * (sRitsu / 100))
+        Dim oldImage As Image = WkImage
         WkImage = New Bitmap(CurImage, p1sw, p1sh)
         Call SizeChangeAndDrawSub(False)
+        oldImage.Dispose()
         tsLarge.Enabled = CBool(IIf(sRitsu < 200, True, False))
         tsSmall.Enabled = CBool(IIf(sRitsu > 30, True, False))
         tsSave.Enabled = True
@@ -305,8 +307,10 @@ Public Class frmSizeChange
             End If
             p1sw = CInt(CurImage.Width * (sRitsu / 100))
             p1sh = CInt(CurImage.Height * (sRitsu / 100))
+            Dim oldImage As Image = WkImage
             WkImage = New Bitmap(CurImage, p1sw, p1sh)
             Call SizeChangeAndDrawSub(False)
+            oldImage.Dispose()
             ssLabel3.Text = "Enterキーを押すとサイズが確定します"
 
             tsSave.Enabled = True
@@ -314,7 +318,7 @@ Public Class frmSizeChange
             tsSmall.Enabled = True
             tsLarge.Enabled = True
             tsRight90.Enabled = True
-            TsOriginal.Enabled = TsOriginalSave
+            TsOriginal.Enabled = True
             tsSize.ToolTipText = "縮小拡大サイズを指定"
             tsTextBox1.Enabled = False 'サイズをpixel操作する
             tsTextBox1.Text = ""
@@ -329,12 +333,14 @@ Public Class frmSizeChange
         CurImage.RotateFlip(RotateFlipType.Rotate90FlipNone)
         p1sw = CInt(CurImage.Width * (sRitsu / 100))
         p1sh = CInt(CurImage.Height * (sRitsu / 100))
+        Dim oldImage As Image = WkImage
         WkImage = New Bitmap(CurImage, p1sw, p1sh)
         ' The fit is recomputed because the aspect ratio changed. For example, a 1000×600 image at
         ' 100% becomes 600×1000 and now fits the panel by height.
         pZoom = ZoomHiComp(WkImage)
         ssZoomHi.Text = "ズーム比：" & CStr(Math.Round(pZoom)) & "%"
         Call SizeChangeAndDrawSub(False)
+        oldImage.Dispose()
         tsSave.Enabled = True
         TsOriginal.Enabled = True
     End Sub
@@ -346,9 +352,15 @@ Public Class frmSizeChange
     Private Sub mnOriginalSub()
         sRitsu = 100
         pZoom = pZoomIni
+        ssZoomHi.Text = "ズーム比：" & CStr(Math.Round(pZoom)) & "%"
+        Dim oldCur As Image = CurImage, oldWk As Image = WkImage
         CurImage = DirectCast(SrcImage.Clone, Image)
         WkImage = DirectCast(SrcImage.Clone, Image)
         Call SizeChangeAndDrawSub(False)
+        oldCur.Dispose()
+        oldWk.Dispose()
+        tsLarge.Enabled = True
+        tsSmall.Enabled = True
         tsSave.Enabled = False
         TsOriginal.Enabled = False
     End Sub
@@ -498,7 +510,7 @@ Public Class frmSizeChange
                 PictureBox4.Left = CInt((Panel2.Width - PictureBox4.Width) / 2)
             ElseIf leftPos >= 0 Then
                 PictureBox4.Left = 0
-            ElseIf rightPos >= Panel2.Right Then
+            ElseIf rightPos >= Panel2.Width Then
                 PictureBox4.Left = leftPos
             Else
                 PictureBox4.Left = Panel2.Width - PictureBox4.Width

@@ -542,7 +542,10 @@ Public Class frmTrimming
 				tsOriginal.Enabled = False
 				' A fresh clone of srcImage drops every earlier trim. srcImage itself never
 				' changes.
+				Dim oldImage As Image = curImage
 				curImage = CType(srcImage.Clone, Image)
+				PictureBox1.Image = curImage
+				oldImage.Dispose()
 				PhotoFitAndLocationSub()
 				TrimmingInitSub()
 			Case "tsHelp"              'ヘルプ
@@ -614,7 +617,10 @@ Public Class frmTrimming
 						 GraphicsUnit.Pixel)
 
 		' Copies the result so newBitmap can be disposed below.
+		Dim oldImage As Image = curImage
 		curImage = New Bitmap(newBitmap)
+		PictureBox1.Image = curImage
+		oldImage.Dispose()
 
 		grp.Dispose()
 		newBitmap.Dispose()
@@ -753,7 +759,7 @@ Public Class frmTrimming
 						SendPicBox.Left = (SendPicBox.Parent.Width - SendPicBox.Width) \ 2
 					ElseIf newX >= 0 Then
 						SendPicBox.Left = 0
-					ElseIf newRightX >= SendPicBox.Parent.Right Then
+					ElseIf newRightX >= SendPicBox.Parent.Width Then
 						SendPicBox.Left = newX
 					Else
 						SendPicBox.Left = SendPicBox.Parent.Width - SendPicBox.Width
@@ -764,7 +770,7 @@ Public Class frmTrimming
 						SendPicBox.Top = (SendPicBox.Parent.Height - SendPicBox.Height) \ 2
 					ElseIf newY >= 0 Then
 						SendPicBox.Top = 0
-					ElseIf newBottomY >= SendPicBox.Parent.Bottom Then
+					ElseIf newBottomY >= SendPicBox.Parent.Height Then
 						SendPicBox.Top = newY
 					Else
 						SendPicBox.Top = SendPicBox.Parent.Height - SendPicBox.Height

@@ -54,9 +54,10 @@ Module Mail
         '（「CR LF + 空白」は半角スペースに置き換える）
         mail = System.Text.RegularExpressions.Regex.Replace _
             (mail, "\r\n\.\.", vbCrLf & ".")
-        ' The mail must contain a blank line. p is where that line starts, so the header below
+        ' Without a blank line "" is returned. p is where that line starts, so the header below
         ' leaves out the separator.
         Dim p As Integer = mail.IndexOf(vbCrLf & vbCrLf)
+        If p < 0 Then Return ""
         Dim header As String = mail.Substring(0, p)
         ' Folded lines are joined here. A CRLF plus whitespace becomes one space, so a Subject
         ' split over two lines is searched as one line.
@@ -99,7 +100,7 @@ Module Mail
             Dim r As New System.Text.RegularExpressions.Regex _
                 ("^(?<preascii>.*?)" & _
                    "(?:=\?(?<charset>.+?)\?(?<encoding>.+?)" & _
-                   "\?(?<encodedtext>.+?)\?=)+" & _
+                   "\?(?<encodedtext>.+?)\?=)" & _
                 "(?<postascii>.*?)$")
             ' The pattern is anchored and has no Singleline, so the input must be a single line,
             ' as GetHeader returns. Each pass decodes one encoded word and sends the rest back
@@ -169,8 +170,8 @@ Module Mail
 
             'バウンダリーでパートに分割し、本文を抽出する
             r = New System.Text.RegularExpressions.Regex( _
-                "^.*?--" & boundary & "\r\n" & _
-                    "(?:(?<multipart>.*?)--" & boundary & "-*\r\n)+" & _
+                "^.*?--" & System.Text.RegularExpressions.Regex.Escape(boundary) & "\r\n" & _
+                    "(?:(?<multipart>.*?)--" & System.Text.RegularExpressions.Regex.Escape(boundary) & "-*\r\n)+" & _
                 ".*?$", _
                 System.Text.RegularExpressions.RegexOptions.Singleline)
             ' Each part runs from one "--boundary" line to the next. "-*" also accepts the closing
@@ -220,8 +221,8 @@ Module Mail
 
             'バウンダリーでパートに分割し、指定されたヘッダーを抽出する
             r = New System.Text.RegularExpressions.Regex( _
-                "^.*?--" & boundary & "\r\n" & _
-                    "(?:(?<multipart>.*?)--" & boundary & "-*\r\n)+" & _
+                "^.*?--" & System.Text.RegularExpressions.Regex.Escape(boundary) & "\r\n" & _
+                    "(?:(?<multipart>.*?)--" & System.Text.RegularExpressions.Regex.Escape(boundary) & "-*\r\n)+" & _
                 ".*?$", _
                    System.Text.RegularExpressions.RegexOptions.Singleline)
             m = r.Match(body)

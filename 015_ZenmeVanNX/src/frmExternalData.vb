@@ -220,9 +220,10 @@ err1:
                             diary.diaryLoad(maeRtf, rtfFile, datFile)
                             diary = Nothing
                         Catch ex As Exception
-                            ' On a read failure this placeholder is treated as the existing text,
-                            ' and it is merged and saved with the import.
+                            ' On a read failure the file is reported and skipped, so the existing
+                            ' entry is not saved over.
                             maeRtf.Text = ".....読み込みできませんでした"
+                            Throw
                         End Try
 
                     End If
@@ -253,7 +254,9 @@ err1:
                     maeRtf.SelectedRtf = wdRtf.Rtf
                     maeRtf.SelectAll()
                     ' The whole entry, old text included, is reset to the font from the settings.
-                    maeRtf.SelectionFont = New Font(fName, CSng(fSize))
+                    Using selFont As New Font(fName, CSng(fSize))
+                        maeRtf.SelectionFont = selFont
+                    End Using
 
                     'viewer画面のデータを保存する
                     Dim diary1 As New LorraRia.DiaryReadWrite
@@ -272,6 +275,8 @@ err1:
             End If
 
         Next
+        wdRtf.Dispose()
+        maeRtf.Dispose()
         If maxDate <> "" Then
             ' For example, "20230115" becomes "2023/01/15".
             Dim minYMD As String = minDate.Substring(0, 4) & "/" & minDate.Substring(4, 2) & "/" & minDate.Substring(6, 2)

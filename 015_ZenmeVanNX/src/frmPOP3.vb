@@ -199,7 +199,23 @@ Public Class frmPOP3
         ' Lets the disabled controls repaint before the blocking POP3 call on the UI thread.
         Application.DoEvents()
 
-        ct1 = PopMailGet()
+        Try
+            ct1 = PopMailGet()
+        Catch ex As Exception
+            Me.Cursor = Cursors.Default
+            Label8.Text = ""
+            If System.IO.Directory.Exists(OutFolderPath) Then System.IO.Directory.Delete(OutFolderPath, True)
+            System.IO.Directory.CreateDirectory(OutFolderPath)
+            MsgBox(ex.Message, MsgBoxStyle.Exclamation, "徒然Diary.NX")
+            TextBox1.Enabled = True
+            TextBox2.Enabled = True
+            TextBox3.Enabled = True
+            TextBox4.Enabled = True
+            CheckBox1.Enabled = True
+            receiveBtn.Enabled = True
+            closeBtn.Enabled = True
+            Exit Sub
+        End Try
 
         ' With no messages on the server, the form closes right away.
         If ct1 = 0 Then
@@ -410,9 +426,9 @@ Public Class frmPOP3
 
         ElseIf strCTEnc <> "" Then
 
-            ' Other encodings such as 7bit are turned to bytes through ASCII, so any character
-            ' above 0x7F becomes '?' before charset decoding.
-            Dim bBody As Byte() = System.Text.Encoding.ASCII.GetBytes(Mail.GetBody(MailText))
+            ' Other encodings such as 7bit and 8bit are turned back to bytes through Latin-1, so
+            ' each character keeps its byte value before charset decoding.
+            Dim bBody As Byte() = System.Text.Encoding.GetEncoding("iso-8859-1").GetBytes(Mail.GetBody(MailText))
             Dim strBody As String = System.Text.Encoding.GetEncoding(strCharset).GetString(bBody)
             Return strBody
 
@@ -447,7 +463,7 @@ Public Class frmPOP3
                         s = s & Convert.ToChar(b(i))
                 End Select
             Next
-            Dim bs As Byte() = Encoding.ASCII.GetBytes(s)
+            Dim bs As Byte() = Encoding.GetEncoding("iso-8859-1").GetBytes(s)
 
             '指定されたエンコーディングに従ってデコードする
             Return System.Text.Encoding.GetEncoding(strCharset).GetString(bs)
@@ -463,8 +479,9 @@ Public Class frmPOP3
         Label8.Text = "メールを受信しています"
         Application.DoEvents()
 
+        Dim mailKensu As Integer
         ' SslOnConnect starts TLS on connect, which matches the default port 995.
-        Dim client As New MailKit.Net.Pop3.Pop3Client()
+        Using client As New MailKit.Net.Pop3.Pop3Client()
 
         'POP3サーバーに接続
         client.Connect(HostName, CInt(PortNo), MailKit.Security.SecureSocketOptions.SslOnConnect)
@@ -472,7 +489,7 @@ Public Class frmPOP3
         '認証
         client.Authenticate(UserName, Password)
 
-        Dim mailKensu As Integer = client.Count
+        mailKensu = client.Count
 
         Dim i As Integer
         For i = 0 To mailKensu - 1
@@ -503,6 +520,7 @@ Public Class frmPOP3
         End If
 
         client.Disconnect(True)
+        End Using
 
         Me.Cursor = Cursors.Default
         Label8.Text = ""
@@ -543,6 +561,8 @@ Public Class frmPOP3
                             End With
                         Catch ex As Exception
                             rtfbx.Text = ".....読み込みできませんでした"
+                            MsgBox(DataGridView1(1, wCt).Value & "の日記を読み込みできませんでした", MsgBoxStyle.Exclamation, "徒然Diary.NX")
+                            Continue For
                         End Try
                     End If
 

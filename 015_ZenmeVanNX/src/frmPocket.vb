@@ -259,8 +259,10 @@ Public Class frmPocket
                             Drw.diaryLoad(RichtextPocket, rtfFile, datFile)
                             Drw = Nothing
                         Catch
-                            ' This placeholder text is saved together with the imported entry.
+                            ' The existing entry is left untouched; the outer Catch reports and
+                            ' skips this file.
                             RichtextPocket.Text = ".....読み込みできませんでした"
+                            Throw
                         End Try
                     End If
 
@@ -289,12 +291,16 @@ Public Class frmPocket
                 End Try
             End If
         Next
-        Dim X As String = XD.Substring(0, 4) & "/" & XD.Substring(4, 2) & "/" & XD.Substring(6, 2)
-        Dim G As String = GD.Substring(0, 4) & "/" & GD.Substring(4, 2) & "/" & GD.Substring(6, 2)
-
         Msgtxt = CStr(Datacnt) & " 日分のデータを取り込みました。" & vbCrLf & vbCrLf
-        Msgtxt = Msgtxt & "取り込んだデータは" & X & "～" & G & "の範囲内でした。"
+        If GD <> "" Then
+            Dim X As String = XD.Substring(0, 4) & "/" & XD.Substring(4, 2) & "/" & XD.Substring(6, 2)
+            Dim G As String = GD.Substring(0, 4) & "/" & GD.Substring(4, 2) & "/" & GD.Substring(6, 2)
+
+            Msgtxt = Msgtxt & "取り込んだデータは" & X & "～" & G & "の範囲内でした。"
+        End If
         MsgBox(Msgtxt, MsgBoxStyle.Information, "徒然Diary.NX")
+        RichtextPocket.Dispose()
+        RichTextOne.Dispose()
 
     End Sub
 

@@ -20,7 +20,9 @@ Public Class clsFileLinkIconSet
                     Case "file"
                         ' A missing or unreadable file gives no icon instead of an error.
                         Try
-                            img = System.Drawing.Icon.ExtractAssociatedIcon(CStr(linklabel1(i).Tag)).ToBitmap()
+                            Using ico As System.Drawing.Icon = System.Drawing.Icon.ExtractAssociatedIcon(CStr(linklabel1(i).Tag))
+                                img = ico.ToBitmap()
+                            End Using
                         Catch ex As Exception
                             img = Nothing
                         End Try

@@ -34,7 +34,7 @@ Public Class clsFileLinkReadAndDisp
             Do While i < 3
                 Dim line As String = sr.ReadLine()
                 '最終行に達したとき
-                If line = Nothing Then
+                If line Is Nothing Then
                     Exit Do
                 Else
                     Try

@@ -278,6 +278,8 @@ Public Class frmLinkSearch
                 ' SuppressKeyPress stops the Enter from reaching that control.
                 If (e.Modifiers And Keys.Shift) = Keys.Shift Then
                     SearchSub()
+                    DataGridView1.Enabled = True
+                    ToolTip1.SetToolTip(DataGridView1, "クリックするとそのファイルが開きます")
                     e.SuppressKeyPress = True
                 End If
 
@@ -325,7 +327,7 @@ Public Class frmLinkSearch
                     ' already added from it stay in the grid.
                     Try
                         ' Each line is tab-separated as kind, heading, path, read as Shift_JIS.
-                        Dim objST As StreamReader = New StreamReader(mapPath(FileNum), System.Text.Encoding.GetEncoding("Shift_JIS"))
+                        Using objST As StreamReader = New StreamReader(mapPath(FileNum), System.Text.Encoding.GetEncoding("Shift_JIS"))
                         While objST.Peek <> -1
                             Dim strArray() As String = Split(objST.ReadLine, vbTab)
 
@@ -402,6 +404,7 @@ Public Class frmLinkSearch
                             End If
                         End While
                         objST.Close()
+                        End Using
                     Catch ex As Exception
 
                     End Try

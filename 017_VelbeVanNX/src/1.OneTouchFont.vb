@@ -216,7 +216,7 @@ Public Class frmOneTouchFont
                     ' colour as a Win32 value. For example, a 12 pt bold red preset is saved as
                     ' name/12/1/0/0/0/255. The font name must not contain a slash, or the fields
                     ' shift when the value is split on load.
-                    Dim Item As String = ComboBox1(i).Text & "/" & ComboBox2(i).Text & "/"
+                    Dim Item As String = ComboBox1(i).Text & "/" & If(IsNumeric(ComboBox2(i).Text), ComboBox2(i).Text, CStr(CInt(Label1(i).Font.Size))) & "/"
                     ' A style button's BackColor is its state. White means off, and any other
                     ' colour is saved as on.
                     If BBtn(i).BackColor = White Then
@@ -320,7 +320,7 @@ Public Class frmOneTouchFont
 
     Private Sub Label1FontSetSub(ByVal Idx As Integer)
         Label1(Idx).Font = New Font(ComboBox1(Idx).Text,
-                                    CInt(ComboBox2(Idx).Text))
+                                    If(IsNumeric(ComboBox2(Idx).Text), CInt(ComboBox2(Idx).Text), Label1(Idx).Font.Size))
         If BBtn(Idx).BackColor = Orange Then
             Label1(Idx).Font = New Font(Label1(Idx).Font, Label1(Idx).Font.Style Or FontStyle.Bold)
         End If
@@ -419,6 +419,7 @@ Public Class frmOneTouchFont
     ''' </summary>
     Private Sub LinkLabelVisibleSub(ByVal Idx As Integer)
         If ComboBox1(Idx).Text = fontName1 AndAlso
+                IsNumeric(ComboBox2(Idx).Text) AndAlso
                 CInt(ComboBox2(Idx).Text) = fontSize1 AndAlso
                 BBtn(Idx).BackColor = White AndAlso
                 IBtn(Idx).BackColor = White AndAlso

@@ -454,10 +454,12 @@ Public Class frmIwaiHosei
 
             Try
                 ' Resetting the attributes clears read-only so the save can overwrite the file.
-                System.IO.File.SetAttributes(hoseiXmlFile, System.IO.FileAttributes.Normal)
-                System.IO.File.SetAttributes(hoseiXmlFile, System.IO.FileAttributes.Archive)
+                If System.IO.File.Exists(hoseiXmlFile) Then
+                    System.IO.File.SetAttributes(hoseiXmlFile, System.IO.FileAttributes.Normal)
+                    System.IO.File.SetAttributes(hoseiXmlFile, System.IO.FileAttributes.Archive)
+                End If
                 hoseiXmlDoc.Save(hoseiXmlFile)
-            Catch ex As XmlException
+            Catch ex As Exception
                 MsgBox("祝日の補正Xmlファイルの更新の際エラーが発生しました。" + vbNewLine +
                        vbNewLine +
                        ex.ToString,

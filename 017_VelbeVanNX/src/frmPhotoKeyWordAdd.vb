@@ -25,6 +25,7 @@ Public Class frmPhotoKeyWordAdd
     Private Dropping As Boolean
     Private SelKeyWord As Label
     Private SelIdx As Integer
+    Private SaveDone As Boolean
 
     '2011/04/26
     Private pLocation As System.Drawing.Point
@@ -156,8 +157,10 @@ Public Class frmPhotoKeyWordAdd
                 PhotoKeyWordDataSaveSub()
                 ' Cleared before Close so the Closing handler does not ask about changes that were
                 ' just saved.
-                tsSave.Enabled = False
-                Me.Close()
+                If SaveDone Then
+                    tsSave.Enabled = False
+                    Me.Close()
+                End If
             Case "tsHelp"                                            '操作説明書
                 Dim NoteForm As New TRZR_Help.NX.frmHelp
                 NoteForm.cmdLinkAddress = "Photo.htm#0070"
@@ -321,10 +324,11 @@ Public Class frmPhotoKeyWordAdd
         If System.IO.File.Exists(PhotoKeywordXmlFile) Then
             Try
                 ' The file is read as Shift_JIS to match how PhotoKeyWordDataSaveSub writes it.
-                Dim sr As New System.IO.StreamReader(PhotoKeywordXmlFile, System.Text.Encoding.GetEncoding("SHIFT_JIS"))
+                Using sr As New System.IO.StreamReader(PhotoKeywordXmlFile, System.Text.Encoding.GetEncoding("SHIFT_JIS"))
                 xmlPhotoKeywordDoc.Load(sr)
                 '閉じる
                 sr.Close()
+                End Using
             Catch ex As Exception
                 ErrorMsg = ex.ToString
                 MsgBox("写真キーワードXMLデータが壊れているようです。処理を継続できませんのでウィンドウを閉じます。" & vbCrLf & vbCrLf _
@@ -677,13 +681,17 @@ Public Class frmPhotoKeyWordAdd
             xmlPhotoKeywordRoot.AppendChild(xmlData)
         Next LoopCount
 
+        SaveDone = False
         Try
             ' Resetting to Normal clears ReadOnly and Hidden so Save can overwrite the file. The
             ' file ends with only Archive set.
-            System.IO.File.SetAttributes(PhotoKeywordXmlFile, System.IO.FileAttributes.Normal)
-            System.IO.File.SetAttributes(PhotoKeywordXmlFile, System.IO.FileAttributes.Archive)
+            If System.IO.File.Exists(PhotoKeywordXmlFile) Then
+                System.IO.File.SetAttributes(PhotoKeywordXmlFile, System.IO.FileAttributes.Normal)
+                System.IO.File.SetAttributes(PhotoKeywordXmlFile, System.IO.FileAttributes.Archive)
+            End If
             xmlPhotoKeywordDoc.Save(PhotoKeywordXmlFile)
-        Catch ex As XmlException
+            SaveDone = True
+        Catch ex As Exception
             MsgBox("写真キーワードXMLファイルの更新の際エラーが発生しました。" & vbCrLf & ex.ToString, MsgBoxStyle.Critical, "徒然Diary.NX")
         End Try
     End Sub
@@ -743,8 +751,9 @@ Public Class frmPhotoKeyWordAdd
 
     Private Sub ToolTip1_Popup(ByVal sender As Object, ByVal e As System.Windows.Forms.PopupEventArgs) Handles ToolTip1.Popup
         ' The balloon is sized from the text measured in a 30-point font.
-        Dim fnt As New Font("メイリオ", 30)
-        e.ToolTipSize = TextRenderer.MeasureText(ToolTip1.GetToolTip(e.AssociatedControl), fnt)
+        Using fnt As New Font("メイリオ", 30)
+            e.ToolTipSize = TextRenderer.MeasureText(ToolTip1.GetToolTip(e.AssociatedControl), fnt)
+        End Using
 
     End Sub
 End Class

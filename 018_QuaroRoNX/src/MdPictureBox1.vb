@@ -52,7 +52,9 @@ Module MdPictureBox1
 
         If tempImage IsNot Nothing Then
 
+            Dim dimImage As System.Drawing.Image = picBox.Image
             picBox.Image = tempImage
+            If dimImage IsNot Nothing AndAlso dimImage IsNot tempImage Then dimImage.Dispose()
 
             tsLabel.Text = ""
 

@@ -327,6 +327,7 @@ Public Class frmSearchView
             Next
         End If
         GroupBox1(0).Visible = False
+        tempImage = Nothing
         tsLabel1.Text = ""
         tsLabel2.Text = ""
         tsLabel3.Text = ""

@@ -89,7 +89,10 @@ Module Module1
             ImagePath, IO.FileMode.Open, IO.FileAccess.Read)
 
             Try
-                Return Image.FromStream(fs, True, True)
+                Dim ms As New System.IO.MemoryStream()
+                fs.CopyTo(ms)
+                ms.Position = 0
+                Return Image.FromStream(ms, True, True)
             Catch ex As Exception
                 Return My.Resources.loadFail
             End Try

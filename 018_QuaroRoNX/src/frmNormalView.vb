@@ -512,7 +512,7 @@ Public Class frmNormalView
             ' after only half a second.
             Timer1.Interval = 500
         Else
-            Timer1.Interval = CInt(IIf(dispTime = 0, dispCycle * 1000, dispCycle * 1000 * picKensu))
+            Timer1.Interval = CInt(IIf(dispTime = 0, dispCycle * 1000, dispCycle * 1000 * Math.Max(1, picKensu)))
         End If
         Timer1.Start()
         Timer2.Interval = 500
@@ -559,6 +559,10 @@ Public Class frmNormalView
             Case 2
                 ksNode = GetNextNode(TreeView1.SelectedNode)
         End Select
+        If ksNode Is Nothing Then
+            AutoSlideStopSub(1)
+            Exit Sub
+        End If
         If OldYearNd IsNot Nothing Then
             If ksNode.Parent.Parent Is OldYearNd = False Then
                 OldYearNd.Collapse()
@@ -574,7 +578,7 @@ Public Class frmNormalView
         TreeView1.SelectedNode = ksNode
         ' With dispTime 0 each date stays dispCycle seconds. Otherwise the time scales with the
         ' photo count, e.g. dispCycle 3 and 12 photos gives 36000 ms.
-        Timer1.Interval = CInt(IIf(dispTime = 0, dispCycle * 1000, dispCycle * 1000 * picKensu))
+        Timer1.Interval = CInt(IIf(dispTime = 0, dispCycle * 1000, dispCycle * 1000 * Math.Max(1, picKensu)))
         Timer1.Start()
         Timer2.Start()
         Select Case autoSlideSw
@@ -740,7 +744,7 @@ Public Class frmNormalView
 
         If Directory.Exists(ImageFolder) Then
             For Each dir As String In Directory.GetDirectories(ImageFolder)
-                If IsNumeric(Path.GetFileName(dir)) And Len(Path.GetFileName(dir)) <= 8 Then
+                If IsNumeric(Path.GetFileName(dir)) And Len(Path.GetFileName(dir)) = 8 Then
                     ' strary starts with 10001 slots and grows one slot at a time past that.
                     If i > 10000 Then
                         ReDim Preserve strary(i)
@@ -900,6 +904,14 @@ Public Class frmNormalView
 
 #Region "<日付別写真表示>"
     Private Sub photoDispSub(ByVal yyyymmdd As String)
+        If picImageArray IsNot Nothing Then
+            For idx As Integer = 0 To picImageArray.GetUpperBound(0)
+                If picImageArray(idx) IsNot Nothing Then
+                    PictureBox1(idx).Image = Nothing
+                    picImageArray(idx).Dispose()
+                End If
+            Next
+        End If
         ' The arrays are reallocated on every call, so images from the previous date are no longer
         ' referenced here.
         ReDim picPath(PicMaxKensu - 1)
@@ -1010,6 +1022,9 @@ Public Class frmNormalView
             ' and 8. The default keeps pages in their natural order.
             pageOrder = GetSetting("TALNOREL_Diary.NP", "StartUp", "pageOrder", "1,2,3,4,5,6,7,8").Split(","c)
             For idx As Integer = 0 To UBound(RtfBuffer)
+                If RtfBuffer(idx) IsNot Nothing Then
+                    RtfBuffer(idx).Dispose()
+                End If
                 RtfBuffer(idx) = New RichTextBox
             Next
 
@@ -1145,6 +1160,7 @@ Public Class frmNormalView
         Loop
         gr.Dispose()
         fn.Dispose()
+        p.Dispose()
     End Sub
 
     Public Function GetLastLineHeightFunction(ByRef RTBox As RichTextBox, ByVal FontName As String, ByVal Fontsize As Integer) As Integer

@@ -326,6 +326,12 @@ Public Class frmSearchView
                 LblSeqNo(i).Dispose()
             Next
         End If
+        PictureBox1(0).Image = Nothing
+        If picImageArray IsNot Nothing Then
+            For i As Integer = 0 To Math.Min(tCtr, picImageArray.Length) - 1
+                If picImageArray(i) IsNot Nothing Then picImageArray(i).Dispose()
+            Next
+        End If
         GroupBox1(0).Visible = False
         tempImage = Nothing
         tsLabel1.Text = ""
@@ -479,7 +485,7 @@ Public Class frmSearchView
         For i As Integer = 1 To 50
             ComboBox2.Text = Replace(ComboBox2.Text, Space(i), " ")
         Next
-        Dim sstr() As String = Split(ComboBox2.Text, " ")
+        Dim sstr() As String = ComboBox2.Text.Split(New Char() {" "c}, StringSplitOptions.RemoveEmptyEntries)
 
         '//写真フォルダの取得
         ' Sorted, as Windows lists them: Mono lists folders in the file system's order, and the hits and the
@@ -785,6 +791,12 @@ Public Class frmSearchView
         LblSeqNo(tCtr).TextAlign = LblSeqNo(0).TextAlign
         LblSeqNo(tCtr).Location = LblSeqNo(0).Location
 
+        RemoveHandler PictureBox1(tCtr).MouseEnter, AddressOf PictureBox1_MouseEnter
+        RemoveHandler PictureBox1(tCtr).MouseLeave, AddressOf PictureBox1_MouseLeave
+        RemoveHandler PictureBox1(tCtr).MouseUp, AddressOf PictureBox1_MouseUp_Left
+        RemoveHandler LblDate(tCtr).LinkClicked, AddressOf lblDate_LinkClicked
+        RemoveHandler LblDate(tCtr).MouseEnter, AddressOf lblDate_MouseEnter
+        RemoveHandler LblDate(tCtr).MouseLeave, AddressOf lblDate_MouseLeave
         AddHandler PictureBox1(tCtr).MouseEnter, AddressOf PictureBox1_MouseEnter
         AddHandler PictureBox1(tCtr).MouseLeave, AddressOf PictureBox1_MouseLeave
         AddHandler PictureBox1(tCtr).MouseUp, AddressOf PictureBox1_MouseUp_Left

@@ -126,6 +126,7 @@ Public Class FrmWeatherPop
         'データファイル読み込み
         If System.IO.File.Exists(cWeatherFile) Then
             cWeatherFileOpenSub()
+            Try
             ' Record numbers count from 1 at 2000/01/01, so 2000/01/02 is record 2. Earlier dates
             ' give 0 or less and are skipped below.
             cWeatherFileRecNo = DateDiff("d", #1/1/2000#, CurDate) + 1
@@ -181,8 +182,10 @@ Public Class FrmWeatherPop
                 Label5.Text = Trim(cWeatherFileRec.Comment)
             End If
 
+            Finally
             ' The file is closed after every read, including when the day has no record.
             cWeatherFileCloseSub()
+            End Try
         End If
     End Sub
     ''' <summary>

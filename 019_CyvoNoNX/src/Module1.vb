@@ -186,7 +186,9 @@ Module Module1
                 Dim ico As Icon = New Icon(fNam)
                 Dim bmp As Bitmap = ico.ToBitmap()
                 ' The image is scaled to 8 pixels wider, so a 16x16 icon becomes 24x16.
-                bmp = New Bitmap(bmp, New Size(bmp.Width + 8, bmp.Height))
+                Dim bmpSrc As Bitmap = bmp
+                bmp = New Bitmap(bmpSrc, New Size(bmpSrc.Width + 8, bmpSrc.Height))
+                bmpSrc.Dispose()
                 Md気象状況.tenkiImgData(Md気象状況.tenkiCtr) = bmp
                 bmp = Nothing
                 ico.Dispose()
@@ -206,6 +208,7 @@ Module Module1
             ' Each Shift_JIS line is "id,text". A line without a comma or with a non-numeric id
             ' throws.
             Dim cFile1 As System.IO.StreamReader = New System.IO.StreamReader(windTextFile, System.Text.Encoding.GetEncoding("shift_jis"))
+            Try
             Do While cFile1.Peek <> -1
                 Line1 = cFile1.ReadLine()
                 sArray = Split(Line1, ",")
@@ -215,7 +218,9 @@ Module Module1
                 Md気象状況.windTextTbl(Md気象状況.windCtr) = sArray(1)
                 Md気象状況.windCtr += 1
             Loop
+            Finally
             cFile1.Close()
+            End Try
         End If
 
     End Sub

@@ -22,6 +22,8 @@ Module Module2
         BitBlt(desHdc, 0, 0, frm.ClientRectangle.Width, frm.ClientRectangle.Height, srcHdc, 0, 0, &HCC0020)
         srcG.ReleaseHdc(srcHdc)
         desG.ReleaseHdc(desHdc)
+        desG.Dispose()
+        srcG.Dispose()
     End Sub
 
 End Module

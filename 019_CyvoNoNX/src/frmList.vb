@@ -711,9 +711,9 @@ Public Class frmList
 
                 ' The rectangle starts three cell widths to the left and is four cells wide. With
                 ' 50-pixel cells it starts 148 pixels left of this cell and is 196 pixels wide.
+                e.Paint(e.ClipBounds, DataGridViewPaintParts.Background)
                 TextRenderer.DrawText(e.Graphics, CStr(DataGridView1(e.ColumnIndex, e.RowIndex).Tag), New Font("MS UI Gothic", 8), New Rectangle(e.CellBounds.Left + 2 - e.CellBounds.Width * 3, e.CellBounds.Top + 3, e.CellBounds.Width * 4 - 4, e.CellBounds.Height), CType(IIf(DarkMode = False, Color.Black, Color.White), Color), TextFormatFlags.Default)
 
-                e.Paint(e.ClipBounds, DataGridViewPaintParts.Background)
                 RightLineDrawEngineSub(e, pnGray)
                 BottomLineDrawEngineSub(e, pnGray)
 
@@ -757,6 +757,9 @@ Public Class frmList
                         DrawSub(e)
                 End Select
             End If
+            pnGray.Dispose()
+            pnWhite.Dispose()
+            pnWhite2.Dispose()
 
         End If
     End Sub

@@ -32,11 +32,11 @@ Public Class frmAllList
         fmAllList = Me
 
         'ウィンドウの大きさと場所を復元
+        Me.Width = CInt(GetSetting("TALNOREL_Diary.NP", "KinenBi", "meWidth", Me.Width.ToString))
+
         Me.Left = fmMain.Right
         ' Only the primary screen's working area is checked.
         If Me.Right > (Screen.PrimaryScreen.WorkingArea.Width) Then Me.Left = Screen.PrimaryScreen.WorkingArea.Width - Me.Width
-
-        Me.Width = CInt(GetSetting("TALNOREL_Diary.NP", "KinenBi", "meWidth", Me.Width.ToString))
 
         ' A saved Top of 0 counts as never saved, so a window closed at Top 0 reopens aligned with
         ' the main window.
@@ -224,20 +224,20 @@ Public Class frmAllList
                     e.Paint(e.ClipBounds, DataGridViewPaintParts.Background Or DataGridViewPaintParts.ContentForeground)
 
                     If e.RowIndex = 0 Then
-                        TopLineDrawEngineSub(e, New Pen(Color.Silver, 1))
+                        TopLineDrawEngineSub(e, Pens.Silver)
                     End If
 
                     If e.RowIndex = DataGridView1.RowCount - 1 Then
-                        BottomLineDrawEngineSub(e, New Pen(Color.Silver, 1))
+                        BottomLineDrawEngineSub(e, Pens.Silver)
                     Else
                         ' Column 0 draws a bottom line only where the next row starts a new date,
                         ' so one day's rows read as a single date cell.
                         If DataGridView1.Item(0, e.RowIndex + 1).Value <> "" Then
-                            BottomLineDrawEngineSub(e, New Pen(Color.Silver, 1))
+                            BottomLineDrawEngineSub(e, Pens.Silver)
                         End If
                     End If
 
-                    LeftLineDrawEngineSub(e, New Pen(Color.Silver, 1))
+                    LeftLineDrawEngineSub(e, Pens.Silver)
 
                 Case 1
 
@@ -246,11 +246,11 @@ Public Class frmAllList
                             DataGridViewPaintParts.SelectionBackground)
 
                     If e.RowIndex = 0 Then
-                        TopLineDrawEngineSub(e, New Pen(Color.Silver, 1))
+                        TopLineDrawEngineSub(e, Pens.Silver)
                     End If
 
-                    BottomLineDrawEngineSub(e, New Pen(Color.Silver, 1))
-                    RightLineDrawEngineSub(e, New Pen(Color.Silver, 1))
+                    BottomLineDrawEngineSub(e, Pens.Silver)
+                    RightLineDrawEngineSub(e, Pens.Silver)
 
             End Select
             e.Handled = True
@@ -337,9 +337,10 @@ Public Class frmAllList
     End Sub
 
     Private Sub ToolTip1_Popup(sender As Object, e As PopupEventArgs) Handles ToolTip1.Popup
-        Dim TooltipFont As New Font("メイリオ", 30)
-        ' The balloon is sized from the text measured in a 30-point font.
-        e.ToolTipSize = TextRenderer.MeasureText(ToolTip1.GetToolTip(e.AssociatedControl), TooltipFont)
+        Using TooltipFont As New Font("メイリオ", 30)
+            ' The balloon is sized from the text measured in a 30-point font.
+            e.ToolTipSize = TextRenderer.MeasureText(ToolTip1.GetToolTip(e.AssociatedControl), TooltipFont)
+        End Using
     End Sub
 
 End Class

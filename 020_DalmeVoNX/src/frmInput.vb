@@ -124,8 +124,8 @@ Public Class frmInput
         Dim colorDlg As New ColorDialogClass(Color.Black)
         If colorDlg.ResultPro = CInt(DialogResult.OK) Then
             TextBox1(Int).ForeColor = colorDlg.newColorPro
+            tsSave.Enabled = True
         End If
-        tsSave.Enabled = True
     End Sub
 
 #End Region
@@ -306,8 +306,9 @@ Public Class frmInput
 
     Private Sub ToolTip2_Popup(sender As Object, e As PopupEventArgs) Handles ToolTip2.Popup
         'Tooptipのtextをチェックしてサイズを設定
-        Dim tipFont As New Font("メイリオ", 30)
-        e.ToolTipSize = TextRenderer.MeasureText(ToolTip2.GetToolTip(e.AssociatedControl), tipFont)
+        Using tipFont As New Font("メイリオ", 30)
+            e.ToolTipSize = TextRenderer.MeasureText(ToolTip2.GetToolTip(e.AssociatedControl), tipFont)
+        End Using
     End Sub
 
 #End Region

@@ -472,6 +472,9 @@ Public Class frmMain
         ' date, and the file is saved only after both writes.
         Call AfterDrop_DragDataDeleteSub(dragData)
         Call XmlFileSaveSub()
+        ColIdxSave = -1
+        RowIdxSave = -1
+        senderSave = Nothing
         'カレンダー内記念日行事色付けしなおし
         Call DataGridViewEditSub()
         '全件リスト内容はupしなおし

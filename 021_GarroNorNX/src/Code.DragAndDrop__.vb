@@ -34,7 +34,7 @@ Module MdDragAndDrop操作
 
         If (dragText = "") Then '空文字列のときは無視する.
             e.Effect = DragDropEffects.None
-        ElseIf (dragText.Substring(0, 2) <> "*" & vbTab) Then '時間軸セルでない可能性があるときは無視する.
+        ElseIf (Left(dragText, 2) <> "*" & vbTab) Then '時間軸セルでない可能性があるときは無視する.
             e.Effect = DragDropEffects.None
         ElseIf (sender Is fmTimeView.DataGridView1) Then
             e.Effect = DragDropEffectSet(e)

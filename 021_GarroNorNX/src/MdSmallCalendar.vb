@@ -51,20 +51,20 @@ Module MdSmallCalendar
             SmallDGView1.Item(i, 0).Value = Yobi(i)
             SmallDGView2.Item(i, 0).Value = Yobi(i)
         Next i
-        ' Only columns 0 and 6 get their own color. Columns 1 to 5 share YobiColor5, which
-        ' YobiSetSub must have set beforehand.
+        ' Columns 0, 5 and 6 take YobiColor0, YobiColor5 and YobiColor6, which YobiSetSub must
+        ' have set beforehand. Columns 1 to 4 are always plain weekdays.
         SmallDGView1.Item(0, 0).Style.ForeColor = YobiColor0
-        SmallDGView1.Item(1, 0).Style.ForeColor = YobiColor5
-        SmallDGView1.Item(2, 0).Style.ForeColor = YobiColor5
-        SmallDGView1.Item(3, 0).Style.ForeColor = YobiColor5
-        SmallDGView1.Item(4, 0).Style.ForeColor = YobiColor5
+        SmallDGView1.Item(1, 0).Style.ForeColor = If(DarkMode, Color.White, Color.Black)
+        SmallDGView1.Item(2, 0).Style.ForeColor = If(DarkMode, Color.White, Color.Black)
+        SmallDGView1.Item(3, 0).Style.ForeColor = If(DarkMode, Color.White, Color.Black)
+        SmallDGView1.Item(4, 0).Style.ForeColor = If(DarkMode, Color.White, Color.Black)
         SmallDGView1.Item(5, 0).Style.ForeColor = YobiColor5
         SmallDGView1.Item(6, 0).Style.ForeColor = YobiColor6
         SmallDGView2.Item(0, 0).Style.ForeColor = YobiColor0
-        SmallDGView2.Item(1, 0).Style.ForeColor = YobiColor5
-        SmallDGView2.Item(2, 0).Style.ForeColor = YobiColor5
-        SmallDGView2.Item(3, 0).Style.ForeColor = YobiColor5
-        SmallDGView2.Item(4, 0).Style.ForeColor = YobiColor5
+        SmallDGView2.Item(1, 0).Style.ForeColor = If(DarkMode, Color.White, Color.Black)
+        SmallDGView2.Item(2, 0).Style.ForeColor = If(DarkMode, Color.White, Color.Black)
+        SmallDGView2.Item(3, 0).Style.ForeColor = If(DarkMode, Color.White, Color.Black)
+        SmallDGView2.Item(4, 0).Style.ForeColor = If(DarkMode, Color.White, Color.Black)
         SmallDGView2.Item(5, 0).Style.ForeColor = YobiColor5
         SmallDGView2.Item(6, 0).Style.ForeColor = YobiColor6
 
@@ -175,7 +175,7 @@ Module MdSmallCalendar
             DGView(i, 1).Style.ForeColor = If(fColor = Color.Red, Color.Salmon, Color.Silver)
         Next i
         '------------------------------------------------------------
-        For i As Integer = firstMsh To lastMsh
+        For i As Integer = 0 To 41
             Call CellBackColorSetSub(DGView, i, If(DarkMode, BaseMiddleColor2, Color.White))
         Next i
         '------------------------------------------------------------

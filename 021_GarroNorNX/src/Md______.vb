@@ -21,9 +21,10 @@ Module Md暗号化複合化
             Next
             ' FileMode.Create replaces any existing file, so the whole day is rewritten every
             ' time.
-            Dim fs As New System.IO.FileStream(fName, FileMode.Create, FileAccess.Write)
+            Using fs As New System.IO.FileStream(fName, FileMode.Create, FileAccess.Write)
             fs.Write(serialArray, 0, serialArray.Length)
             fs.Close()
+            End Using
         Catch ex As Exception
             MsgBox("ファイルの書き込み中に異常が発生しました。" & fName & vbCrLf & vbCrLf & ex.ToString(), MsgBoxStyle.Critical Or MsgBoxStyle.MsgBoxSetForeground)
         End Try
@@ -42,7 +43,7 @@ Module Md暗号化複合化
             If IO.File.Exists(fName) = False Then
             Else
                 Try
-                    Dim fs As New FileStream(fName, FileMode.Open, FileAccess.Read)
+                    Using fs As New FileStream(fName, FileMode.Open, FileAccess.Read)
                     If fs.Length > 0 Then
                         Dim anserialArray(fs.Length - 1) As Byte
                         fs.Read(anserialArray, 0, anserialArray.Length)
@@ -55,6 +56,7 @@ Module Md暗号化複合化
                         deserialArray = Encoding.GetEncoding(932).GetString(anserialArray).Replace(vbCr, "").Split(vbLf)
                         dataArray = deserialArray
                     End If
+                    End Using
                 Catch ex As Exception
                     MsgBox("ファイルの読み込み中に異常が発生しました。" & vbCrLf & vbCrLf & ex.ToString(), MsgBoxStyle.Critical Or MsgBoxStyle.MsgBoxSetForeground)
                 End Try

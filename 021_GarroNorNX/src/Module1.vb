@@ -165,7 +165,7 @@ Module Module1
         End With
         DataGridView.MultiSelect = False
         DataGridView.ScrollBars = ScrollBars.None
-        DataGridView.RowsDefaultCellStyle.Font = New Font("Aial", 8)
+        DataGridView.RowsDefaultCellStyle.Font = New Font("Arial", 8)
         DataGridView.ShowCellToolTips = False
         DataGridView.AllowDrop = True
 
@@ -336,6 +336,8 @@ Module Module1
         Dim sb1 As New SolidBrush(tColor)
 
         g.FillRectangle(sb1, New Rectangle(0, 0, width, height))
+        sb1.Dispose()
+        g.Dispose()
         Return bmp
     End Function
     Sub SendMessageSub()

@@ -162,15 +162,13 @@ Friend Class frmHolidayMain
                 Me.Close()
             Case "tsSave"
                 Call DataSaveSub()
-                ' Cleared before Close so the Closing prompt is skipped after saving.
-                tsSave.Enabled = False
-                Me.Close()
+                ' DataSaveSub clears this only when the file is written, so the Closing prompt is skipped after saving.
+                If tsSave.Enabled = False Then Me.Close()
             Case "tsYobiTani"
                 Call YobiTaniSub()
                 tsSave.Enabled = True
             Case "tsInitialize"
                 Call InitializeSub()
-                tsSave.Enabled = True
 
         End Select
 
@@ -186,7 +184,7 @@ Friend Class frmHolidayMain
 
         Dim xmlHoNodes As XmlNodeList = xmlHoDoc.SelectNodes("//休日[contains(@date,'" & Tonen & "')]")
 
-        For Each reNode As XmlNode In xmlHoNodes
+        For Each reNode As XmlNode In xmlHoNodes.Cast(Of XmlNode)().ToList()
             xmlHoRoot.RemoveChild(reNode)
         Next
 
@@ -194,6 +192,7 @@ Friend Class frmHolidayMain
         ' for duplicates.
         Call HolidayInitSub()
         Call CalendarDrawSub()
+        tsSave.Enabled = True
 
     End Sub
 
@@ -242,8 +241,9 @@ Friend Class frmHolidayMain
 
         Try
             xmlHoDoc.Save(holidayXmlFile)
+            tsSave.Enabled = False
 
-        Catch ex As Xml.XmlException
+        Catch ex As Exception When TypeOf ex Is Xml.XmlException OrElse TypeOf ex Is IO.IOException OrElse TypeOf ex Is UnauthorizedAccessException
             MsgBox("休日XMLファイルの更新の際エラーが発生しました。" & vbCrLf & vbCrLf & ex.ToString, MsgBoxStyle.Critical + MsgBoxStyle.Question + MsgBoxStyle.MsgBoxSetForeground)
 
         End Try
@@ -327,6 +327,7 @@ Friend Class frmHolidayMain
 
             For halfLoop2 = 0 To DataGridView1.RowCount - 1
                 DataGridView1.Item(halfLoopNum, halfLoop2).Value = ""
+                DataGridView1.Item(halfLoopNum, halfLoop2).Style.BackColor = Color.Empty
 
             Next
 

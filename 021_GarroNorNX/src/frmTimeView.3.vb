@@ -368,6 +368,7 @@ Partial Public Class frmTimeView
 
         sb = Nothing
         sf.Dispose()
+        f.Dispose()
         g.Dispose()
     End Sub
 

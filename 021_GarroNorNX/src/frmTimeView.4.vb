@@ -23,6 +23,12 @@ Partial Public Class frmTimeView
         If e.Button <> Windows.Forms.MouseButtons.Left Then
             Exit Sub
         End If
+        ' A click while typing commits the pending text instead of starting another input.
+        If TextBox1.Visible Then
+            '既に入力中なら入力を確定する
+            doTimeViewEnterSub("enter")
+            Exit Sub
+        End If
         selStartCol = -1
         selStartRow = -1
         selEndRow = -1
@@ -75,12 +81,6 @@ Partial Public Class frmTimeView
         Next
         selStartRow = sRow
         selEndRow = eRow
-        ' A click while typing commits the pending text instead of starting another input.
-        If TextBox1.Visible Then
-            '既に入力中なら入力を確定する
-            doTimeViewEnterSub("enter")
-            Exit Sub
-        End If
 
         If Me.RowInvalidSelCheck(DataGridView1, selStartCol, selStartRow, selEndRow) = False Then
             MsgBox("選択範囲に入力済みと未入力のセルが混在しているため入力はできません", MsgBoxStyle.Critical, "徒然Diary.NX")

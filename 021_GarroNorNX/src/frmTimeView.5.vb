@@ -143,7 +143,13 @@ Partial Public Class frmTimeView
                         PaintPartSub(e, Not DataGridViewPaintParts.Focus)
                         e.Handled = True
                 End Select
+                If workInt >= 0 Then
+                    pen.Dispose()
+                    If br IsNot Brushes.LightBlue AndAlso br IsNot Brushes.LightSteelBlue Then br.Dispose()
+                End If
         End Select
+        topPen.Dispose()
+        leftPen.Dispose()
     End Sub
 
     Private Sub GradientBrushSub(e As DataGridViewCellPaintingEventArgs, color1 As Color, color2 As Color)

@@ -452,10 +452,10 @@ Partial Public Class frmTimeView
                 csColIdx = hti.ColumnIndex      'RIGHT                                      'クリックしたセルの列                                        2008/09/19
                 ' Column 0 of DataGridView1 is not a day, so day indexes start at column 1.
                 csDateIdx = csColIdx - 1
-                Call ScheduleExtendFunction(scheduleData(0, csDateIdx))                      'scheduleData([1999/12/31]) 呼び出し
 
                 ' Only clicks inside day columns 1 to timeviewCols open the menu.
                 If csColIdx >= 1 And csColIdx <= timeviewCols And csRowIdx >= 0 Then
+                    Call ScheduleExtendFunction(scheduleData(0, csDateIdx))                  'scheduleData([1999/12/31]) 呼び出し
                     ' An entry number of "00" gives csPosIdx -1. The menu then disables every
                     ' action that uses it.
                     csPosIdx = CInt(csDGView(csColIdx, csRowIdx).Tag.Substring(0, 2)) - 1                              '2017/02/21

@@ -135,9 +135,9 @@ Partial Public Class frmTimeView
     End Sub
 
     Private Sub WidthBtn_Click(sender As Object, e As System.EventArgs)
-        ' The last character of the button name picks the grid column. Column 0 of DataGridView1
+        ' The button's position in WidthBtn picks the grid column. Column 0 of DataGridView1
         ' is not a day column, so WidthBtn1 maps to column 1.
-        Dim Idx As Integer = Microsoft.VisualBasic.Right(sender.name, 1)
+        Dim Idx As Integer = Array.IndexOf(WidthBtn, sender) + 1
         ColExpandEngineSub(Idx)
         BtnAndMiteiColWidthSub()
         Disp7Sub1(1)

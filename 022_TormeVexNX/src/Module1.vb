@@ -102,6 +102,7 @@ Module Module1
         'CryptoStreamを作成して読み込む 
         Dim fs As New IO.FileStream(
             fileName, IO.FileMode.Open, IO.FileAccess.Read)
+        Try
         Dim encrypto As ICryptoTransform = des.CreateDecryptor()
         Dim cs As New CryptoStream(
             fs, encrypto, CryptoStreamMode.Read)
@@ -153,7 +154,9 @@ Module Module1
         '閉じる
         sr.Close()
         cs.Close()
-        fs.Close()
+        Finally
+            fs.Close()
+        End Try
     End Sub
 
     'サイズ変更
@@ -247,6 +250,8 @@ Module Module2
         ' デバイスコンテキストのハンドルを解放
         g2.ReleaseHdc(hdc2)
         ' デバイスコンテキストのハンドルを解放
+        g2.Dispose()
+        g1.Dispose()
 
     End Sub
 End Module

@@ -195,6 +195,7 @@ Partial Public Class frmMain
 
             MsgBox("健康記録データが存在しません", MsgBoxStyle.Critical, "徒然Diary.NX")
             Close()
+            Exit Sub
 
         Else
 
@@ -212,6 +213,7 @@ Partial Public Class frmMain
                     ' which is why the message asks for a restart.
                     Radio1(0).Checked = True
                     Close()
+                    Exit Sub
 
                 End If
 

@@ -271,6 +271,7 @@ Partial Public Class frmMain
                     FmCnd.ShowDialog()
                     Panel1.Invalidate()
                 End Using
+                tsGraph.Checked = False
 
             Case "tsHelp"
                 Dim FmHelp As New TRZR_Help.NX.frmHelp

@@ -189,9 +189,9 @@ Partial Public Class frmMain
             ' A height of 9 or less gives BMI 0, which the line, bar and label code treat as no
             ' reading.
             If (Sincho > 9) Then
-                ' Height is in centimetres, so Sincho * 0.01 is metres, and CInt rounds the weight
-                ' to a whole number first. Example: 65 kg at 170 cm gives 65 / 2.89 ≈ 22.5.
-                BMI(ii) = (CInt(Data(ii, 7)) / ((Sincho * 0.01) * (Sincho * 0.01)))
+                ' Height is in centimetres, so Sincho * 0.01 is metres, and the weight keeps its
+                ' fractional part. Example: 65 kg at 170 cm gives 65 / 2.89 ≈ 22.5.
+                BMI(ii) = (CSng(Data(ii, 7)) / ((Sincho * 0.01) * (Sincho * 0.01)))
             Else
                 BMI(ii) = 0
             End If
@@ -447,7 +447,9 @@ Partial Public Class frmMain
                         ' The 50-pixel box starts 30 px left of the point and is right-aligned, so
                         ' the text ends 20 px right of it.
                         Dim r As New Rectangle(lblLeft, topp, 50, 20)
-                        gr.DrawString(val, New Font("Arial", 9), FontBrush, r, sf)
+                        Using lblFont As New Font("Arial", 9)
+                            gr.DrawString(val, lblFont, FontBrush, r, sf)
+                        End Using
 
                         ' A bracketed extra value is drawn above the label only when plotting
                         ' field 2, 14 or 17 while GDataType is 0, 9 or 10. Its text comes from

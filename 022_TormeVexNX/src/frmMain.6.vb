@@ -51,6 +51,7 @@ Partial Public Class frmMain
             ' and so stays 0. Disposing each label also takes it out of Panel1.Controls before the
             ' array is rebuilt.
             For i = UBound To LBound Step -1
+                DateLbl(i).Font.Dispose()
                 DateLbl(i).Dispose()
                 RemoveHandler DateLbl(i).MouseClick, AddressOf DateLbl_MouseClick
                 RemoveHandler DateLbl(i).MouseEnter, AddressOf DateLbl_MouseEnter
@@ -258,6 +259,7 @@ Partial Public Class frmMain
 
         'MeasureTextを使い、ToolTipのサイズを取得する。
         tSize = TextRenderer.MeasureText(ToolTip1.GetToolTip(e.AssociatedControl), ttFont)
+        ttFont.Dispose()
 
         'ToolTipのサイズ設定する。
         e.ToolTipSize = tSize

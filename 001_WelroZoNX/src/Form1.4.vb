@@ -58,6 +58,13 @@ Partial Public Class Form1
         pr_TextRtf.EnableRaisingEvents = True
         ' Exited is raised on the form's thread, so the handler may touch form members.
         pr_TextRtf.SynchronizingObject = Me
+        Dim startedTemp As String = TempFile
+        Dim startedData As String = DataFile
+        AddHandler pr_TextRtf.Exited, Sub(s As Object, ev As EventArgs)
+                                          DirectCast(s, Process).Close()
+                                          File.Delete(startedTemp)
+                                          File.Delete(startedData)
+                                      End Sub
 
     End Sub
 

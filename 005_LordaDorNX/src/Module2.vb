@@ -445,13 +445,12 @@ Module Module2
     ''' <returns>サムネイルイメージ</returns>
     ''' <remarks></remarks>
     Private Function ThumbsImageGetSub(ByVal Pathw As String) As Image
-        Dim FS As System.IO.FileStream
+        Dim FS As System.IO.MemoryStream
         Dim Img As Image = Nothing
 
         Try
-            FS = New System.IO.FileStream(Pathw, IO.FileMode.Open, System.IO.FileAccess.Read)
+            FS = New System.IO.MemoryStream(System.IO.File.ReadAllBytes(Pathw))
             Img = Image.FromStream(FS, True, True)
-            FS.Close()
         Catch ex As Exception
             ' Any failure to open or decode gives the loadFail image, so the result is never
             ' Nothing.
@@ -493,13 +492,13 @@ Module Module2
             ' The video XML is read as Shift_JIS.
             reader = New System.IO.StreamReader(videoXmlFile, _
                                                 System.Text.Encoding.GetEncoding("SHIFT_JIS"))
-            xmlVideoDoc.Load(reader)
-            reader.Close()
+            Using reader
+                xmlVideoDoc.Load(reader)
+            End Using
         Catch ex As Exception
             MsgBox("動画用XMLデータが壊れているようです。" & vbCrLf & vbCrLf & _
                    ex.ToString, _
                    MsgBoxStyle.Critical Or _
-                   MsgBoxStyle.Question Or _
                    MsgBoxStyle.MsgBoxSetForeground, _
                    "徒然Diary.NX")
             ' On failure xmlVideoRoot is left unchanged and the caller shows no menu.

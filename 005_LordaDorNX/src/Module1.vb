@@ -249,9 +249,8 @@ Module Module1
         Try
             Dim cSubFolder As String = Datew.ToString("yyyyMMdd")
             Dim tempPath As String = ImageFolder & cSubFolder & "\" & tempArr(0)
-            Dim stpic As New FileStream(tempPath, FileMode.Open, FileAccess.Read)
+            Dim stpic As New MemoryStream(File.ReadAllBytes(tempPath))
             tempImage = Image.FromStream(stpic, True, True)
-            stpic.Close()
         Catch ex As Exception
             ' Any failure to open or decode the file, including a missing file, shows the loadFail
             ' resource instead.

@@ -164,6 +164,29 @@ Public Class Part001Tests
     End Sub
 
     <Fact>
+    Public Sub ACategoryRenamedOrDeletedWhileItsNewSheetIsOpen_TheSheetSavesInItsNewFolderOrNowhere()
+        Sheet("季節", "春")
+        Notebook(Sub(f)
+                     ' A new sheet is open while its category stays selected, so the category's menu acts on it.
+                     Pick(f, "季節")
+                     f.cmSheetAdd.PerformClick()
+                     Rename(f, Node(f, "季節", "新しいシート_1"), "夏")
+                     Rename(f, Node(f, "季節"), "四季")
+                     WelroZo.NX.mdメイン.RichTextBox1(0).Text = "盛夏の候"
+                     Pick(f, "四季", "春")
+                     Assert.Equal("盛夏の候", AreaText(Path.Combine(Phrases, "四季", "sheet_夏", "000.rtf")))
+                     Pick(f, "四季")
+                     f.cmSheetAdd.PerformClick()
+                     Rename(f, Node(f, "四季", "新しいシート_1"), "秋")
+                     WelroZo.NX.mdメイン.RichTextBox1(0).Text = "秋冷の候"
+                     f.cmTDelete.PerformClick()
+                 End Sub)
+        ' Nothing is saved into the deleted folder (Mono ends the notebook on that failure).
+        Assert.Equal({"「四季」を削除してもいいですか？" & vbCrLf & "サブカテゴリ・シートも削除されます"}, Messages)
+        Assert.False(Directory.Exists(Path.Combine(Phrases, "四季")))
+    End Sub
+
+    <Fact>
     Public Sub TheSheetChosenToOpenFirstOpensNextTime_ALinkPathOpensItsSheet()
         Sheet("季節", "春", "000", "春暖の候")
         Sheet("季節", "夏", "000", "盛夏の候")
@@ -270,7 +293,8 @@ Public Class Part001Tests
 
     <Fact>
     Public Sub TheListShowsEveryAreaUnderItsNumber()
-        Sheet("季節", "春", "010", "三", "000", "一", "001", "二")
+        ' A file of the sheet's folder whose name is no number is no area.
+        File.WriteAllText(Path.Combine(Sheet("季節", "春", "010", "三", "000", "一", "001", "二"), "memo.rtf"), "{\rtf1 memo}")
         Dim lines() As String = Nothing
         Notebook(Sub(f)
                      Pick(f, "季節", "春")
@@ -363,6 +387,11 @@ Public Class Part001Tests
                                 End Function
                      Assert.Equal(DragDropEffects.None, drop(Node(f, "季節"), Node(f, "季節", "旬"), "TreeView1_DragOver"))
                      Assert.Equal(DragDropEffects.Copy, drop(Node(f, "季節"), Node(f, "行事"), "TreeView1_DragOver"))
+                     ' Below the last node there is nothing to drop on.
+                     Dim below As Point = f.TreeView1.PointToScreen(New Point(2, f.TreeView1.ClientSize.Height - 2))
+                     Dim over As New DragEventArgs(New DataObject(Node(f, "季節", "夏")), 0, below.X, below.Y, DragDropEffects.Copy, DragDropEffects.Copy)
+                     Invoke(f, "TreeView1_DragOver", f.TreeView1, over)
+                     Assert.Equal(DragDropEffects.None, over.Effect)
                      drop(Node(f, "季節", "夏"), Node(f, "行事"), "TreeView1_DragDrop")
                      drop(Node(f, "季節", "春"), Node(f, "行事"), "TreeView1_DragDrop")
                      ' The sheet stays open where it went: what is typed next is saved there.

@@ -172,6 +172,9 @@ Public Class Part005Tests
         Assert.StartsWith("Shopping: bread", Body(p))
         Raise(p, "frmPopup_KeyDown", p, New KeyEventArgs(Keys.F4))
         Assert.Equal("", Body(p).Trim())
+        ' Five tabs: F8 names none.
+        Raise(p, "frmPopup_KeyDown", p, New KeyEventArgs(Keys.F8))
+        Assert.Equal("", Body(p).Trim())
         Raise(p, "frmPopup_KeyDown", p, New KeyEventArgs(Keys.F1))
         ' Right and left walk the days that hold a diary; the first day stops back.
         Raise(p, "frmPopup_KeyDown", p, New KeyEventArgs(Keys.Right))
@@ -186,6 +189,11 @@ Public Class Part005Tests
         Assert.Same(p, Application.OpenForms.OfType(Of FrmPopup).Single())
         Assert.Equal(Day10, p.PopupDate)
         p.Close()
+        Assert.Equal(p.Width & "," & p.Height, GetSetting("TALNOREL_Diary.NP", "Popup", "meBound7"))
+        ' Closed with Esc while it still grows, it keeps the place it had.
+        ViewMenu(Day5, "PopupMenuItem005")
+        Dim growing As FrmPopup = Application.OpenForms.OfType(Of FrmPopup).Single()
+        Raise(growing, "frmPopup_KeyDown", growing, New KeyEventArgs(Keys.Escape))
         Assert.Equal(p.Width & "," & p.Height, GetSetting("TALNOREL_Diary.NP", "Popup", "meBound7"))
     End Sub
 
@@ -316,6 +324,11 @@ Public Class Part005Tests
                                                Assert.False(Find(Of Button)(t, "OkBtn").Enabled)
                                            End Sub)
                       ClickItem(f, "ToolStrip2", "TsFolderAdd")
+                      ' A folder beside it has that name already.
+                      AnswerTitle("Old")
+                      AnswerMessageBox(DialogResult.OK)
+                      CType(Member(f, "csHenko"), ToolStripMenuItem).PerformClick()
+                      Assert.Equal("Later", tv.SelectedNode.Text)
                       AnswerTitle("Soon")
                       CType(Member(f, "csHenko"), ToolStripMenuItem).PerformClick()
                       Assert.Equal("Soon", tv.SelectedNode.Text)
@@ -327,6 +340,16 @@ Public Class Part005Tests
         Dim xml As String = File.ReadAllText(Root & "favoriteXmlFile.xml", SJis)
         Assert.Contains("<Title ID=""Soon"" />", xml)
         Assert.DoesNotContain("Old", xml)
+    End Sub
+
+    <Fact>
+    Public Sub ABrokenFavoritesFile_IsReported_AndTheWindowCloses()
+        File.WriteAllText(Root & "favoriteXmlFile.xml", "<お気に入りRoot><Title ID=""A"">", SJis)
+        AnswerMessageBox(DialogResult.OK)
+        ViewMenu(Day5, "FavoriteMenuItem005")
+        If failure IsNot Nothing Then Throw failure
+        Assert.Empty(Application.OpenForms.OfType(Of frmFavorite))
+        Assert.Equal("<お気に入りRoot><Title ID=""A"">", File.ReadAllText(Root & "favoriteXmlFile.xml", SJis))
     End Sub
 
     <Fact>

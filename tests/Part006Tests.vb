@@ -121,6 +121,23 @@ Public Class Part006Tests
         Assert.Equal("2", GetSetting("TALNOREL_Diary.NP", "Backup", "BkupLoop", ""))
     End Sub
 
+    ' The copy fails where a generation of the same second holds the files already (Start pressed
+    ' again within that second); the generations there were are all kept.
+    <Fact>
+    Public Sub ABackupWhoseCopyFailsDeletesNoOlderGeneration()
+        Dim t0 As Date = Now
+        For s As Integer = 0 To 29
+            Dim t As Date = t0.AddSeconds(s)
+            WriteDays(Path.Combine(bk, "DiaryBackup" & t.ToString("yyyyMMdd") & t.ToString("T").Replace(":", "")), "old", "gen")
+        Next
+        Dim messages = RunFromDiary("SBackupMenuItem", Sub(tool)
+                                                           Click(tool, "tsStart")
+                                                           Click(tool, "tsExit")
+                                                       End Sub)
+        Assert.DoesNotContain("バックアップが正常に終了しました", messages)
+        Assert.Equal(30, Directory.GetDirectories(bk).Length)
+    End Sub
+
     <Fact>
     Public Sub RestorePutsTheChosenBackupBackOverTheDataRoot()
         Dim gen As String = Path.Combine(bk, "DiaryBackup20240301120000")

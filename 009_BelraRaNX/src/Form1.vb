@@ -1097,9 +1097,11 @@ Public Class Form1
     End Sub
 
     Private Sub ToolStrip1_MouseMove(sender As Object, e As MouseEventArgs) Handles ToolStrip1.MouseMove
-        ' Moving over the strip restores item tooltips and clears the balloon text.
-        ToolStrip1.ShowItemToolTips = True
-        Call ToolTip1.SetToolTip(ToolStrip1, "")
+        ' Moving over the strip off its buttons restores item tooltips and clears the balloon text.
+        If Not TypeOf ToolStrip1.GetItemAt(e.Location) Is ToolStripButton Then
+            ToolStrip1.ShowItemToolTips = True
+            Call ToolTip1.SetToolTip(ToolStrip1, "")
+        End If
 
     End Sub
 

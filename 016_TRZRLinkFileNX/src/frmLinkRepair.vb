@@ -819,7 +819,7 @@ Public Class frmLinkRepair
         tsHelp.MouseEnter, tsReset.MouseEnter
 
         ' The strip's own tooltips are switched off while ToolTip1 shows the hovered button's text
-        ' as a balloon; MouseMove on the strip switches them back on.
+        ' as a balloon; MouseMove on the strip off the buttons switches them back on.
         ToolStrip1.ShowItemToolTips = False
         Me.ToolTip1.IsBalloon = True
         Me.ToolTip1.AutoPopDelay = 5000
@@ -829,9 +829,11 @@ Public Class frmLinkRepair
 
     Private Sub ToolStrip1_MouseMove(sender As Object, e As MouseEventArgs) Handles ToolStrip1.MouseMove
 
-        ToolStrip1.ShowItemToolTips = True
-        ' ToolTipの表示を消す
-        Me.ToolTip1.SetToolTip(ToolStrip1, "")
+        If Not TypeOf ToolStrip1.GetItemAt(e.Location) Is ToolStripButton Then
+            ToolStrip1.ShowItemToolTips = True
+            ' ToolTipの表示を消す
+            Me.ToolTip1.SetToolTip(ToolStrip1, "")
+        End If
 
     End Sub
 

@@ -198,6 +198,11 @@ Public Class LorraRiaTests
             copy.GetExifInfo(dst, "")
             Assert.Equal({"Maker", "1/250秒"}, {copy.CameraMaker, copy.Exposure})
             Assert.Equal(6, copy.Orientation)
+
+            ' An exposure time of 0/1, as some cameras write it, reads as 0 s instead of throwing.
+            src.SetPropertyItem(Tag(&H829A, 5, {0, 0, 0, 0, 1, 0, 0, 0}))
+            info.GetExifInfo(src, "")
+            Assert.Equal("0秒", info.Exposure)
         End Using
     End Sub
 

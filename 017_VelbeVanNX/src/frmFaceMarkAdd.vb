@@ -34,6 +34,7 @@ Public Class frmFaceMarkAdd
     Dim SelFaceMark As Label              ' 選択中の顔文字
     Dim SelIdx As Integer                 ' 選択中のインデックス
     Dim BkColorSave As Color              ' コントロール背景色の保存用
+    Dim SaveDone As Boolean
 
     '/*========================================================================*/
     '/* Function  New                                                          */
@@ -228,9 +229,11 @@ Public Class frmFaceMarkAdd
                 FaceDataSaveSub()
                 ' Cleared before Close so the Closing handler does not ask about unsaved changes
                 ' after a save.
-                tsSave.Enabled = False
+                If SaveDone Then
+                    tsSave.Enabled = False
 
-                Me.Close()
+                    Me.Close()
+                End If
 
             Case "tsHelp"
 
@@ -506,9 +509,9 @@ Public Class frmFaceMarkAdd
             Try
                 '
                 'ドキュメント読込み
-                Dim streamReader As New StreamReader(FaceXmlFile, System.Text.Encoding.GetEncoding("SHIFT_JIS"))
-                xDoc.Load(streamReader)
-                streamReader.Close()
+                Using streamReader As New StreamReader(FaceXmlFile, System.Text.Encoding.GetEncoding("SHIFT_JIS"))
+                    xDoc.Load(streamReader)
+                End Using
             Catch ex As Exception
                 ' A broken file closes the panel during Shown, before LoadSw is set.
                 MsgBox("顔文字XMLデータが壊れているようです。処理を継続できないのでウィンドウを閉じます。" & vbCrLf & vbCrLf & ex.ToString, MsgBoxStyle.Exclamation, "徒然Diary.NX")
@@ -1091,17 +1094,18 @@ Public Class frmFaceMarkAdd
         Next
         '
         '   ファイルが読み取り専用だとエラーになるそうなので書き込み可能として保存する
+        SaveDone = False
         Try
             If File.Exists(FaceXmlFile) Then
-                ' Clears read-only before the file is rewritten. Only XmlException is caught here,
-                ' so file-system errors reach the caller.
+                ' Clears read-only before the file is rewritten.
                 File.SetAttributes(FaceXmlFile, IO.FileAttributes.Normal)
                 File.SetAttributes(FaceXmlFile, IO.FileAttributes.Archive)
             End If
             ' The whole file is rewritten from the panel order, so the display order is the saved
             ' order.
             xDoc.Save(FaceXmlFile)
-        Catch ex As System.Xml.XmlException
+            SaveDone = True
+        Catch ex As Exception
             MsgBox("顔文字XMLファイルの更新の際エラーが発生しました。" & vbCrLf & ex.ToString, vbOKOnly + vbCritical, "徒然Diary.NX")
         End Try
         '

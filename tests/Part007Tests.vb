@@ -223,6 +223,26 @@ Public Class Part007Tests
     End Sub
 
     <Fact>
+    Public Sub Add_AfterTheOnlyEntryIsDeleted_KeepsEachThumbnailOfOneBaseName()
+        WriteDay("20240503", Video("a.mp4"), "A", "")
+        Dim mov As String = Video("a.mov"), mp4 As String = Video("a.mp4")
+        FromDiary(Of frmVideoList)(VideoButton,
+            Sub(f)
+                ' The first slot is used again for the next video.
+                Raise(f, "Button2_MouseClick", Entries(Of Button)(f, "Button2")(0), LeftClick)
+                For Each v In {mov, mp4}
+                    ChooseVideo(f, v)
+                    f.SaveBtn.PerformClick()
+                Next
+                Assert.All(Entries(Of GroupBox)(f, "GroupBox1"), Sub(b) Assert.True(b.Visible AndAlso b.FindForm() Is f))
+                ClickItem(f, "tsSave")
+            End Sub)
+        ' A second video of that base name keeps its extension in its thumbnail's name.
+        Assert.Equal({"a.mov|" & mov & "|a.png|a|", "a.mp4|" & mp4 & "|a.mp4.png|a|"}, ReadDay("20240503"))
+        Assert.True(File.Exists(Path.Combine(Root, "VideoInfoFolder", "20240503", "a.mp4.png")))
+    End Sub
+
+    <Fact>
     Public Sub Play_PausesRestartsAndStops_WithTheEditingLockedWhilePlaying()
         FromDiary(Of frmVideoList)(VideoButton,
             Sub(f)
@@ -296,6 +316,8 @@ Public Class Part007Tests
                 f.DateTimePicker2.Value = Day
                 Assert.Equal("1件がヒットしました", Search(f, "ｳﾝﾄﾞｳｶｲ sports", True))
                 Assert.Equal("2024/05/03", CType(Field(f, "Label3"), Label())(0).Text)
+                ' Two spaces between the words are one gap.
+                Assert.Equal("1件がヒットしました", Search(f, "sports  うんどうかい", True))
             End Sub)
     End Sub
 

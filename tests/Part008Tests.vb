@@ -176,6 +176,11 @@ Public Class Part008Tests
             Assert.Equal(DragDropEffects.None, DropOn(pal.FlowLayoutPanel1, "OnDragEnter", other & c(0)).Effect)
             Assert.Equal(c(1), pal.tsLabel1.Text)
         Next
+        ' Text dragged in from another program is no file.
+        Dim text As New DragEventArgs(New DataObject(DataFormats.Text, "abc"), 0, 0, 0, DragDropEffects.All, DragDropEffects.None)
+        Raise(pal.FlowLayoutPanel1, "OnDragEnter", text)
+        Assert.Equal(DragDropEffects.None, text.Effect)
+        Assert.Equal("画像ではないデータを含んでいます", pal.tsLabel1.Text)
         pal.Close()
     End Sub
 

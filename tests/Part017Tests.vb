@@ -104,12 +104,18 @@ Public Class Part017Tests
         Dim d As Form1 = Diary()
         SaveSetting("TALNOREL_Diary.NP", "OneTouchFont", "Font1", "ＭＳ Ｐゴシック/10/0/0/0/0/0")
         SaveSetting("TALNOREL_Diary.NP", "OneTouchFont", "Font2", "ＭＳ Ｐゴシック/12/0/1/0/0/255")
+        Dim font3 As String = Nothing
         WhenShown(Of frmOneTouchFont)(Sub(f)
                                           ' A stored preset fills its row; only a row off the default offers the reset link.
                                           Assert.Equal(Color.Orange, f.Controls.Find("IBtn_1", True)(0).BackColor)
                                           Assert.Equal(Color.Red.ToArgb, f.Controls.Find("ColorBtn_1", True)(0).BackColor.ToArgb)
                                           Assert.True(f.Controls.Find("LinkLabel1_1", True)(0).Visible)
                                           Assert.False(f.LinkLabel1_0.Visible)
+                                          ' A size typed that is no number keeps the preview's size, also when saved.
+                                          f.Controls.Find("ComboBox2_2", True)(0).Text = "x"
+                                          Dim name3 As ComboBox = CType(f.Controls.Find("ComboBox1_2", True)(0), ComboBox)
+                                          name3.SelectedIndex = 0
+                                          font3 = name3.Text & "/" & GetSetting("TALNOREL_Diary.NP", "StartUp", "fontSize1") & "/0/0/0/0/0"
                                           f.BBtn_0.PerformClick()
                                           Assert.Equal(FontStyle.Bold, f.Label1_0.Font.Style)
                                           ClickItem(f.ToolStrip1, "tsSave")
@@ -119,6 +125,7 @@ Public Class Part017Tests
         Rethrow()
         Assert.Equal("ＭＳ Ｐゴシック/10/1/0/0/0/0", GetSetting("TALNOREL_Diary.NP", "OneTouchFont", "Font1"))
         Assert.Equal("ＭＳ Ｐゴシック/12/0/1/0/0/255", GetSetting("TALNOREL_Diary.NP", "OneTouchFont", "Font2"))
+        Assert.Equal(font3, GetSetting("TALNOREL_Diary.NP", "OneTouchFont", "Font3"))
     End Sub
 
     <Fact>

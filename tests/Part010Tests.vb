@@ -184,6 +184,26 @@ Public Class Part010Tests
         Assert.Equal("00004" & vbTab & "飲食費－お昼代" & vbTab & "1200" & vbTab & "0" & vbTab & vbLf, ReadDay(1, Day))
     End Sub
 
+    ' Text pasted into an amount (the digit filter sees typed keys only) is cleared; the amount typed
+    ' again is saved.
+    <Fact>
+    Public Sub DayEntry_PastedTextInAnAmountIsCleared()
+        Dim grid As DataGridView = Nothing
+        RunBook([Step](Book, Sub(f)
+                                 grid = Ctl(Of DataGridView)(f, "DataGridView2")
+                                 ClickCell(grid, 0, 0)
+                             End Sub),
+                PickReason(0, 0),
+                [Step](Book, Sub(f)
+                                 Typed(grid, "1,200円")
+                                 Assert.Equal("", grid.CurrentCell.Value)
+                                 Typed(grid, "1200")
+                                 ClickItem(f, "tsSave")
+                                 f.Close()
+                             End Sub))
+        Assert.Equal("00004" & vbTab & "飲食費－お昼代" & vbTab & "1200" & vbTab & "0" & vbTab & vbLf, ReadDay(1, Day))
+    End Sub
+
     <Fact>
     Public Sub DragCopy_CopiesAnEarlierRowIntoTheDay()
         WriteDay(1, Day.AddDays(-1), "00005" & vbTab & "飲食費－お菓子" & vbTab & "0" & vbTab & "300" & vbTab & "cake")
@@ -233,6 +253,24 @@ Public Class Part010Tests
         Dim xml = File.ReadAllText(Path.Combine(Root & "MoneyFolder", "MoneyCatXmlFile.xml"), SJis)
         Assert.Contains("<分類 key=""00007"" 親key=""00003"">新しい入出金理由</分類>", xml)
         Assert.DoesNotContain("図書費", xml)
+    End Sub
+
+    ' A reason deleted from the master while days still use its key leaves that key to them.
+    <Fact>
+    Public Sub CategoryMaster_NewReasonTakesNoKeyTheDaysUse()
+        WriteDay(1, Day, "00006" & vbTab & "飲食費－コーヒー" & vbTab & "0" & vbTab & "300" & vbTab)
+        RunTool("tsCatMainte",
+                [Step]("frmCatMainte", Sub(f)
+                                           Dim tree = Ctl(Of TreeView)(f, "TreeView1")
+                                           tree.SelectedNode = tree.Nodes(0).Nodes(0).Nodes(2)
+                                           Member(Of ToolStripMenuItem)(f, "csDelete").PerformClick()
+                                           tree.SelectedNode = tree.Nodes(0).Nodes(2)
+                                           Member(Of ToolStripMenuItem)(f, "csRiyuAdd").PerformClick()
+                                           tree.SelectedNode.Nodes(0).EndEdit(True)
+                                           ClickItem(f, "tsSave")
+                                       End Sub),
+                [Step](MsgBoxForm, Sub(f) Answer(f, DialogResult.Yes)))
+        Assert.Contains("<分類 key=""00007"" 親key=""00003"">新しい入出金理由</分類>", File.ReadAllText(Path.Combine(Root & "MoneyFolder", "MoneyCatXmlFile.xml"), SJis))
     End Sub
 
     <Fact>
@@ -349,6 +387,23 @@ Public Class Part010Tests
                              End Sub))
         Assert.StartsWith("00005" & vbTab, ReadDay(1, Day))
         Assert.False(Directory.Exists(Root & "MoneyFolder" & Path.DirectorySeparatorChar & "wallet2"))
+    End Sub
+
+    ' A wallet chosen with the keyboard (Ctrl+Tab, no click) is the one the day is shown and saved in.
+    <Fact>
+    Public Sub WalletChosenByKeyboard_TheDaySavesIntoIt()
+        WriteWallets("A,B")
+        RunBook([Step](Book, Sub(f)
+                                 Ctl(Of TabControl)(f, "TabControl1").SelectedIndex = 1
+                                 ClickCell(Ctl(Of DataGridView)(f, "DataGridView2"), 0, 0)
+                             End Sub),
+                PickReason(0, 1),
+                [Step](Book, Sub(f)
+                                 Typed(Ctl(Of DataGridView)(f, "DataGridView2"), "300")
+                                 ClickItem(f, "tsSave")
+                                 f.Close()
+                             End Sub))
+        Assert.StartsWith("00005" & vbTab, ReadDay(2, Day))
     End Sub
 
     ' The calendar marks the day shown and the days the shown wallet has entries for.

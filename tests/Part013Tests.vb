@@ -120,6 +120,19 @@ Public Class Part013Tests
     End Sub
 
     <Fact>
+    Public Sub HealthImportOfAnEmptyFileShowsNoRows()
+        SaveSetting("TALNOREL_Diary.NP", "health", "healthImportFilePath", Root & "empty.csv")
+        File.WriteAllText(Root & "empty.csv", "")
+        OpenHealth(Sub(h)
+                       OnShown(Of frmHealthImport)(Sub(i)
+                                                       Find(Of Button)(i, "doImportBtn").PerformClick()
+                                                       Assert.Equal(0, Find(Of DataGridView)(i, "DataGridView1").RowCount)
+                                                   End Sub, Function(i) i.Controls.OfType(Of ToolStrip).Any(Function(s) s.Items("tsComboBox_00") IsNot Nothing))
+                       ClickItem(h, "tsImport")
+                   End Sub)
+    End Sub
+
+    <Fact>
     Public Sub HealthSettingsAreKeptAndNameTheInputItems()
         OpenHealth(Sub(h)
                        Assert.False(Find(Of TextBox)(h, "HanyoBox_1").Visible)
@@ -173,6 +186,20 @@ Public Class Part013Tests
                        Next
                        Assert.Equal({"MinBox_0", "TimeBox_0", "PulseBox", "MinBox_0"}, seen)
                    End Sub)
+    End Sub
+
+    ' With auto-update on, each change renumbers the others from the order the combos show, not the one last saved.
+    <Fact>
+    Public Sub CursorOrderChangedTwiceStaysANumbering()
+        OpenHealth(Sub(h)
+                       OnShown(Of frmHealthTool)(Sub(t)
+                                                     Find(Of ComboBox)(t, "ComboBox10_02").SelectedIndex = 1
+                                                     Find(Of ComboBox)(t, "ComboBox10_02").SelectedIndex = 3
+                                                     ClickItem(t, "tsSave")
+                                                 End Sub)
+                       ClickItem(h, "tsTool")
+                   End Sub)
+        Assert.StartsWith("1/2/3/4/", GetSetting("TALNOREL_Diary.NP", "health", "CursorOrder"))
     End Sub
 
     <Fact>

@@ -328,7 +328,7 @@ Public Class frmBunruiConversion
                         File.SetAttributes(MoneyCatXmlFile, FileAttributes.Normal)
                         File.SetAttributes(MoneyCatXmlFile, FileAttributes.Archive)
                         xmlDoc.Save(MoneyCatXmlFile)
-                    Catch ex As Xml.XmlException
+                    Catch ex As Exception When TypeOf ex Is Xml.XmlException OrElse TypeOf ex Is IOException OrElse TypeOf ex Is UnauthorizedAccessException
                         MsgBox("分類用Xmlファイルへ戻す際にエラーが発生しました。" & vbCrLf & ex.ToString, MsgBoxStyle.Critical, "徒然マネー")
                     End Try
                 End If

@@ -257,6 +257,27 @@ Public Class Part018Tests
     End Sub
 
     <Fact>
+    Public Sub PhotoHoveredThenClicked_StillEnlarges()
+        Dim errors As New List(Of Exception), seen As String = ""
+        OnViewer(Sub(f)
+                     SelectDay(f, "20240105")
+                     WhenShown(Of BelraRa.NX.Form1)(Sub(v)
+                                                        WaitFor(Function() CStr(Member(v, "ssLabel5").Text) <> "")
+                                                        seen = Member(v, "ssLabel4").Text & " " & CType(Member(v, "photoImage"), Image())(1).Size.ToString()
+                                                    End Sub, errors)
+                     ' The pointer dims the photo on its way in and brings it back on its way out.
+                     Dim pic = CType(Member(f, "PictureBox1"), PictureBox())(1)
+                     For Each ev In {"PictureBox1_MouseEnter", "PictureBox1_MouseLeave", "PictureBox1_MouseEnter"}
+                         Raise(f, ev, pic, EventArgs.Empty)
+                     Next
+                     Raise(f, "PictureBox1_MouseUp_Left", pic, New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0))
+                 End Sub)
+        Assert.Empty(errors)
+        ' The viewer shows the photo itself (64 x 48), not the placeholder of an image it cannot read.
+        Assert.Equal("ファイル名:c.gif {Width=64, Height=48}", seen)
+    End Sub
+
+    <Fact>
     Public Sub Settings_FrmTool1_SavesIntervalAndFont_AndTheViewerUsesThem()
         Dim errors As New List(Of Exception)
         OnViewer(Sub(f)

@@ -325,6 +325,25 @@ Public Class Part011Tests
     End Sub
 
     <Fact>
+    Public Sub AnIconClickedLeavesTheClipboardPhotoToTheEditorMenu()
+        Directory.CreateDirectory(Root & "IconImageFolder")
+        Using b As New Bitmap(16, 16)
+            b.Save(Root & "IconImageFolder/star.png", Imaging.ImageFormat.Png)
+        End Using
+        File.WriteAllText(Root & "IconImageFolder/IconImageXmlFile.xml", "<?xml version=""1.0"" encoding=""shift_jis""?><IconImageRoot>" &
+                          "<IconImageData><FileName>star.png</FileName><意味>star</意味><表示>True</表示></IconImageData></IconImageRoot>", Encoding.GetEncoding("shift_jis"))
+        WriteMemo("", "A")
+        Dim f As Form1 = Start()
+        ClickNode(f, Node(f, "徒然メモ\A"))
+        f.ActiveControl = f.RichTextBox1
+        Run(f, "tsIconImage_DropDownOpening", f.tsIconImage, EventArgs.Empty)
+        Run(f, "tsIconImage_DropDownItemClicked", f.tsIconImage, New ToolStripItemClickedEventArgs(f.tsIconImage.DropDownItems(0)))
+        ' Mono's box pastes no bitmap (README), so the icon stays on the clipboard; the editor's menu still opens and offers it.
+        Run(f, "ContextMenuStrip2_Opening", f.ContextMenuStrip2, New ComponentModel.CancelEventArgs)
+        Assert.True(f.csPhotoPaste2.Enabled)
+    End Sub
+
+    <Fact>
     Public Sub GridAndControlCharactersShowOnTheEditor()
         WriteMemo("a b" & vbLf & "c", "A")
         SaveSetting("TALNOREL_Diary.NP", "Memo", "memoCtrlChar", "True")

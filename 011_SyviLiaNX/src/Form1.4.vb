@@ -94,7 +94,7 @@ Partial Public Class Form1
                 Dim strEx As String = LCase(IO.Path.GetExtension(Coll(0)))
                 If Array.IndexOf({".jpg", ".jpeg", ".bmp", ".gif", ".png"}, strEx) <> -1 Then
                     Try
-                        Dim fs As IO.FileStream = IO.File.OpenRead(Coll(0))
+                        Dim fs As New IO.MemoryStream(IO.File.ReadAllBytes(Coll(0)))
                         PhotoImage = Image.FromStream(fs, False, False)
                         csPhotoPaste2.Enabled = True
                     Catch ex As System.Exception
@@ -216,7 +216,7 @@ Partial Public Class Form1
         If fileDLG.ShowDialog() = DialogResult.OK Then
             Try
                 Using fs As New FileStream(fileDLG.FileName, FileMode.Open, FileAccess.Read)
-                    Dim img As Image = Image.FromStream(fs, True, True)
+                    Dim img As Image = Image.FromStream(New MemoryStream(New BinaryReader(fs).ReadBytes(CInt(fs.Length))), True, True)
                     Dim o1 As New frmPhotoRtbPaste(Me, "Memo", img)
                     o1.Show(Me)
                 End Using

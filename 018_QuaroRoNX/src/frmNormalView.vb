@@ -177,6 +177,7 @@ Public Class frmNormalView
     End Sub
 
     Private Sub frmNormalView_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
+        If Me.WindowState = FormWindowState.Minimized Then Me.WindowState = FormWindowState.Normal
         SaveSetting("TALNOREL_Diary.NP", "NormalView", "WindowState", CInt(Me.WindowState))
         SaveSetting("TALNOREL_Diary.NP", "NormalView", "Width", Me.Width)
         SaveSetting("TALNOREL_Diary.NP", "NormalView", "Height", Me.Height)

@@ -241,6 +241,21 @@ Public Class Part018Tests
     End Sub
 
     <Fact>
+    Public Sub SlideShow_PerPhoto_StepsOverDaysWithoutPhotos()
+        For Each day In {"20240101", "20240104"}
+            Directory.CreateDirectory(Path.Combine(Root, "IMAGE", day))
+        Next
+        SaveSetting("TALNOREL_Diary.NP", "NormalView", "dispTime", "1")
+        ' Starting on a day without photos, and stepping onto one, each stays dispCycle seconds.
+        Dim messages = OnViewer(Sub(f)
+                                    SelectDay(f, "20240104")
+                                    Click(f, "tsAutoUp")
+                                    WaitFor(Function() Tree(f).SelectedNode.Name = "D20231230" AndAlso Not CType(Member(f, "tsAutoStop"), ToolStripItem).Enabled, 10)
+                                End Sub)
+        Assert.Equal({"スライドショーが停止しました"}, messages)
+    End Sub
+
+    <Fact>
     Public Sub PhotoClick_OpensTheEnlargedView()
         Dim errors As New List(Of Exception), seen As String = ""
         OnViewer(Sub(f)

@@ -424,6 +424,20 @@ Public Class Part018Tests
     End Sub
 
     <Fact>
+    Public Sub Search_Again_DateClickStillOpensThePopup()
+        RunFromDiary(Of frmSearchView)(Sub(f)
+                                             Search(f, "snow")
+                                             Search(f, "snow")
+                                             ' Raised by the label, through every handler its searches added.
+                                             Dim lbl = CType(Member(f, "LblDate"), LinkLabel())(0)
+                                             GetType(LinkLabel).GetMethod("OnLinkClicked", Flags).Invoke(lbl, {New LinkLabelLinkClickedEventArgs(Nothing)})
+                                             Dim p = Application.OpenForms.OfType(Of LordaDor.NX.FrmPopup).Single()
+                                             Assert.Equal("2023/12/30", p.PopupDate.ToString("yyyy/MM/dd"))
+                                             p.Close()
+                                         End Sub)
+    End Sub
+
+    <Fact>
     Public Sub Settings_FrmTool2_SetsTheCap()
         Dim errors As New List(Of Exception), shownValue As Decimal
         RunFromDiary(Of frmSearchView)(Sub(f)

@@ -448,6 +448,22 @@ Public Class Part011Tests
     End Sub
 
     <Fact>
+    Public Sub SettingsOfferApplyForANewIntervalAndDropADiscardedTabWidth()
+        Start()
+        Dim s As Form2 = CType(DefaultForm("Form2"), Form2)
+        s.Show()
+        Application.DoEvents()
+        Assert.False(s.tsSave.Enabled)
+        ' The interval box is read-only: its arrows change it.
+        s.NumericUpDown1.UpButton()
+        Assert.True(s.tsSave.Enabled)
+        s.RadioButton3.Checked = True
+        Answer(DialogResult.Yes)
+        s.Close()
+        Assert.Equal(0S, Module1.memoTab)
+    End Sub
+
+    <Fact>
     Public Sub ShortcutToTheMemoIsMadeOnTheDesktop()
         Dim f As Form1 = Start()
         Answer(DialogResult.Yes)

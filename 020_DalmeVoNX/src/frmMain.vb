@@ -595,9 +595,10 @@ Public Class frmMain
         ToolTip2.SetToolTip(ToolStrip1, "")                 '表示なし
     End Sub
     Private Sub ToolTip2_Popup(sender As Object, e As PopupEventArgs) Handles ToolTip2.Popup
-        Dim Mojisize As New Font("メイリオ", 30)
-        ' The balloon is sized from the tip text measured at 30 pt.
-        e.ToolTipSize = TextRenderer.MeasureText(ToolTip2.GetToolTip(e.AssociatedControl), Mojisize)
+        Using Mojisize As New Font("メイリオ", 30)
+            ' The balloon is sized from the tip text measured at 30 pt.
+            e.ToolTipSize = TextRenderer.MeasureText(ToolTip2.GetToolTip(e.AssociatedControl), Mojisize)
+        End Using
     End Sub
 
 End Class

@@ -967,6 +967,7 @@ Public Class frmWeatherView
 
     Private Sub YokoMemoriDrawSub(ByRef Pnl As Panel, ByRef e As System.Windows.Forms.PaintEventArgs)
         Dim TmpBrush As SolidBrush = New SolidBrush(Color.FromArgb(200, IIf(DarkMode, Color.White, Color.Black)))
+        Dim Fnt1 As Font = New Font("Arial", 9)
         For ii = 0 To 6
             Dim xx As Integer = 6
             ' The −4 lifts each label so it sits on its grid line. The ℃ sign appears only on the
@@ -974,12 +975,13 @@ Public Class frmWeatherView
             Dim yy As Integer = ChartTop - 4 + ii * RowHeight
             Dim strHaki As String = (MaxValue - ii * Interval).ToString() & IIf(ii = 0, "℃", "")
             If Pnl Is Panel3 Then
-                e.Graphics.DrawString(strHaki, New Font("Arial", 9), TmpBrush, New Point(xx, yy))
+                e.Graphics.DrawString(strHaki, Fnt1, TmpBrush, New Point(xx, yy))
             Else
-                e.Graphics.DrawString(strHaki, New Font("Arial", 9), TmpBrush, New Point(xx, yy))
+                e.Graphics.DrawString(strHaki, Fnt1, TmpBrush, New Point(xx, yy))
             End If
         Next
         TmpBrush.Dispose()
+        Fnt1.Dispose()
 
         Using Pen2 As New Pen(Color.Gray, 1)
             Pen2.DashStyle = Drawing2D.DashStyle.Dash
@@ -1072,6 +1074,7 @@ Public Class frmWeatherView
             Next
         End Using
 
+        Dim Fnt2 As Font = New Font("Arial", 10)
         Select Case GraphTani
             Case 0
                 ' Each month label is pushed right when it would overlap the previous one, which
@@ -1079,7 +1082,7 @@ Public Class frmWeatherView
                 ' ChartLeft + 34 < ChartLeft + 64, so it moves to ChartLeft + 74.
                 Dim XYXY = ChartLeft + 4 + 60
                 MonthBgDrawSub(e, ChartLeft, 51)
-                e.Graphics.DrawString(GSentoHi.ToString("yyyy/MM"), New Font("Arial", 10), TmpBrush, New Point(ChartLeft, ChartTop))
+                e.Graphics.DrawString(GSentoHi.ToString("yyyy/MM"), Fnt2, TmpBrush, New Point(ChartLeft, ChartTop))
                 Dim IdxSt = 1
                 Dim Kensaku As Boolean
                 Do
@@ -1090,7 +1093,7 @@ Public Class frmWeatherView
                             Dim wL = ColWidth * ii + ChartLeft
                             If wL < XYXY Then wL = XYXY + 10
                             MonthBgDrawSub(e, wL, 51)
-                            e.Graphics.DrawString(GSentoHi.AddDays(ii).ToString("yyyy/MM"), New Font("Arial", 10), TmpBrush, New Point(wL, ChartTop))
+                            e.Graphics.DrawString(GSentoHi.AddDays(ii).ToString("yyyy/MM"), Fnt2, TmpBrush, New Point(wL, ChartTop))
 
                             IdxSt = ii + 1
                             Kensaku = True
@@ -1102,7 +1105,7 @@ Public Class frmWeatherView
 
             Case 1
                 MonthBgDrawSub(e, ChartLeft, 35)
-                e.Graphics.DrawString(GSentoHi.ToString("yyyy"), New Font("Arial", 10), TmpBrush, New Point(ChartLeft + 1, ChartTop))
+                e.Graphics.DrawString(GSentoHi.ToString("yyyy"), Fnt2, TmpBrush, New Point(ChartLeft + 1, ChartTop))
 
                 ' Only the first change of year gets a label. A 53-week span contains at most one.
                 For Wk = 1 To ColSu - 2
@@ -1111,16 +1114,17 @@ Public Class frmWeatherView
                     If DD1.Year <> DD2.Year Then
                         Dim Xp As Integer = ChartLeft + ColWidth * Wk
                         MonthBgDrawSub(e, Xp, 35)
-                        e.Graphics.DrawString(DD2.ToString("yyyy"), New Font("Arial", 10), TmpBrush, New Point(Xp + 2, ChartTop))
+                        e.Graphics.DrawString(DD2.ToString("yyyy"), Fnt2, TmpBrush, New Point(Xp + 2, ChartTop))
                         Exit For
                     End If
                 Next
 
                 Dim DD5 = GSentoHi.AddDays((ColSu - 1) * 7)
                 MonthBgDrawSub(e, ChartLeft + ChartWidth - 35, 35)
-                e.Graphics.DrawString(DD5.ToString("yyyy"), New Font("Arial", 10), TmpBrush, New Point(ChartLeft + ChartWidth - 38 + 4, ChartTop))
+                e.Graphics.DrawString(DD5.ToString("yyyy"), Fnt2, TmpBrush, New Point(ChartLeft + ChartWidth - 38 + 4, ChartTop))
         End Select
         TmpBrush.Dispose()
+        Fnt2.Dispose()
     End Sub
 
     Private Sub MonthBgDrawSub(ByRef e As System.Windows.Forms.PaintEventArgs, pos As Integer, width As Integer)
@@ -1222,6 +1226,7 @@ Public Class frmWeatherView
     ''' </summary>
     Private Sub GraphDrawCommonSub2(ByRef e As System.Windows.Forms.PaintEventArgs, ii As Integer, GColor As Color)
         Dim TmpBrush As SolidBrush = New SolidBrush(Color.FromArgb(200, GColor))
+        Dim Fnt1 As Font = New Font("Arial", 9)
         For jj = 0 To Data1.GetUpperBound(1)
             If Data1(ii, jj) <> 999 AndAlso Data1(ii, jj) >= MinValue Then
                 Dim X = ChartLeft + CInt(ColWidth / 2) + jj * ColWidth - 3
@@ -1237,14 +1242,14 @@ Public Class frmWeatherView
 
                     e.Graphics.FillRectangle(TmpBrush, X, Y, 6, Su * PixelSu)
                     If GraphAtai Then
-                        e.Graphics.DrawString(CStr(Math.Round(Data1(ii, jj))), New Font("Arial", 9), TmpBrush, New PointF(X - 5, Y - 15))
+                        e.Graphics.DrawString(CStr(Math.Round(Data1(ii, jj))), Fnt1, TmpBrush, New PointF(X - 5, Y - 15))
                     End If
 
                 ElseIf Data1(ii, jj) < 0 Then
                     ' Negative values hang below the 0℃ line by their magnitude.
                     e.Graphics.FillRectangle(TmpBrush, X, ChartTop + MaxValue * PixelSu, 6, -Data1(ii, jj) * PixelSu)
                     If GraphAtai Then
-                        e.Graphics.DrawString(CStr(Math.Round(Data1(ii, jj))), New Font("Arial", 9), TmpBrush, New PointF(X - 5, Y + 5))
+                        e.Graphics.DrawString(CStr(Math.Round(Data1(ii, jj))), Fnt1, TmpBrush, New PointF(X - 5, Y + 5))
                     End If
                 Else
                     e.Graphics.FillRectangle(TmpBrush, X, ChartTop + MaxValue * PixelSu, 6, 1)
@@ -1252,6 +1257,7 @@ Public Class frmWeatherView
             End If
         Next
         TmpBrush.Dispose()
+        Fnt1.Dispose()
     End Sub
 
     Private Sub WPicBox_MouseMove(sender As Object, e As MouseEventArgs)

@@ -37,6 +37,8 @@ Public Class frmTableView
     Private RtfBody As New RichTextBox
     Private RtfWork As New RichTextBox
     Private Hizuke As String
+    Private Shared ReadOnly DayFontBold As New Font("Meiryo UI", 9, FontStyle.Bold)
+    Private Shared ReadOnly DayFontRegular As New Font("Meiryo UI", 9, FontStyle.Regular)
 #End Region
 
     Private Sub frmTableView_Load(sender As Object, e As EventArgs) Handles Me.Load
@@ -437,13 +439,13 @@ Public Class frmTableView
                     Select Case (CDate(sYYYYMMDD)).ToString("ddd")
                         Case "日"
                             DataGridView1(colIndex * 2, i - 1).Style.ForeColor = Color.Red
-                            DataGridView1(colIndex * 2, i - 1).Style.Font = New Font("Meiryo UI", 9, FontStyle.Bold)
+                            DataGridView1(colIndex * 2, i - 1).Style.Font = DayFontBold
                         Case "土"
                             DataGridView1(colIndex * 2, i - 1).Style.ForeColor = CType(IIf(DarkMode, Color.Aqua, Color.Blue), Color)
-                            DataGridView1(colIndex * 2, i - 1).Style.Font = New Font("Meiryo UI", 9, FontStyle.Bold)
+                            DataGridView1(colIndex * 2, i - 1).Style.Font = DayFontBold
                         Case Else
                             DataGridView1(colIndex * 2, i - 1).Style.ForeColor = DataGridView1.DefaultCellStyle.ForeColor
-                            DataGridView1(colIndex * 2, i - 1).Style.Font = New Font("Meiryo UI", 9, FontStyle.Regular)
+                            DataGridView1(colIndex * 2, i - 1).Style.Font = DayFontRegular
                     End Select
                     If DiaryDataCheck(sYYYYMMDD) Then
                         RtfBody.Clear()
@@ -620,6 +622,7 @@ Public Class frmTableView
             End If
             ' Keeps the grid from painting the cell again with its default borders.
             e.Handled = True
+            pn.Dispose()
         End If
     End Sub
     Private Sub BottomLineDrawSub(ByVal e As System.Windows.Forms.DataGridViewCellPaintingEventArgs, ByVal pn As Pen)

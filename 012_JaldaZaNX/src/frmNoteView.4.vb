@@ -286,6 +286,7 @@ Partial Public Class frmNoteView
             End If
             ' Handled stops the grid's default painting from drawing over the custom lines.
             e.Handled = True
+            pn.Dispose()
         End If
     End Sub
     Private Sub TopLineDrawSub(rightCol As Boolean, e As DataGridViewCellPaintingEventArgs, pn As Pen)

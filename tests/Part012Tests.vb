@@ -194,6 +194,22 @@ Public Class Part012Tests
     End Sub
 
     <Fact>
+    Public Sub NoteView_DayClickedInTheMonthList_ShowsItsWeek()
+        Diary(#12/24/2026#, "Christmas Eve")
+        Open("ノートビューア",
+            Sub(f)
+                Pump(1500)
+                Dim grid = Field(Of DataGridView)(f, "DataGridView1")
+                ' A click on the 24th shows its week, which starts on Sunday 12/20.
+                grid.CurrentCell = grid(0, 23)
+                GetType(DataGridView).GetMethod("OnCellClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(grid, {New DataGridViewCellEventArgs(0, 23)})
+                Pump(1200)
+                Assert.StartsWith("12/24（木）", Field(Of Label())(f, "Label1")(4).Text)
+                Assert.Contains("Christmas Eve", Field(Of RichTextBox())(f, "RichTextBox2")(4).Text)
+            End Sub)
+    End Sub
+
+    <Fact>
     Public Sub TableView_ShowsTheMonthOverYears_AndFindsEachDayClicked()
         Diary(#12/14/2024#, "topics:Old year")
         Diary(#12/14/2026#, "topics:This year")
@@ -343,6 +359,22 @@ Public Class Part012Tests
     End Sub
 
     <Fact>
+    Public Sub Search_PageKeysAfterASearchWithoutHits_StayOnItsMessage()
+        Diary(#12/1/2026#, "apples " & String.Join(" ", Enumerable.Repeat("orchard", 1500)))
+        Diary(#12/2/2026#, "apples again")
+        Open("全文検索",
+            Sub(f)
+                Dim key = Sub(k As Keys) f.GetType().GetMethod("ProcessDialogKey", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(f, {k})
+                Search(f, "apples")
+                key(Keys.Right)
+                Assert.Equal("2／2", Field(Of Label)(f, "Label4").Text)
+                Search(f, "pears")
+                key(Keys.Left)
+                Assert.Equal("．．．該当する文字列は存在しませんでした。", Field(Of RichTextBox)(f, "RichTextBox1").Text)
+            End Sub)
+    End Sub
+
+    <Fact>
     Public Sub MultiView_ShowsTheDayOverTheYears_AsTool1Sets()
         Diary(#12/14/2025#, "Last year")
         Diary(#12/14/2026#, "This year")
@@ -416,6 +448,22 @@ Public Class Part012Tests
                 Assert.Equal({3, 4}, {Field(Of Integer)(f, "RowIdx"), p.PopupDate.Day})
                 Assert.StartsWith("Fourth day page two", Body(p))
                 p.Close()
+            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub BatchView_MonthKeysWaitWhileItsPopupIsOpen()
+        Diary(#12/31/2026#, "Last day")
+        Open("バッチビューア",
+            Sub(f)
+                Dim grid = Field(Of DataGridView)(f, "DataGridViewEx1")
+                ClickCell(f, grid, 1, 30)
+                Dim p = Popup()
+                ' Left would show November, whose 30 rows lack the popup's row.
+                f.GetType().GetMethod("frmBatchView_KeyDown", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(f, {f, New KeyEventArgs(Keys.Left)})
+                Assert.Equal(31, grid.RowCount)
+                p.Close()
+                Assert.True(Field(Of ToolStrip)(f, "ToolStrip2").Enabled)
             End Sub)
     End Sub
 

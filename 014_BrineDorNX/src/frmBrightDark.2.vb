@@ -582,7 +582,7 @@ Partial Public Class frmBrightDark
                     pbx.Left = (pbx.Parent.Width - pbx.Width) / 2
                 ElseIf LeftX1 >= 0 Then
                     pbx.Left = 0
-                ElseIf LeftX2 >= pbx.Parent.Right Then
+                ElseIf LeftX2 >= pbx.Parent.Width Then
                     pbx.Left = LeftX1
                 Else
                     pbx.Left = pbx.Parent.Width - pbx.Width
@@ -594,7 +594,7 @@ Partial Public Class frmBrightDark
                     pbx.Top = (pbx.Parent.Height - pbx.Height) / 2
                 ElseIf TopY1 >= 0 Then
                     pbx.Top = 0
-                ElseIf TopY2 >= pbx.Parent.Bottom Then
+                ElseIf TopY2 >= pbx.Parent.Height Then
                     pbx.Top = TopY1
                 Else
                     pbx.Top = pbx.Parent.Height - pbx.Height

@@ -588,7 +588,7 @@ Public Class frmDrawString
             Else
                 If newLeft >= 0 Then     '画面の左端に行くと止る
                     PictureBox4.Left = 0
-                ElseIf newRight >= Panel2.Right Then '画面の右端に行くと止る
+                ElseIf newRight >= Panel2.Width Then '画面の右端に行くと止る
                     PictureBox4.Left = newLeft
                 Else
                     PictureBox4.Left = Panel2.Width - PictureBox4.Width
@@ -604,7 +604,7 @@ Public Class frmDrawString
             Else
                 If newTop >= 0 Then '画面の左下端に行くと止る
                     PictureBox4.Top = 0
-                ElseIf newBottom >= Panel2.Bottom Then '画面の右下端に行くと止る
+                ElseIf newBottom >= Panel2.Height Then '画面の右下端に行くと止る
                     PictureBox4.Top = newTop
                 Else
                     PictureBox4.Top = Panel2.Height - PictureBox4.Height

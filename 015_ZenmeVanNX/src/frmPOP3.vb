@@ -582,7 +582,9 @@ Public Class frmPOP3
                         rtfbx2.SelectedText = DataGridView1(3, wCt).Value
                         rtfbx2.SelectAll()
                         ' All imported text is set to the diary font fontName1 at fontSize1.
-                        rtfbx2.SelectionFont = New Font(fontName1, fontSize1)
+                        Using selFont As New Font(fontName1, fontSize1)
+                            rtfbx2.SelectionFont = selFont
+                        End Using
                         rtfbx2.SelectionLength = 0
 
                         ' Imported text goes before the first "=====###%%%" marker, or at the end

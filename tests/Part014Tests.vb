@@ -217,6 +217,26 @@ Public Class Part014Tests
     End Sub
 
     <Fact>
+    Public Sub DrawString_PendingTextCancelledAfterZoom_IsNotSaved()
+        OnShown(Of frmDrawString)(
+            Sub(f)
+                f.TextBox1.Text = "A"
+                Raise(f, "PictureBox4_MouseDoubleClick", f.PictureBox4, New MouseEventArgs(MouseButtons.Left, 2, 2, 2, 0))
+                f.OkBtn.PerformClick()
+                f.TextBox1.Text = "XYZ"
+                Raise(f, "PictureBox4_MouseDoubleClick", f.PictureBox4, New MouseEventArgs(MouseButtons.Left, 2, 100, 50, 0))
+                Raise(f, "PictureBox4_MouseWheel", f.PictureBox4, New MouseEventArgs(MouseButtons.None, 0, 0, 0, 120))
+                f.CancelBtn.PerformClick()
+                ClickItem(f, "tsSave")
+            End Sub)
+        Dim frm As New frmDrawString(Solid(200, 100, Color.White), "")
+        Dim img = CType(frm.imageLink, Bitmap)
+        ' Only the confirmed "A" at the top left is drawn; the cancelled "XYZ" at (100, 50) is not.
+        Assert.Equal(0, Enumerable.Range(90, 110).SelectMany(Function(x) Enumerable.Range(45, 55).Select(Function(y) img.GetPixel(x, y).ToArgb())).Count(Function(c) c <> Color.White.ToArgb()))
+        frm.Dispose()
+    End Sub
+
+    <Fact>
     Public Sub Comment_KeywordAddedAndSymbolsMadeFullWidth()
         File.WriteAllText(Path.Combine(Root, "kw.xml"), "<?xml version=""1.0"" encoding=""shift_jis""?><写真キーワードRoot><K>夕焼け</K></写真キーワードRoot>", Encoding.GetEncoding(932))
         SaveSetting("TALNOREL_Diary.NP", "PhotoKeyword", "xmlFilePath", Path.Combine(Root, "kw.xml"))

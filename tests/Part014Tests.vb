@@ -237,6 +237,23 @@ Public Class Part014Tests
     End Sub
 
     <Fact>
+    Public Sub BrightDark_AdjustedAfterUndo_BuildsOnTheShownStep()
+        OnShown(Of frmBrightDark)(
+            Sub(b)
+                For i = 1 To 2
+                    ClickItem(b, "TsBriteDark") : b.TrackBar3.Value = 20 : b.OkBtn3.PerformClick()
+                Next
+                ClickItem(b, "tsUndo")
+                ClickItem(b, "TsBriteDark") : b.TrackBar3.Value = 10 : b.OkBtn3.PerformClick()
+                ClickItem(b, "TsSave")
+            End Sub)
+        ' 100 + 20 + 20, the second step undone, then + 10.
+        Dim frm As New frmBrightDark(Solid(20, 20, Color.FromArgb(100, 100, 100)))
+        Assert.Equal(Color.FromArgb(130, 130, 130).ToArgb(), CType(frm.imageLink, Bitmap).GetPixel(0, 0).ToArgb())
+        frm.Dispose()
+    End Sub
+
+    <Fact>
     Public Sub Comment_KeywordAddedAndSymbolsMadeFullWidth()
         File.WriteAllText(Path.Combine(Root, "kw.xml"), "<?xml version=""1.0"" encoding=""shift_jis""?><写真キーワードRoot><K>夕焼け</K></写真キーワードRoot>", Encoding.GetEncoding(932))
         SaveSetting("TALNOREL_Diary.NP", "PhotoKeyword", "xmlFilePath", Path.Combine(Root, "kw.xml"))

@@ -123,6 +123,21 @@ Public Class Part015Tests
     End Sub
 
     <Fact>
+    Public Sub Pop3WrongPasswordIsReportedAndTheWindowStaysUsable()
+        SaveSetting("TALNOREL_Diary.NP", "POP3", "HostName", "127.0.0.1")
+        SaveSetting("TALNOREL_Diary.NP", "POP3", "PortNo", "995")
+        SaveSetting("TALNOREL_Diary.NP", "POP3", "UserName", "diarytest")
+        SaveSetting("TALNOREL_Diary.NP", "POP3", "Password", "wrong")
+        Dim diary As Form1 = NewDiary()
+        Steps(Click("receiveBtn"), Answer,
+              Sub(f)
+                  Assert.True(Ctl(f, "receiveBtn").Enabled)
+                  Click("closeBtn")(f)
+              End Sub)
+        ClickTool(diary, "tsPOP3")
+    End Sub
+
+    <Fact>
     Public Sub PocketFolderIsAddedBeforeTheDaysSecondPage()
         Dim diary As Form1 = NewDiary()
         Dim pocket As String = MakeFiles("pocket", "pocket.txt", "", "20261201.rtf", Rtf("From the pocket"))

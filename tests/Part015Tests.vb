@@ -150,6 +150,15 @@ Public Class Part015Tests
     End Sub
 
     <Fact>
+    Public Sub PocketFolderWithoutEntriesEndsWithItsSummary()
+        Dim diary As Form1 = NewDiary()
+        SaveSetting("TALNOREL_Diary.NP", "Pocket", "inFile", MakeFiles("pocket", "pocket.txt", ""))
+        ' The summary is answered; a step that threw fails the test when the tool returns.
+        Steps(PocketInput, Answer)
+        ClickTool(diary, "tsPocket")
+    End Sub
+
+    <Fact>
     Public Sub PocketRefusesAFolderWithoutPocketTxt()
         Dim diary As Form1 = NewDiary()
         SaveSetting("TALNOREL_Diary.NP", "Pocket", "inFile", MakeFiles("other", "20261201.rtf", Rtf("x")))

@@ -165,8 +165,9 @@ Friend Class frmHolidayMain
                 ' DataSaveSub clears this only when the file is written, so the Closing prompt is skipped after saving.
                 If tsSave.Enabled = False Then Me.Close()
             Case "tsYobiTani"
+                Dim holidays As String = xmlHoDoc.OuterXml
                 Call YobiTaniSub()
-                tsSave.Enabled = True
+                If xmlHoDoc.OuterXml <> holidays Then tsSave.Enabled = True
             Case "tsInitialize"
                 Call InitializeSub()
 

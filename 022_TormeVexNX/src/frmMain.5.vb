@@ -456,20 +456,22 @@ Partial Public Class frmMain
                         ' field 1, 13 or 16 and is skipped when empty.
                         If jj = 2 Or jj = 14 Or jj = 17 Then
                             Dim r1 As New Rectangle(lblLeft, topp - 15, 50, 20)
+                            Using timeFont As New Font("Arial", 8)
                             Select Case GDataType
                                 Case 0
                                     If Data(jj1, 1) <> "" Then
-                                        gr.DrawString("(" & Data(jj1, 1) & ")", New Font("Arial", 8), FontBrush, r1, sf)
+                                        gr.DrawString("(" & Data(jj1, 1) & ")", timeFont, FontBrush, r1, sf)
                                     End If
                                 Case 9
                                     If Data(jj1, 13) <> "" Then
-                                        gr.DrawString("(" & Data(jj1, 13) & ")", New Font("Arial", 8), FontBrush, r1, sf)
+                                        gr.DrawString("(" & Data(jj1, 13) & ")", timeFont, FontBrush, r1, sf)
                                     End If
                                 Case 10
                                     If Data(jj1, 16) <> "" Then
-                                        gr.DrawString("(" & Data(jj1, 16) & ")", New Font("Arial", 8), FontBrush, r1, sf)
+                                        gr.DrawString("(" & Data(jj1, 16) & ")", timeFont, FontBrush, r1, sf)
                                     End If
                             End Select
+                            End Using
                         End If
                     End If
                 Next
@@ -564,7 +566,9 @@ Partial Public Class frmMain
                         End If
 
                         Dim val As String = BMI(jj1).ToString("#,0.0")
-                        gr.DrawString(val, New Font("Arial", 9), FontBrush, New Point(lblLeft, topp))
+                        Using lblFont As New Font("Arial", 9)
+                            gr.DrawString(val, lblFont, FontBrush, New Point(lblLeft, topp))
+                        End Using
                     End If
                 Next
             End Using

@@ -180,6 +180,15 @@ Public Class Part021Tests
         Assert.True(f.TextBox1.Visible)
         Enter(f.TextBox1, "歯医者")
         Assert.Equal({"歯医者 4 7 0 0"}, ReadDay(day))
+        ' A click on another day while typing puts the entry where the box was opened.
+        Pick(g, 5, 2, 2)
+        Run(f, "DataGridView1_Mouseup", g, InCell(g, 5, 2))
+        f.TextBox1.Text = "買い物"
+        Pick(g, 2, 10, 12)
+        Run(f, "DataGridView1_Mouseup", g, InCell(g, 2, 12))
+        Assert.False(f.TextBox1.Visible)
+        Assert.Equal({"買い物 2 2 0 0"}, ReadDay(Today.AddDays(4)))
+        Assert.Empty(ReadDay(Today.AddDays(1)))
         ' A click on the entry opens the box with its title; a new title replaces it.
         Pick(g, 3, 5, 5)
         Run(f, "DataGridView1_Mouseup", g, InCell(g, 3, 5))

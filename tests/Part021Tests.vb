@@ -235,6 +235,9 @@ Public Class Part021Tests
         Dim f As frmTimeView = Start()
         Dim g As DataGridView = Grid(f)
         Dim menu As ContextMenuStrip = CType(Member(f, "ContextMenuStrip1"), ContextMenuStrip)
+        ' The time column is no day: a right click there opens no menu.
+        Run(f, "DataGridView1_MouseDown_Con", g, InCell(g, 0, 4, MouseButtons.Right))
+        Assert.False(menu.Visible)
         Run(f, "DataGridView1_MouseDown_Con", g, InCell(g, 1, 4, MouseButtons.Right))
         ClickItem(menu, "csCopy7")
         Assert.Equal("?*%" & vbTab & "4" & vbTab & "5" & vbTab & "読書" & vbTab & "3" & vbTab & vbTab & "0", Clipboard.GetText())

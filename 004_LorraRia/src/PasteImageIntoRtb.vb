@@ -33,7 +33,7 @@ Public Class PasteImageIntoRtb
             RTB.Paste(format)
         End If
 
-        If CBool(GetSetting("TALNOREL_Diary.NP", "StartUp", "ClipBoardClear", "")) Then
+        If CBool(GetSetting("TALNOREL_Diary.NP", "StartUp", "ClipBoardClear", "False")) Then
             '画像をクリップボードに残さない
             Clipboard.Clear()
         End If

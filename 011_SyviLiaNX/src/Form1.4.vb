@@ -197,7 +197,7 @@ Partial Public Class Form1
         End If
 
         ' The ClipBoardClear setting must hold a value CBool accepts, such as True or False.
-        If CBool(GetSetting("TALNOREL_Diary.NP", "StartUp", "ClipBoardClear", "")) Then
+        If CBool(GetSetting("TALNOREL_Diary.NP", "StartUp", "ClipBoardClear", "False")) Then
             System.Windows.Forms.Clipboard.Clear() 'クリップボードを空
         End If
     End Sub

@@ -606,7 +606,7 @@ tsInsert.MouseLeave, tsCopy.MouseLeave
                 Dim ext As String = LCase(System.IO.Path.GetExtension(ctPhotoFiles(0)))
                 If Array.IndexOf(New String() {".jpg", ".jpeg", ".bmp", ".gif", ".png"}, ext) <> -1 Then
                     Try
-                        Dim myFS As System.IO.FileStream = System.IO.File.OpenRead(ctPhotoFiles(0))
+                        Dim myFS As New System.IO.MemoryStream(System.IO.File.ReadAllBytes(ctPhotoFiles(0)))
                         PhotoImage = Image.FromStream(myFS, False, False)
                         csPhotoPaste2.Enabled = True
                     Catch ex As Exception
@@ -718,7 +718,7 @@ tsInsert.MouseLeave, tsCopy.MouseLeave
         RichTextBox1.SelectionLength = 0
         rtBox.Dispose()
         ' Empties the clipboard after pasting when the ClipBoardClear setting is true.
-        If CBool(GetSetting("TALNOREL_Diary.NP", "StartUp", "ClipBoardClear", "")) Then Call Clipboard.Clear()
+        If CBool(GetSetting("TALNOREL_Diary.NP", "StartUp", "ClipBoardClear", "False")) Then Call Clipboard.Clear()
     End Sub
 
     Public Sub csFont_Click(ByVal sender As Object, ByVal e As EventArgs) Handles csFont.Click
@@ -781,7 +781,7 @@ tsInsert.MouseLeave, tsCopy.MouseLeave
 
         Try
             Using myFS As New System.IO.FileStream(oFile.FileName, System.IO.FileMode.Open, System.IO.FileAccess.Read)
-                Dim myBmp As Image = Image.FromStream(myFS, True, True)
+                Dim myBmp As Image = Image.FromStream(New System.IO.MemoryStream(New System.IO.BinaryReader(myFS).ReadBytes(CInt(myFS.Length))), True, True)
                 Dim pForm = New VelbeVan.NX.frmPhotoRtbPaste(Me, "StrTemplate", myBmp)
                 pForm.Show(Me)
             End Using

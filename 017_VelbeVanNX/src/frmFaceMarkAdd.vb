@@ -432,7 +432,7 @@ Public Class frmFaceMarkAdd
                     tsLabel1.Text = "登録数:" & FlowLayoutPanel1.Controls.Count & "件"
                     tsLabel1.ForeColor = IIf(DarkMode = True, Color.White, Color.Black)
                     '
-                    If GetSetting("TALNOREL_Diary.NP", "StartUp", "ClipBoardClear", "") Then
+                    If GetSetting("TALNOREL_Diary.NP", "StartUp", "ClipBoardClear", "False") Then
                         ' Clears the clipboard only when the user setting ClipBoardClear is on.
                         Clipboard.Clear()
                     End If
@@ -584,7 +584,7 @@ Public Class frmFaceMarkAdd
         FaceLabel.Parent = FacePnl
         FaceLabel.AutoSize = True
         FaceLabel.BackColor = Color.Transparent
-        FaceLabel.Font = IIf(DarkMode = True, New Font("メイリオ", 9, FontStyle.Bold), New Font("メイリオ", 9))
+        FaceLabel.Font = New Font("メイリオ", 9, If(DarkMode = True, FontStyle.Bold, FontStyle.Regular))
         FaceLabel.Text = pFaceMark
         FaceLabel.AllowDrop = True
         ' The reading rides on the emoticon label's Tag. The edit branch reads it from there, and

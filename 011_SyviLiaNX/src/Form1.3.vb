@@ -250,6 +250,13 @@ Partial Public Class Form1
         ' handler run on the form's thread.
         pr_TextRtf.EnableRaisingEvents = True
         pr_TextRtf.SynchronizingObject = Me
+        Dim startedTemp As String = TempFile
+        Dim startedData As String = DataFile
+        AddHandler pr_TextRtf.Exited, Sub(s As Object, ev As EventArgs)
+                                          DirectCast(s, Process).Close()
+                                          System.IO.File.Delete(startedTemp)
+                                          System.IO.File.Delete(startedData)
+                                      End Sub
 
     End Sub
 

@@ -461,7 +461,7 @@ Partial Public Class Form1
                 Dim fm = {".jpg", ".jpeg", ".bmp", ".gif", ".png"}
                 If Array.IndexOf(fm, Extension) <> -1 Then  '拡張子が画像なら
                     Try
-                        Dim MyFs As FileStream = File.OpenRead(flist(0))
+                        Dim MyFs As New MemoryStream(File.ReadAllBytes(flist(0)))
                         ' GDI+ needs the stream to stay open for as long as the image is in use,
                         ' so it is not closed here.
                         PhotoImage = Image.FromStream(MyFs, False, False)

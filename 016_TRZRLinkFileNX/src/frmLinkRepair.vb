@@ -475,6 +475,8 @@ Public Class frmLinkRepair
             Next
 
             GuideLabel.Text = ""
+            tsReset.Enabled = False
+            tsRepair.Enabled = False
             SearchSub()
 
             GuideLabel.Text = j & "件のリンク情報を修復しました。一括修復を継続できます。修復方法を選択し直すこともできます"
@@ -482,8 +484,6 @@ Public Class frmLinkRepair
             GroupBox1.Enabled = True
             RadioBackColorSetSub(Color.Transparent)
             GroupBox2.Visible = False
-            tsReset.Enabled = False
-            tsRepair.Enabled = False
 
             DataGridView1.Enabled = True
 
@@ -529,6 +529,8 @@ Public Class frmLinkRepair
                 End If
 
                 GuideLabel.Text = ""
+                tsReset.Enabled = False
+                tsRepair.Enabled = False
                 SearchSub()
 
                 GuideLabel.Text = "リンク情報を修復しました。ファイルパスの修復を継続できます。修復方法を選択し直すこともできます"
@@ -536,8 +538,6 @@ Public Class frmLinkRepair
                 GroupBox1.Enabled = True
                 RadioBackColorSetSub(Color.Transparent)
                 GroupBox2.Visible = False
-                tsReset.Enabled = False
-                tsRepair.Enabled = False
 
                 DataGridView1.Enabled = True
                 DataGridView1.ClearSelection()

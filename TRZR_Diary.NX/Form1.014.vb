@@ -125,13 +125,9 @@ Partial Class Form1
         End If
         Dim layerPath As String = TALNOREL_Path & "PhotoFrameFolder\StringData\" & PhotoFrameIdx014 & ".png"
         Dim photo As Image, layer As Image = Nothing
-        Using fs As New FileStream(photoPath, FileMode.Open, FileAccess.Read)
-            photo = Image.FromStream(fs, True, True)
-        End Using
+        photo = Image.FromStream(New MemoryStream(File.ReadAllBytes(photoPath)), True, True)
         If File.Exists(layerPath) Then
-            Using fs As New FileStream(layerPath, FileMode.Open, FileAccess.Read)
-                layer = Image.FromStream(fs)
-            End Using
+            layer = Image.FromStream(New MemoryStream(File.ReadAllBytes(layerPath)))
         End If
         Dim frame As New Size(400, 300)
         Dim r As Double = Math.Min(frame.Width / photo.Width, frame.Height / photo.Height)

@@ -39,9 +39,7 @@ Partial Class Form1
                 .Filter = "画像ファイル(*.jpg;*.jpeg;*.png;*.gif;*.bmp)|*.jpg;*.jpeg;*.png;*.gif;*.bmp|すべてのファイル(*.*)|*.*"}
             If dlg.ShowDialog(Me) <> DialogResult.OK Then Return
             Try
-                Using fs As New IO.FileStream(dlg.FileName, IO.FileMode.Open, IO.FileAccess.Read)
-                    Call New VelbeVan.NX.frmPhotoRtbPaste(Me, "Main", Image.FromStream(fs, True, True)).Show(Me)
-                End Using
+                Call New VelbeVan.NX.frmPhotoRtbPaste(Me, "Main", Image.FromStream(New IO.MemoryStream(IO.File.ReadAllBytes(dlg.FileName)), True, True)).Show(Me)
             Catch ex As Exception
                 MsgBox("写真の取り込みに失敗しました", MsgBoxStyle.Information, "徒然Diary.NX")
             End Try

@@ -33,11 +33,11 @@ Partial Public Class frmNoteView
         If System.IO.File.Exists(LinkFileName) Then
             Dim readStr As String
             Dim sr1 As New System.IO.StreamReader(LinkFileName, System.Text.Encoding.GetEncoding("Shift_JIS"))
-            Do
+            Do While cIDX < 3
                 readStr = sr1.ReadLine()
-                ' Comparing with = Nothing treats Nothing as an empty string, so a blank line
-                ' stops the reading just as the end of the file does.
-                If readStr = Nothing Then Exit Do
+                ' Only the end of the file stops the reading; a blank line is passed over.
+                If readStr Is Nothing Then Exit Do
+                If readStr = "" Then Continue Do
                 strArray = Split(readStr, vbTab)
                 ' Lines with fewer than three tab-separated fields are padded, so strArray(1) and
                 ' strArray(2) can always be indexed. The padding elements are Nothing.
@@ -53,7 +53,9 @@ Partial Public Class frmNoteView
                             ' If the icon cannot be looked up, for example because the file is
                             ' missing, the item is shown without an image instead of stopping the
                             ' read.
-                            cImage = Icon.ExtractAssociatedIcon(strArray(2)).ToBitmap
+                            Using ico As Icon = Icon.ExtractAssociatedIcon(strArray(2))
+                                cImage = ico.ToBitmap
+                            End Using
                         Catch ex As Exception
                             cImage = Nothing
                         End Try

@@ -939,7 +939,7 @@ Public Class Form1
                         ' 元の左端が領域内であったら左端合わせ.
                         caller.Left = 0
 
-                    ElseIf nowRight >= caller.Parent.Right Then
+                    ElseIf nowRight >= caller.Parent.Width Then
                         ' 移動後右端が領域内であったらそのまま移動
                         ' つまり下限側に制約がかかっている.
                         caller.Left = nowLeft
@@ -964,7 +964,7 @@ Public Class Form1
                     If nowTop >= 0 Then
                         caller.Top = 0
 
-                    ElseIf nowBottom >= caller.Parent.Bottom Then
+                    ElseIf nowBottom >= caller.Parent.Height Then
                         caller.Top = nowTop
 
                     Else

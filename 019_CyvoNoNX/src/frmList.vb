@@ -567,6 +567,7 @@ Public Class frmList
         ' If the weather file is missing, every weather cell for that month stays blank.
         If System.IO.File.Exists(cWeatherFile) Then
             cWeatherFileOpenSub()
+            Try
 
             For j As Integer = 1 To 31
                 rowHizuke = yyyymm & "/" & j
@@ -645,7 +646,9 @@ Public Class frmList
 
             Next
 
+            Finally
             cWeatherFileCloseSub()
+            End Try
         End If
     End Sub
 

@@ -113,6 +113,8 @@ Public Class Part015Tests
                   Dim rows = CType(Ctl(f, "DataGridView1"), DataGridView).Rows.Cast(Of DataGridViewRow).
                       ToDictionary(Function(r) CStr(r.Cells(1).Value), Function(r) CStr(r.Cells(2).Value) & "|" & CStr(r.Cells(3).Value).Trim)
                   Assert.Equal("Walk in the park|We walked in the park.", rows("2026/12/11"))
+                  ' A quoted-printable UTF-8 body keeps its bytes until the charset decodes them.
+                  Assert.Equal("Cherry blossoms|桜が咲きました。", rows("2026/12/12"))
                   Assert.Equal("今日の日記|桜が咲きました。" & vbCrLf & "散歩に行きました。", rows("2026/12/13"))
                   CType(Ctl(f, "CheckBox2"), CheckBox).Checked = True
                   Click("nextBtn")(f)

@@ -692,9 +692,11 @@ Partial Public Class Form1
     Private Sub ToolStrip1_MouseMove(ByVal sender As Object, ByVal e As MouseEventArgs) _
        Handles ToolStrip1.MouseMove
 
-        ' Moving the mouse restores the normal item tooltips and clears the balloon text.
-        ToolStrip1.ShowItemToolTips = True
-        ToolTip1.SetToolTip(ToolStrip1, "")
+        ' Moving the mouse off the buttons restores the normal item tooltips and clears the balloon text.
+        If Not TypeOf ToolStrip1.GetItemAt(e.Location) Is ToolStripButton Then
+            ToolStrip1.ShowItemToolTips = True
+            ToolTip1.SetToolTip(ToolStrip1, "")
+        End If
 
     End Sub
 

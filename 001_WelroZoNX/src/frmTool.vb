@@ -296,9 +296,11 @@ Public Class frmTool
 		ToolTip1.SetToolTip(ToolStrip1, sender.tooltiptext)
 	End Sub
 	Private Sub ToolStrip1_MouseMove(sender As Object, e As MouseEventArgs) Handles ToolStrip1.MouseMove
-		' Moving over the strip itself restores the default tooltips and clears the balloon text.
-		ToolStrip1.ShowItemToolTips = True 'ToolStripのデフォルトのツールチップを使う
-		ToolTip1.SetToolTip(CType(sender, Control), "")
+		' Moving over the strip off its buttons restores the default tooltips and clears the balloon text.
+		If ToolStrip1.GetItemAt(e.Location) IsNot tsExit AndAlso ToolStrip1.GetItemAt(e.Location) IsNot tsSave Then
+			ToolStrip1.ShowItemToolTips = True 'ToolStripのデフォルトのツールチップを使う
+			ToolTip1.SetToolTip(CType(sender, Control), "")
+		End If
 	End Sub
 	Private Sub ToolTip1_Popup(ByVal sender As Object, ByVal e As System.Windows.Forms.PopupEventArgs) Handles ToolTip1.Popup
 		' Every balloon is drawn at a fixed 500 by 50.

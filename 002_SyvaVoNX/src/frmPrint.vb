@@ -1041,8 +1041,10 @@ tsPageSet.MouseLeave, tsExit.MouseLeave, tsHelp.MouseLeave
     End Sub
 
     Private Sub ToolStrip1_MouseMove(sender As Object, e As MouseEventArgs) Handles ToolStrip1.MouseMove
-        ToolStrip1.ShowItemToolTips = True
-        ToolTip1.SetToolTip(ToolStrip1, "")
+        If Not TypeOf ToolStrip1.GetItemAt(e.Location) Is ToolStripButton Then
+            ToolStrip1.ShowItemToolTips = True
+            ToolTip1.SetToolTip(ToolStrip1, "")
+        End If
 
     End Sub
 

@@ -1243,8 +1243,10 @@ Public Class frmPhotoAdd
         ToolTip1.Show(sender.tooltiptext, ToolStrip1, btnLocation, 5000)
     End Sub
     Private Sub ToolStrip1_MouseMove(sender As Object, e As MouseEventArgs) Handles ToolStrip1.MouseMove
-        ToolStrip1.ShowItemToolTips = True
-        ToolTip1.SetToolTip(ToolStrip1, "")
+        If Not TypeOf ToolStrip1.GetItemAt(e.Location) Is ToolStripButton AndAlso ToolStrip1.GetItemAt(e.Location) IsNot tsInputSize Then
+            ToolStrip1.ShowItemToolTips = True
+            ToolTip1.SetToolTip(ToolStrip1, "")
+        End If
     End Sub
     Private Sub ToolTip1_Popup(sender As Object, e As PopupEventArgs) Handles ToolTip1.Popup
         ' Fixed popup size so the long menu texts fit.

@@ -1434,8 +1434,10 @@ Public Class frmFavorite
     End Sub
 
     Private Sub ToolStrip1_MouseMove(sender As Object, e As MouseEventArgs) Handles ToolStrip1.MouseMove
-        ToolStrip1.ShowItemToolTips = True
-        ToolTip1.SetToolTip(ToolStrip1, "")
+        If Not TypeOf ToolStrip1.GetItemAt(e.Location) Is ToolStripButton Then
+            ToolStrip1.ShowItemToolTips = True
+            ToolTip1.SetToolTip(ToolStrip1, "")
+        End If
     End Sub
 
     Private Sub ToolStrip2Button_MouseEnter(sender As Object, e As EventArgs) Handles TsFavoriteAdd.MouseEnter, TsFolderAdd.MouseEnter
@@ -1446,8 +1448,10 @@ Public Class frmFavorite
     End Sub
 
     Private Sub ToolStrip2_MouseMove(sender As Object, e As MouseEventArgs) Handles ToolStrip2.MouseMove
-        ToolStrip2.ShowItemToolTips = True
-        ToolTip2.SetToolTip(ToolStrip2, "")
+        If ToolStrip2.GetItemAt(e.Location) IsNot TsFavoriteAdd AndAlso ToolStrip2.GetItemAt(e.Location) IsNot TsFolderAdd Then
+            ToolStrip2.ShowItemToolTips = True
+            ToolTip2.SetToolTip(ToolStrip2, "")
+        End If
     End Sub
 
     Private Sub ToolTip1_2_Popup(sender As Object, e As PopupEventArgs) Handles ToolTip1.Popup, ToolTip2.Popup

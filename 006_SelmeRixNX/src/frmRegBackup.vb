@@ -179,8 +179,10 @@ Public Class frmRegBackup
         ToolTip1.SetToolTip(Me.ToolStrip1, Msg)
     End Sub
     Private Sub ToolStrip1_MouseMove(sender As Object, e As MouseEventArgs) Handles ToolStrip1.MouseMove
-        ToolStrip1.ShowItemToolTips = True
-        ToolTip1.SetToolTip(sender, "")
+        If Not TypeOf ToolStrip1.GetItemAt(e.Location) Is ToolStripButton Then
+            ToolStrip1.ShowItemToolTips = True
+            ToolTip1.SetToolTip(sender, "")
+        End If
     End Sub
     Private Sub ToolTip1_Popup(sender As Object, e As PopupEventArgs) Handles ToolTip1.Popup
         Dim Width As Integer = 500

@@ -452,9 +452,11 @@ Public Class frmSBackup
         ToolTip1.SetToolTip(Me.ToolStrip1, sender.tooltiptext)
     End Sub
     Private Sub ToolStrip1_MouseMove(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles ToolStrip1.MouseMove
-        ' Moving over the strip turns item tooltips back on and clears the balloon text.
-        ToolStrip1.ShowItemToolTips = True
-        ToolTip1.SetToolTip(CType(sender, Control), "")
+        ' Moving over the strip off its buttons turns item tooltips back on and clears the balloon text.
+        If Not TypeOf ToolStrip1.GetItemAt(e.Location) Is ToolStripButton Then
+            ToolStrip1.ShowItemToolTips = True
+            ToolTip1.SetToolTip(CType(sender, Control), "")
+        End If
     End Sub
     Private Sub ToolTip1_Popup(ByVal sender As Object, ByVal e As System.Windows.Forms.PopupEventArgs) Handles ToolTip1.Popup
         ' Every tooltip from ToolTip1 gets this fixed 500 x 50 size.

@@ -277,11 +277,13 @@ Public Class frmSRestore
         ToolTip1.SetToolTip(ToolStrip1, CStr(sender.tooltiptext))
     End Sub
     ''' <summary>
-    ''' Moving over the strip turns item tooltips back on and clears the balloon.
+    ''' Moving over the strip off its buttons turns item tooltips back on and clears the balloon.
     ''' </summary>
     Private Sub ToolStrip1_MouseMove(sender As Object, e As MouseEventArgs) Handles ToolStrip1.MouseMove
-        ToolStrip1.ShowItemToolTips = True
-        ToolTip1.SetToolTip(CType(sender, Control), "")
+        If Not TypeOf ToolStrip1.GetItemAt(e.Location) Is ToolStripButton Then
+            ToolStrip1.ShowItemToolTips = True
+            ToolTip1.SetToolTip(CType(sender, Control), "")
+        End If
     End Sub
     Private Sub ToolTip1_Popup(sender As Object, e As PopupEventArgs) Handles ToolTip1.Popup
         ' Every popup is forced to 500 by 50 pixels.

@@ -1206,9 +1206,11 @@ Public Class frmVideoList
     Private Sub ToolStrip1_MouseMove(sender As Object, e As MouseEventArgs) Handles ToolStrip1.MouseMove
 
         'ToolStripのMoseMoveを有効にする
-        ToolStrip1.ShowItemToolTips = True
-        'MouseMoveが無効になる対策
-        ToolTip1.SetToolTip(ToolStrip1, "")
+        If Not TypeOf ToolStrip1.GetItemAt(e.Location) Is ToolStripButton Then
+            ToolStrip1.ShowItemToolTips = True
+            'MouseMoveが無効になる対策
+            ToolTip1.SetToolTip(ToolStrip1, "")
+        End If
 
 
     End Sub

@@ -706,8 +706,10 @@ Public Class frmVideoSearch
     End Sub
 
     Private Sub ToolStrip1_MouseMove(sender As Object, e As MouseEventArgs) Handles ToolStrip1.MouseMove
-        ToolStrip1.ShowItemToolTips = True
-        ToolTip1.SetToolTip(ToolStrip1, "")
+        If ToolStrip1.GetItemAt(e.Location) IsNot tsClose AndAlso ToolStrip1.GetItemAt(e.Location) IsNot tsHelp Then
+            ToolStrip1.ShowItemToolTips = True
+            ToolTip1.SetToolTip(ToolStrip1, "")
+        End If
 
     End Sub
 

@@ -866,8 +866,10 @@ Koko:
     '何もないときはＴｏｏｌＴｉｐを表示
     Private Sub ToolStrip1_MouseMove(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles ToolStrip1.MouseMove
         ' ToolStripのツールヒントを削除
-        ToolStrip1.ShowItemToolTips = True
-        ToolTip1.SetToolTip(ToolStrip1, "")
+        If Not TypeOf ToolStrip1.GetItemAt(e.Location) Is ToolStripButton Then
+            ToolStrip1.ShowItemToolTips = True
+            ToolTip1.SetToolTip(ToolStrip1, "")
+        End If
     End Sub
 
     'ToolTipのコントロールの大きさを自動的に可変にする

@@ -1217,8 +1217,10 @@ tsInsert.MouseEnter, tsCopy.MouseEnter
     End Sub
 
     Private Sub ToolStrip1_MouseMove(sender As System.Object, e As System.Windows.Forms.MouseEventArgs) Handles ToolStrip1.MouseMove
-        ToolStrip1.ShowItemToolTips = True
-        ToolTip2.SetToolTip(ToolStrip1, "")
+        If Not TypeOf ToolStrip1.GetItemAt(e.Location) Is ToolStripButton Then
+            ToolStrip1.ShowItemToolTips = True
+            ToolTip2.SetToolTip(ToolStrip1, "")
+        End If
     End Sub
     ''' <summary>
     ''' Fixes the balloon to 500 x 50 so the longer insert tooltip fits.

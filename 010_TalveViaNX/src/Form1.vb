@@ -1314,8 +1314,10 @@ Public Class Form1
     End Sub
 
     Private Sub ToolStrip1_MouseMove(sender As Object, e As MouseEventArgs) Handles ToolStrip1.MouseMove
-        ToolStrip1.ShowItemToolTips = True
-        ToolTip1.SetToolTip(ToolStrip1, "")          'ToolTipを消去
+        If Not TypeOf ToolStrip1.GetItemAt(e.Location) Is ToolStripButton Then
+            ToolStrip1.ShowItemToolTips = True
+            ToolTip1.SetToolTip(ToolStrip1, "")          'ToolTipを消去
+        End If
     End Sub
 
     Private Sub ToolTip1_Popup(sender As Object, e As PopupEventArgs) Handles ToolTip1.Popup
@@ -1331,8 +1333,10 @@ Public Class Form1
     End Sub
 
     Private Sub ToolStrip2_MouseMove(sender As Object, e As MouseEventArgs) Handles ToolStrip2.MouseMove
-        ToolStrip2.ShowItemToolTips = True
-        ToolTip1.SetToolTip(ToolStrip2, "")          'ToolTipを消去
+        If Not TypeOf ToolStrip2.GetItemAt(e.Location) Is ToolStripButton Then
+            ToolStrip2.ShowItemToolTips = True
+            ToolTip1.SetToolTip(ToolStrip2, "")          'ToolTipを消去
+        End If
     End Sub
 
 End Class

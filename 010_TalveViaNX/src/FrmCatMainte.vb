@@ -679,8 +679,10 @@ Public Class frmCatMainte
     Private Sub ToolStrip1_MouseMove(ByVal sender As Object,
             ByVal e As System.Windows.Forms.MouseEventArgs) _
             Handles ToolStrip1.MouseMove
-        ToolStrip1.ShowItemToolTips = True
-        ToolTip1.SetToolTip(ToolStrip1, "")
+        If Not TypeOf ToolStrip1.GetItemAt(e.Location) Is ToolStripButton Then
+            ToolStrip1.ShowItemToolTips = True
+            ToolTip1.SetToolTip(ToolStrip1, "")
+        End If
 
     End Sub
 

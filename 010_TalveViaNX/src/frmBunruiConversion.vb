@@ -360,8 +360,10 @@ Public Class frmBunruiConversion
     End Sub
 
     Private Sub ToolStrip1_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles ToolStrip1.MouseMove
-        ToolStrip1.ShowItemToolTips = True   '本当は、ここでは非表示にしておきたかった
-        ToolTip1.SetToolTip(ToolStrip1, "")
+        If Not TypeOf ToolStrip1.GetItemAt(e.Location) Is ToolStripButton Then
+            ToolStrip1.ShowItemToolTips = True   '本当は、ここでは非表示にしておきたかった
+            ToolTip1.SetToolTip(ToolStrip1, "")
+        End If
     End Sub
 
     Private Sub ToolTip1_Popup(ByVal sender As Object, ByVal e As System.Windows.Forms.PopupEventArgs) Handles ToolTip1.Popup

@@ -250,10 +250,12 @@ Public Class frmBunruiSel
     End Sub
 
     Private Sub ToolStrip1_MouseMove(sender As Object, e As MouseEventArgs) Handles ToolStrip1.MouseMove
-        ' Moving over the strip brings back the per-item tooltips and clears the balloon set on
-        ' entry.
-        ToolStrip1.ShowItemToolTips = True
-        ToolTip1.SetToolTip(ToolStrip1, "")
+        ' Moving over the strip off its buttons brings back the per-item tooltips and clears the
+        ' balloon set on entry.
+        If ToolStrip1.GetItemAt(e.Location) IsNot tsCatMainte AndAlso ToolStrip1.GetItemAt(e.Location) IsNot tsExit Then
+            ToolStrip1.ShowItemToolTips = True
+            ToolTip1.SetToolTip(ToolStrip1, "")
+        End If
     End Sub
 
     Private Sub ToolTip1_Popup(sender As Object, e As System.Windows.Forms.PopupEventArgs) Handles ToolTip1.Popup

@@ -296,9 +296,11 @@ Public Class frmExport
 
     Private Sub ToolStrip1_MouseMove(sender As Object, e As MouseEventArgs) Handles ToolStrip1.MouseMove
 
-        ' Moving over the strip brings back its own item tooltips and clears the balloon text.
-        ToolStrip1.ShowItemToolTips = True
-        ToolTip1.SetToolTip(sender, "")
+        ' Moving over the strip off its buttons brings back its own item tooltips and clears the balloon text.
+        If Not TypeOf ToolStrip1.GetItemAt(e.Location) Is ToolStripButton Then
+            ToolStrip1.ShowItemToolTips = True
+            ToolTip1.SetToolTip(sender, "")
+        End If
 
     End Sub
 

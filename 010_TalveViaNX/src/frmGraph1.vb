@@ -1076,9 +1076,11 @@ SIBLING:
 
     Private Sub ToolStrip1_MouseMove(sender As Object, e As MouseEventArgs) Handles _
                                                 ToolStrip1.MouseMove
-        ' Any move over the strip clears the balloon and turns the strip's own tooltips back on.
-        Me.ToolStrip1.ShowItemToolTips = True                                           'ツールチップを有効にする
-        ToolTip1.SetToolTip(Me.ToolStrip1, "")                                          'ツールチップを削除
+        ' Any move over the strip off its buttons clears the balloon and turns the strip's own tooltips back on.
+        If Not TypeOf Me.ToolStrip1.GetItemAt(e.Location) Is ToolStripButton Then
+            Me.ToolStrip1.ShowItemToolTips = True                                           'ツールチップを有効にする
+            ToolTip1.SetToolTip(Me.ToolStrip1, "")                                          'ツールチップを削除
+        End If
     End Sub
 
     Private Sub ToolTip1_Popup(ByVal sender As Object, ByVal e As System.Windows.Forms.PopupEventArgs) Handles ToolTip1.Popup

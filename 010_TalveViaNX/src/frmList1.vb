@@ -918,8 +918,10 @@ Public Class frmList1
 
     'メニューがうえにある時は
     Private Sub ToolStrip1_MouseMove(sender As Object, e As MouseEventArgs) Handles ToolStrip1.MouseMove
-        ToolStrip1.ShowItemToolTips = True                      'ノーマルなツールチップを元に戻す
-        ToolTip1.SetToolTip(ToolStrip1, "")
+        If Not TypeOf ToolStrip1.GetItemAt(e.Location) Is ToolStripButton Then
+            ToolStrip1.ShowItemToolTips = True                      'ノーマルなツールチップを元に戻す
+            ToolTip1.SetToolTip(ToolStrip1, "")
+        End If
     End Sub
 
     'ツールチップはみ出し対処

@@ -587,8 +587,10 @@ Partial Public Class Form1
         ToolTip1.SetToolTip(ToolStrip1, sender.tooltiptext)
     End Sub
     Private Sub ToolStrip1_MouseMove(sender As Object, e As MouseEventArgs) Handles ToolStrip1.MouseMove
-        ToolStrip1.ShowItemToolTips = True
-        ToolTip1.SetToolTip(ToolStrip1, "")
+        If Not TypeOf ToolStrip1.GetItemAt(e.Location) Is ToolStripButton AndAlso Not TypeOf ToolStrip1.GetItemAt(e.Location) Is ToolStripDropDownButton Then
+            ToolStrip1.ShowItemToolTips = True
+            ToolTip1.SetToolTip(ToolStrip1, "")
+        End If
     End Sub
     Private Sub ToolTip1_Popup(sender As Object, e As PopupEventArgs) Handles ToolTip1.Popup
         ' Every tip popup gets the same 500 × 50 size.

@@ -339,8 +339,10 @@ Public Class Form2
     ''' balloon text.
     ''' </summary>
     Private Sub ToolStrip1_MouseMove(sender As Object, e As MouseEventArgs) Handles ToolStrip1.MouseMove
-        ToolStrip1.ShowItemToolTips = True
-        ToolTip1.SetToolTip(sender, "")
+        If ToolStrip1.GetItemAt(e.Location) IsNot tsExit AndAlso ToolStrip1.GetItemAt(e.Location) IsNot tsSave Then
+            ToolStrip1.ShowItemToolTips = True
+            ToolTip1.SetToolTip(sender, "")
+        End If
     End Sub
 
     Private Sub ToolTip1_Popup(sender As Object, e As PopupEventArgs) Handles ToolTip1.Popup

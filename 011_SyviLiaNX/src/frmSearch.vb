@@ -691,10 +691,12 @@ Public Class frmSearch
     Private Sub ToolStrip1_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles ToolStrip1.MouseMove
 
         '標準のツールチップの設定に戻す
-        ToolStrip1.ShowItemToolTips = True
+        If Not TypeOf ToolStrip1.GetItemAt(e.Location) Is ToolStripButton Then
+            ToolStrip1.ShowItemToolTips = True
 
-        'ツールチップを表示しないようにする
-        ToolTip1.SetToolTip(ToolStrip1, "")
+            'ツールチップを表示しないようにする
+            ToolTip1.SetToolTip(ToolStrip1, "")
+        End If
 
     End Sub
 

@@ -801,8 +801,10 @@ Public Class frmTableView
         ToolTip1.SetToolTip(ToolStrip1, sender.tooltiptext)
     End Sub
     Private Sub ToolStrip1_MouseMove(sender As Object, e As MouseEventArgs) Handles ToolStrip1.MouseMove
-        ToolTip1.SetToolTip(ToolStrip1, "")
-        ToolStrip1.ShowItemToolTips = True
+        If Not TypeOf ToolStrip1.GetItemAt(e.Location) Is ToolStripButton Then
+            ToolTip1.SetToolTip(ToolStrip1, "")
+            ToolStrip1.ShowItemToolTips = True
+        End If
     End Sub
     Private Sub ToolStrip2_MouseEnter(sender As Object, e As EventArgs) Handles TssBackY5.MouseEnter, TssBackY.MouseEnter, TssBackM.MouseEnter, TssToday.MouseEnter, TssNextM.MouseEnter, TssNextY5.MouseEnter, TssNextY.MouseEnter
         ToolStrip2.ShowItemToolTips = False
@@ -811,8 +813,10 @@ Public Class frmTableView
         ToolTip2.SetToolTip(ToolStrip2, sender.tooltiptext)
     End Sub
     Private Sub ToolStrip2_MouseMove(sender As Object, e As MouseEventArgs) Handles ToolStrip2.MouseMove
-        ToolTip2.SetToolTip(ToolStrip2, "")
-        ToolStrip2.ShowItemToolTips = True
+        If Not TypeOf ToolStrip2.GetItemAt(e.Location) Is ToolStripButton Then
+            ToolTip2.SetToolTip(ToolStrip2, "")
+            ToolStrip2.ShowItemToolTips = True
+        End If
     End Sub
     Private Sub ToolTip1_ToolTip2_Popup(sender As Object, e As PopupEventArgs) Handles ToolTip1.Popup, ToolTip2.Popup
         ' Every balloon is forced to 500 x 50.

@@ -499,8 +499,10 @@ Public Class frmBatchView
         ToolTip1.SetToolTip(ToolStrip1, sender.tooltiptext)
     End Sub
     Private Sub ToolStrip1_MouseMove(sender As Object, e As MouseEventArgs) Handles ToolStrip1.MouseMove
-        ToolTip1.SetToolTip(ToolStrip1, "")
-        ToolStrip1.ShowItemToolTips = True
+        If ToolStrip1.GetItemAt(e.Location) IsNot tsExit AndAlso ToolStrip1.GetItemAt(e.Location) IsNot tsHelp Then
+            ToolTip1.SetToolTip(ToolStrip1, "")
+            ToolStrip1.ShowItemToolTips = True
+        End If
     End Sub
     Private Sub ToolStrip2_MouseEnter(sender As Object, e As EventArgs) Handles TsNextY5.MouseEnter, TsNextY.MouseEnter, TsNextM.MouseEnter, TsToday.MouseEnter, TsBackM.MouseEnter, TsBackY.MouseEnter, TsBackY5.MouseEnter
         ' ツールチップの表示時間を設定
@@ -511,8 +513,10 @@ Public Class frmBatchView
         ToolTip2.SetToolTip(ToolStrip2, sender.tooltiptext)
     End Sub
     Private Sub ToolStrip2_MouseMove(sender As Object, e As MouseEventArgs) Handles ToolStrip2.MouseMove
-        ToolTip2.SetToolTip(ToolStrip2, "")
-        ToolStrip2.ShowItemToolTips = True
+        If Not TypeOf ToolStrip2.GetItemAt(e.Location) Is ToolStripButton Then
+            ToolTip2.SetToolTip(ToolStrip2, "")
+            ToolStrip2.ShowItemToolTips = True
+        End If
     End Sub
 
     Private Sub ToolTip1_Popup(sender As System.Object, e As System.Windows.Forms.PopupEventArgs) Handles ToolTip1.Popup

@@ -565,8 +565,10 @@ Public Class frmExport
 
     Private Sub ToolStrip1_MouseMove(sender As Object, e As MouseEventArgs) _
             Handles ToolStrip1.MouseMove
-        ToolStrip1.ShowItemToolTips = True        ' ToolStripのToolTipを使用。
-        ToolTip1.SetToolTip(sender, "")
+        If Not TypeOf ToolStrip1.GetItemAt(e.Location) Is ToolStripButton Then
+            ToolStrip1.ShowItemToolTips = True        ' ToolStripのToolTipを使用。
+            ToolTip1.SetToolTip(sender, "")
+        End If
     End Sub
 
     Private Sub ToolTip1_Popup(sender As Object, e As PopupEventArgs) _

@@ -550,8 +550,10 @@ Partial Public Class frmNoteView
 
     Private Sub ToolStrip1_MouseMove(sender As Object, e As MouseEventArgs) Handles ToolStrip1.MouseMove  'OCT6
 
-        ToolTip1.SetToolTip(ToolStrip1, "")
-        ToolStrip1.ShowItemToolTips = True
+        If Not TypeOf ToolStrip1.GetItemAt(e.Location) Is ToolStripButton Then
+            ToolTip1.SetToolTip(ToolStrip1, "")
+            ToolStrip1.ShowItemToolTips = True
+        End If
 
     End Sub
 
@@ -569,8 +571,10 @@ Partial Public Class frmNoteView
 
     Private Sub ToolStrip3_MouseMove(sender As Object, e As MouseEventArgs) Handles ToolStrip3.MouseMove  'OCT6
 
-        ToolTip2.SetToolTip(ToolStrip3, "")
-        ToolStrip3.ShowItemToolTips = True
+        If Not TypeOf ToolStrip3.GetItemAt(e.Location) Is ToolStripButton Then
+            ToolTip2.SetToolTip(ToolStrip3, "")
+            ToolStrip3.ShowItemToolTips = True
+        End If
 
     End Sub
 

@@ -1584,8 +1584,10 @@ Public Class frmSearch
     ''' </summary>
     Private Sub ToolStrip1_MouseMove(sender As Object, e As MouseEventArgs) Handles ToolStrip1.MouseMove
         'ToolStrip1にマウスポインタがある時は、通常のツールチップヲ表示
-        ToolTip1.SetToolTip(ToolStrip1, "")
-        ToolStrip1.ShowItemToolTips = True
+        If Not TypeOf ToolStrip1.GetItemAt(e.Location) Is ToolStripButton Then
+            ToolTip1.SetToolTip(ToolStrip1, "")
+            ToolStrip1.ShowItemToolTips = True
+        End If
     End Sub
 
     Private Sub ToolTip1_Popup(sender As Object, e As PopupEventArgs) Handles ToolTip1.Popup

@@ -131,11 +131,13 @@ Public Class frmTool1
         ToolTip1.SetToolTip(ToolStrip1, sender.tooltiptext)
     End Sub
     ''' <summary>
-    ''' Moving over the strip clears the form tooltip and hands hints back to the items.
+    ''' Moving over the strip off its buttons clears the form tooltip and hands hints back to the items.
     ''' </summary>
     Private Sub ToolStrip1_MouseMove(sender As Object, e As System.Windows.Forms.MouseEventArgs) Handles ToolStrip1.MouseMove
-        ToolTip1.SetToolTip(ToolStrip1, "")
-        ToolStrip1.ShowItemToolTips = True
+        If ToolStrip1.GetItemAt(e.Location) IsNot tsSave AndAlso ToolStrip1.GetItemAt(e.Location) IsNot tsExit Then
+            ToolTip1.SetToolTip(ToolStrip1, "")
+            ToolStrip1.ShowItemToolTips = True
+        End If
     End Sub
 
     Private Sub ToolTip2_Popup(sender As Object, e As PopupEventArgs) Handles ToolTip1.Popup

@@ -289,10 +289,12 @@ Public Class frmPhotoCopy
     '   マウスが移動した（ツールチップを消す）
     '-------------------------------------------------------------------------------
     Private Sub ToolStrip1_MouseMove(sender As Object, e As System.Windows.Forms.MouseEventArgs) Handles ToolStrip1.MouseMove
-        ' Item tooltips come back and the balloon is cleared as soon as the mouse moves, so both
-        ' never show at once.
-        ToolStrip1.ShowItemToolTips = True
-        ToolTip1.SetToolTip(ToolStrip1, "")
+        ' Item tooltips come back and the balloon is cleared as soon as the mouse moves off the
+        ' button, so both never show at once.
+        If ToolStrip1.GetItemAt(e.Location) IsNot tsExit Then
+            ToolStrip1.ShowItemToolTips = True
+            ToolTip1.SetToolTip(ToolStrip1, "")
+        End If
     End Sub
 
     '-------------------------------------------------------------------------------

@@ -546,11 +546,13 @@ Public Class frmSizeChange
     End Sub
 
     ''' <summary>
-    ''' Moving over the strip restores the built-in item tooltips and clears the balloon text.
+    ''' Moving over the strip off its buttons restores the built-in item tooltips and clears the balloon text.
     ''' </summary>
     Private Sub ToolStrip1_MouseMove(sender As Object, e As MouseEventArgs) Handles ToolStrip1.MouseMove
-        ToolStrip1.ShowItemToolTips = True
-        ToolTip1.SetToolTip(ToolStrip1, "")
+        If Not TypeOf ToolStrip1.GetItemAt(e.Location) Is ToolStripButton Then
+            ToolStrip1.ShowItemToolTips = True
+            ToolTip1.SetToolTip(ToolStrip1, "")
+        End If
     End Sub
 
     Private Sub ToolTip1_Popup(sender As Object, e As PopupEventArgs) Handles ToolTip1.Popup

@@ -894,9 +894,11 @@ Public Class frmTrimming
 	''' <param name="e"></param>
 	Private Sub ToolStrip1_MouseMove(sender As Object, e As MouseEventArgs) Handles ToolStrip1.MouseMove
 		' Restores the strip's own item tooltips and clears the one set on ToolStrip1.
-		ToolStrip1.ShowItemToolTips = True
-		'ToolStripのカスタム表示を無効化する
-		ToolTip1.SetToolTip(ToolStrip1, "")
+		If Not TypeOf ToolStrip1.GetItemAt(e.Location) Is ToolStripButton Then
+			ToolStrip1.ShowItemToolTips = True
+			'ToolStripのカスタム表示を無効化する
+			ToolTip1.SetToolTip(ToolStrip1, "")
+		End If
 	End Sub
 
 	''' <summary>

@@ -315,11 +315,13 @@ Public Class frmPocket
     End Sub
 
     ''' <summary>
-    ''' Hands tooltips back to the strip once the pointer moves on it.
+    ''' Hands tooltips back to the strip once the pointer moves on it, off its buttons.
     ''' </summary>
     Private Sub ToolStrip1_MouseMove(sender As Object, e As System.Windows.Forms.MouseEventArgs) Handles ToolStrip1.MouseMove
-        ToolStrip1.ShowItemToolTips = True
-        ToolTip1.SetToolTip(sender, "")
+        If Not TypeOf ToolStrip1.GetItemAt(e.Location) Is ToolStripButton Then
+            ToolStrip1.ShowItemToolTips = True
+            ToolTip1.SetToolTip(sender, "")
+        End If
     End Sub
 
     Private Sub ToolTip1_Popup(sender As Object, e As PopupEventArgs) Handles ToolTip1.Popup

@@ -1174,8 +1174,10 @@ Public Class frmFaceMarkAdd
         '
         '   ボタン以外の場所にマウスがあるときはツールチップを消す
         '
-        ToolStrip1.ShowItemToolTips = True
-        ToolTip1.SetToolTip(ToolStrip1, "")
+        If Not TypeOf ToolStrip1.GetItemAt(e.Location) Is ToolStripButton Then
+            ToolStrip1.ShowItemToolTips = True
+            ToolTip1.SetToolTip(ToolStrip1, "")
+        End If
     End Sub
 
     '/*========================================================================*/

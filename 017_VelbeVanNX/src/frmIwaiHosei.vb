@@ -735,8 +735,10 @@ Public Class frmIwaiHosei
     Private Sub ToolStrip1_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles ToolStrip1.MouseMove
 
         ' Gives item tooltips back to the strip and clears the balloon text.
-        ToolStrip1.ShowItemToolTips = True
-        ToolTip2.SetToolTip(ToolStrip1, "")
+        If ToolStrip1.GetItemAt(e.Location) IsNot tsExit AndAlso ToolStrip1.GetItemAt(e.Location) IsNot tsHelp Then
+            ToolStrip1.ShowItemToolTips = True
+            ToolTip2.SetToolTip(ToolStrip1, "")
+        End If
 
     End Sub
 

@@ -182,8 +182,10 @@ Public Class frmIwaiInput
 
     End Sub
     Private Sub ToolStrip1_MouseMove(sender As Object, e As MouseEventArgs) Handles ToolStrip1.MouseMove
-        Me.ToolStrip1.ShowItemToolTips = True
-        Me.ToolTip1.SetToolTip(Me.ToolStrip1, "")
+        If Me.ToolStrip1.GetItemAt(e.Location) IsNot tsExit AndAlso Me.ToolStrip1.GetItemAt(e.Location) IsNot tsSave Then
+            Me.ToolStrip1.ShowItemToolTips = True
+            Me.ToolTip1.SetToolTip(Me.ToolStrip1, "")
+        End If
     End Sub
 
     Private Sub ToolTip2_Popup(sender As Object, e As PopupEventArgs) Handles ToolTip1.Popup

@@ -741,12 +741,14 @@ Public Class frmPhotoKeyWordAdd
     End Sub
 
     ''' <summary>
-    ''' Any mouse move over the strip clears the balloon text and gives item tooltips back to the
-    ''' strip.
+    ''' Any mouse move over the strip off its buttons clears the balloon text and gives item
+    ''' tooltips back to the strip.
     ''' </summary>
     Private Sub ToolStrip1_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles ToolStrip1.MouseMove
-        ToolTip1.SetToolTip(ToolStrip1, "")
-        ToolStrip1.ShowItemToolTips = True
+        If Not TypeOf ToolStrip1.GetItemAt(e.Location) Is ToolStripButton Then
+            ToolTip1.SetToolTip(ToolStrip1, "")
+            ToolStrip1.ShowItemToolTips = True
+        End If
     End Sub
 
     Private Sub ToolTip1_Popup(ByVal sender As Object, ByVal e As System.Windows.Forms.PopupEventArgs) Handles ToolTip1.Popup

@@ -1227,9 +1227,11 @@ Public Class frmNormalView
     End Sub
 
     Private Sub ToolStrip1_MouseMove(sender As Object, e As MouseEventArgs) Handles ToolStrip1.MouseMove
-        ' Moving over the strip itself restores item tooltips and clears the balloon.
-        ToolStrip1.ShowItemToolTips = True
-        ToolTip1.SetToolTip(sender, "")
+        ' Moving over the strip off its buttons restores item tooltips and clears the balloon.
+        If Not TypeOf ToolStrip1.GetItemAt(e.Location) Is ToolStripButton Then
+            ToolStrip1.ShowItemToolTips = True
+            ToolTip1.SetToolTip(sender, "")
+        End If
     End Sub
 
     Private Sub ToolStrip2_MouseEnter_ToolTip(sender As Object, e As EventArgs) Handles tsTreeFlat.MouseEnter, tsOrder.MouseEnter
@@ -1240,8 +1242,10 @@ Public Class frmNormalView
     End Sub
 
     Private Sub ToolStrip2_MouseMove(sender As Object, e As MouseEventArgs) Handles ToolStrip2.MouseMove
-        ToolStrip2.ShowItemToolTips = True
-        ToolTip1.SetToolTip(sender, "")
+        If ToolStrip2.GetItemAt(e.Location) IsNot tsTreeFlat AndAlso ToolStrip2.GetItemAt(e.Location) IsNot tsOrder Then
+            ToolStrip2.ShowItemToolTips = True
+            ToolTip1.SetToolTip(sender, "")
+        End If
     End Sub
 
     Private Sub ToolTip1_Popup(sender As Object, e As PopupEventArgs) Handles ToolTip1.Popup

@@ -238,8 +238,10 @@ Public Class FrmWeatherPop
 
     Private Sub ToolStrip1_MouseMove(sender As Object, e As MouseEventArgs) Handles ToolStrip1.MouseMove
         'ボタン以外の上を通過しただけでツールチップが表示されるのを抑制する処理
-        ToolStrip1.ShowItemToolTips = True
-        ToolTip1.SetToolTip(Me.ToolStrip1, "")
+        If Not TypeOf ToolStrip1.GetItemAt(e.Location) Is ToolStripButton Then
+            ToolStrip1.ShowItemToolTips = True
+            ToolTip1.SetToolTip(Me.ToolStrip1, "")
+        End If
     End Sub
 
     'ポップ中にツールチップの大きさを設定できる

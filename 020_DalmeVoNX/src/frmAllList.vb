@@ -319,8 +319,10 @@ Public Class frmAllList
     End Sub
 
     Private Sub ToolStrip1_MouseMove(sender As Object, e As MouseEventArgs) Handles ToolStrip1.MouseMove
-        ToolStrip1.ShowItemToolTips = True
-        ToolTip1.SetToolTip(ToolStrip1, "")
+        If Not TypeOf ToolStrip1.GetItemAt(e.Location) Is ToolStripButton Then
+            ToolStrip1.ShowItemToolTips = True
+            ToolTip1.SetToolTip(ToolStrip1, "")
+        End If
     End Sub
 
     Private Sub ToolStrip1Button_MouseEnter(ByVal sender As Object, ByVal e As System.EventArgs) Handles tsTop.MouseEnter, tsBottom.MouseEnter, tsExit.MouseEnter

@@ -300,8 +300,10 @@ Public Class frmInput
 
     Private Sub ToolStrip1_MouseMove(sender As Object, e As MouseEventArgs) Handles ToolStrip1.MouseMove
         'ToolStripの部分に戻ると非表示になる
-        ToolStrip1.ShowItemToolTips = True
-        Call ToolTip2.SetToolTip(ToolStrip1, "")
+        If ToolStrip1.GetItemAt(e.Location) IsNot tsExit AndAlso ToolStrip1.GetItemAt(e.Location) IsNot tsSave Then
+            ToolStrip1.ShowItemToolTips = True
+            Call ToolTip2.SetToolTip(ToolStrip1, "")
+        End If
     End Sub
 
     Private Sub ToolTip2_Popup(sender As Object, e As PopupEventArgs) Handles ToolTip2.Popup

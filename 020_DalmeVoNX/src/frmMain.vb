@@ -591,8 +591,10 @@ Public Class frmMain
         ToolTip2.SetToolTip(ToolStrip1, sender.tooltiptext)       'ツールチップを表示
     End Sub
     Private Sub ToolStrip1_MouseMove(sender As Object, e As MouseEventArgs) Handles ToolStrip1.MouseMove
-        ToolStrip1.ShowItemToolTips = True
-        ToolTip2.SetToolTip(ToolStrip1, "")                 '表示なし
+        If Not TypeOf ToolStrip1.GetItemAt(e.Location) Is ToolStripButton Then
+            ToolStrip1.ShowItemToolTips = True
+            ToolTip2.SetToolTip(ToolStrip1, "")                 '表示なし
+        End If
     End Sub
     Private Sub ToolTip2_Popup(sender As Object, e As PopupEventArgs) Handles ToolTip2.Popup
         Using Mojisize As New Font("メイリオ", 30)

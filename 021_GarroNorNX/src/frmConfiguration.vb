@@ -328,8 +328,10 @@ Friend Class frmConfiguration
 
     End Sub
     Private Sub ToolStrip1_MouseMove(sender As Object, e As MouseEventArgs) Handles ToolStrip1.MouseMove
-        ToolStrip1.ShowItemToolTips = True
-        ToolTip2.SetToolTip(ToolStrip1, "")
+        If ToolStrip1.GetItemAt(e.Location) IsNot tsSave AndAlso ToolStrip1.GetItemAt(e.Location) IsNot tsExit Then
+            ToolStrip1.ShowItemToolTips = True
+            ToolTip2.SetToolTip(ToolStrip1, "")
+        End If
     End Sub
 
     Private Sub ToolTip2_Popup(sender As Object, e As PopupEventArgs) Handles ToolTip2.Popup

@@ -237,10 +237,12 @@ Partial Public Class frmMain
 
     Private Sub ToolStrip1_MouseMove(sender As Object, e As MouseEventArgs) Handles ToolStrip1.MouseMove
 
-        ' Moving over the strip restores item tooltips and clears the balloon text set on entry.
-        ToolStrip1.ShowItemToolTips = True
+        ' Moving over the strip off its buttons restores item tooltips and clears the balloon text set on entry.
+        If Not TypeOf ToolStrip1.GetItemAt(e.Location) Is ToolStripButton Then
+            ToolStrip1.ShowItemToolTips = True
 
-        ToolTip1.SetToolTip(ToolStrip1, "")
+            ToolTip1.SetToolTip(ToolStrip1, "")
+        End If
 
     End Sub
 

@@ -143,7 +143,7 @@ Partial Public Class FrmPopup
         Module1.PicBox2InitHeight = Me.PhotoPanel.Height - 17
         ' Zoom in tenths. The default 10 means a factor of 1.0 wherever it is multiplied by 0.1.
         PopZoomHi = CInt(GetSetting("TALNOREL_Diary.NP", "Popup", "PopZoomHi", "10"))
-        PicMaxKensu = CInt(GetSetting("TALNOREL_Diary.NP", "Photo", "PicMaxKensu", CStr(99)))
+        PicMaxKensu = CInt(GetSetting("TALNOREL_Diary.NP", "Photo", "PicMaxKensu", "99"))
         ' Zero-based, so the default 99 gives slots 0 to 98.
         ReDim picPath(PicMaxKensu - 1)
 
@@ -177,59 +177,59 @@ Partial Public Class FrmPopup
         Select Case DataType
             Case 1
                 Me.FmHealth = CType(Me.Owner, TormeVex.NX.frmMain)
-                pri = Split(GetSetting("TALNOREL_Diary.NP", "Popup", "meBound1", CStr(Me.Width & "," & Me.Height)), ",")
+                pri = Split(GetSetting("TALNOREL_Diary.NP", "Popup", "meBound1", Me.Width & "," & Me.Height), ",")
                 Me.Size = New Point(pri(0), pri(1))
-                pri = Split(GetSetting("TALNOREL_Diary.NP", "Popup", "meLocation1", CStr(Me.Left & "," & Me.Top)), ",")
+                pri = Split(GetSetting("TALNOREL_Diary.NP", "Popup", "meLocation1", Me.Left & "," & Me.Top), ",")
                 Me.Location = New Point(pri(0), pri(1))
             Case 2
-                pri = Split(GetSetting("TALNOREL_Diary.NP", "Popup", "meBound2", CStr(Me.Width & "," & Me.Height)), ",")
+                pri = Split(GetSetting("TALNOREL_Diary.NP", "Popup", "meBound2", Me.Width & "," & Me.Height), ",")
                 Me.Size = New Point(pri(0), pri(1))
-                pri = Split(GetSetting("TALNOREL_Diary.NP", "Popup", "meLocation2", CStr(Me.Left & "," & Me.Top)), ",")
+                pri = Split(GetSetting("TALNOREL_Diary.NP", "Popup", "meLocation2", Me.Left & "," & Me.Top), ",")
                 Me.Location = New Point(pri(0), pri(1))
             Case 3
-                pri = Split(GetSetting("TALNOREL_Diary.NP", "Popup", "meBound3", CStr(Me.Width & "," & Me.Height)), ",")
+                pri = Split(GetSetting("TALNOREL_Diary.NP", "Popup", "meBound3", Me.Width & "," & Me.Height), ",")
                 Me.Size = New Point(pri(0), pri(1))
-                pri = Split(GetSetting("TALNOREL_Diary.NP", "Popup", "meLocation3", CStr(Me.Left & "," & Me.Top)), ",")
+                pri = Split(GetSetting("TALNOREL_Diary.NP", "Popup", "meLocation3", Me.Left & "," & Me.Top), ",")
                 Me.Location = New Point(pri(0), pri(1))
             Case 4
                 Me.FmTableView = CType(Me.Owner, JaldaZa.NX.frmTableView)
-                pri = Split(GetSetting("TALNOREL_Diary.NP", "Popup", "meBound4", CStr(Me.Width & "," & Me.Height)), ",")
+                pri = Split(GetSetting("TALNOREL_Diary.NP", "Popup", "meBound4", Me.Width & "," & Me.Height), ",")
                 Me.Size = New Point(pri(0), pri(1))
-                pri = Split(GetSetting("TALNOREL_Diary.NP", "Popup", "meLocation4", CStr(Me.Left & "," & Me.Top)), ",")
+                pri = Split(GetSetting("TALNOREL_Diary.NP", "Popup", "meLocation4", Me.Left & "," & Me.Top), ",")
                 Me.Location = New Point(pri(0), pri(1))
             Case 5
                 Me.FmBatchView = CType(Me.Owner, JaldaZa.NX.frmBatchView)
-                pri = Split(GetSetting("TALNOREL_Diary.NP", "Popup", "meBound5", CStr(Me.Width & "," & Me.Height)), ",")
+                pri = Split(GetSetting("TALNOREL_Diary.NP", "Popup", "meBound5", Me.Width & "," & Me.Height), ",")
                 Me.Size = New Point(pri(0), pri(1))
-                pri = Split(GetSetting("TALNOREL_Diary.NP", "Popup", "meLocation5", CStr(Me.Left & "," & Me.Top)), ",")
+                pri = Split(GetSetting("TALNOREL_Diary.NP", "Popup", "meLocation5", Me.Left & "," & Me.Top), ",")
                 Me.Location = New Point(pri(0), pri(1))
             Case 6
                 Me.FmWeatherView = CType(Me.Owner, JaldaZa.NX.frmWeatherView)
-                pri = Split(GetSetting("TALNOREL_Diary.NP", "Popup", "meBound6", CStr(Me.Width & "," & Me.Height)), ",")
+                pri = Split(GetSetting("TALNOREL_Diary.NP", "Popup", "meBound6", Me.Width & "," & Me.Height), ",")
                 Me.Size = New Point(pri(0), pri(1))
-                pri = Split(GetSetting("TALNOREL_Diary.NP", "Popup", "meLocation6", CStr(Me.Left & "," & Me.Top)), ",")
+                pri = Split(GetSetting("TALNOREL_Diary.NP", "Popup", "meLocation6", Me.Left & "," & Me.Top), ",")
                 Me.Location = New Point(pri(0), pri(1))
             Case 7
                 Me.FmMain = Me.Owner
-                pri = Split(GetSetting("TALNOREL_Diary.NP", "Popup", "meBound7", CStr(Me.Width & "," & Me.Height)), ",")
+                pri = Split(GetSetting("TALNOREL_Diary.NP", "Popup", "meBound7", Me.Width & "," & Me.Height), ",")
                 Me.Size = New Point(pri(0), pri(1))
-                pri = Split(GetSetting("TALNOREL_Diary.NP", "Popup", "meLocation7", CStr(Me.Left & "," & Me.Top)), ",")
+                pri = Split(GetSetting("TALNOREL_Diary.NP", "Popup", "meLocation7", Me.Left & "," & Me.Top), ",")
                 Me.Location = New Point(pri(0), pri(1))
             Case 8
                 Me.FmSearch = CType(Me.Owner, JaldaZa.NX.frmSearch)
-                pri = Split(GetSetting("TALNOREL_Diary.NP", "Popup", "meBound8", CStr(Me.Width & "," & Me.Height)), ",")
+                pri = Split(GetSetting("TALNOREL_Diary.NP", "Popup", "meBound8", Me.Width & "," & Me.Height), ",")
                 Me.Size = New Point(pri(0), pri(1))
-                pri = Split(GetSetting("TALNOREL_Diary.NP", "Popup", "meLocation8", CStr(Me.Left & "," & Me.Top)), ",")
+                pri = Split(GetSetting("TALNOREL_Diary.NP", "Popup", "meLocation8", Me.Left & "," & Me.Top), ",")
                 Me.Location = New Point(pri(0), pri(1))
             Case 9
-                pri = Split(GetSetting("TALNOREL_Diary.NP", "Popup", "meBound9", CStr(Me.Width & "," & Me.Height)), ",")
+                pri = Split(GetSetting("TALNOREL_Diary.NP", "Popup", "meBound9", Me.Width & "," & Me.Height), ",")
                 Me.Size = New Point(pri(0), pri(1))
-                pri = Split(GetSetting("TALNOREL_Diary.NP", "Popup", "meLocation9", CStr(Me.Left & "," & Me.Top)), ",")
+                pri = Split(GetSetting("TALNOREL_Diary.NP", "Popup", "meLocation9", Me.Left & "," & Me.Top), ",")
                 Me.Location = New Point(pri(0), pri(1))
             Case 10
-                pri = Split(GetSetting("TALNOREL_Diary.NP", "Popup", "meBound10", CStr(Me.Width & "," & Me.Height)), ",")
+                pri = Split(GetSetting("TALNOREL_Diary.NP", "Popup", "meBound10", Me.Width & "," & Me.Height), ",")
                 Me.Size = New Point(pri(0), pri(1))
-                pri = Split(GetSetting("TALNOREL_Diary.NP", "Popup", "meLocation10", CStr(Me.Left & "," & Me.Top)), ",")
+                pri = Split(GetSetting("TALNOREL_Diary.NP", "Popup", "meLocation10", Me.Left & "," & Me.Top), ",")
                 Me.Location = New Point(pri(0), pri(1))
         End Select
 
@@ -428,35 +428,35 @@ Partial Public Class FrmPopup
         If Me.LoadSw Then
         Select Case DataType
             Case 1
-                Call SaveSetting("TALNOREL_Diary.NP", "Popup", "meBound1", CStr(Me.Width & "," & Me.Height))
-                Call SaveSetting("TALNOREL_Diary.NP", "Popup", "meLocation1", CStr(Me.Left & "," & Me.Top))
+                Call SaveSetting("TALNOREL_Diary.NP", "Popup", "meBound1", Me.Width & "," & Me.Height)
+                Call SaveSetting("TALNOREL_Diary.NP", "Popup", "meLocation1", Me.Left & "," & Me.Top)
             Case 2
-                Call SaveSetting("TALNOREL_Diary.NP", "Popup", "meBound2", CStr(Me.Width & "," & Me.Height))
-                Call SaveSetting("TALNOREL_Diary.NP", "Popup", "meLocation2", CStr(Me.Left & "," & Me.Top))
+                Call SaveSetting("TALNOREL_Diary.NP", "Popup", "meBound2", Me.Width & "," & Me.Height)
+                Call SaveSetting("TALNOREL_Diary.NP", "Popup", "meLocation2", Me.Left & "," & Me.Top)
             Case 3
-                Call SaveSetting("TALNOREL_Diary.NP", "Popup", "meBound3", CStr(Me.Width & "," & Me.Height))
-                Call SaveSetting("TALNOREL_Diary.NP", "Popup", "meLocation3", CStr(Me.Left & "," & Me.Top))
+                Call SaveSetting("TALNOREL_Diary.NP", "Popup", "meBound3", Me.Width & "," & Me.Height)
+                Call SaveSetting("TALNOREL_Diary.NP", "Popup", "meLocation3", Me.Left & "," & Me.Top)
             Case 4
-                Call SaveSetting("TALNOREL_Diary.NP", "Popup", "meBound4", CStr(Me.Width & "," & Me.Height))
-                Call SaveSetting("TALNOREL_Diary.NP", "Popup", "meLocation4", CStr(Me.Left & "," & Me.Top))
+                Call SaveSetting("TALNOREL_Diary.NP", "Popup", "meBound4", Me.Width & "," & Me.Height)
+                Call SaveSetting("TALNOREL_Diary.NP", "Popup", "meLocation4", Me.Left & "," & Me.Top)
             Case 5
-                Call SaveSetting("TALNOREL_Diary.NP", "Popup", "meBound5", CStr(Me.Width & "," & Me.Height))
-                Call SaveSetting("TALNOREL_Diary.NP", "Popup", "meLocation5", CStr(Me.Left & "," & Me.Top))
+                Call SaveSetting("TALNOREL_Diary.NP", "Popup", "meBound5", Me.Width & "," & Me.Height)
+                Call SaveSetting("TALNOREL_Diary.NP", "Popup", "meLocation5", Me.Left & "," & Me.Top)
             Case 6
-                Call SaveSetting("TALNOREL_Diary.NP", "Popup", "meBound6", CStr(Me.Width & "," & Me.Height))
-                Call SaveSetting("TALNOREL_Diary.NP", "Popup", "meLocation6", CStr(Me.Left & "," & Me.Top))
+                Call SaveSetting("TALNOREL_Diary.NP", "Popup", "meBound6", Me.Width & "," & Me.Height)
+                Call SaveSetting("TALNOREL_Diary.NP", "Popup", "meLocation6", Me.Left & "," & Me.Top)
             Case 7
-                Call SaveSetting("TALNOREL_Diary.NP", "Popup", "meBound7", CStr(Me.Width & "," & Me.Height))
-                Call SaveSetting("TALNOREL_Diary.NP", "Popup", "meLocation7", CStr(Me.Left & "," & Me.Top))
+                Call SaveSetting("TALNOREL_Diary.NP", "Popup", "meBound7", Me.Width & "," & Me.Height)
+                Call SaveSetting("TALNOREL_Diary.NP", "Popup", "meLocation7", Me.Left & "," & Me.Top)
             Case 8
-                Call SaveSetting("TALNOREL_Diary.NP", "Popup", "meBound8", CStr(Me.Width & "," & Me.Height))
-                Call SaveSetting("TALNOREL_Diary.NP", "Popup", "meLocation8", CStr(Me.Left & "," & Me.Top))
+                Call SaveSetting("TALNOREL_Diary.NP", "Popup", "meBound8", Me.Width & "," & Me.Height)
+                Call SaveSetting("TALNOREL_Diary.NP", "Popup", "meLocation8", Me.Left & "," & Me.Top)
             Case 9
-                Call SaveSetting("TALNOREL_Diary.NP", "Popup", "meBound9", CStr(Me.Width & "," & Me.Height))
-                Call SaveSetting("TALNOREL_Diary.NP", "Popup", "meLocation9", CStr(Me.Left & "," & Me.Top))
+                Call SaveSetting("TALNOREL_Diary.NP", "Popup", "meBound9", Me.Width & "," & Me.Height)
+                Call SaveSetting("TALNOREL_Diary.NP", "Popup", "meLocation9", Me.Left & "," & Me.Top)
             Case 10
-                Call SaveSetting("TALNOREL_Diary.NP", "Popup", "meBound10", CStr(Me.Width & "," & Me.Height))
-                Call SaveSetting("TALNOREL_Diary.NP", "Popup", "meLocation10", CStr(Me.Left & "," & Me.Top))
+                Call SaveSetting("TALNOREL_Diary.NP", "Popup", "meBound10", Me.Width & "," & Me.Height)
+                Call SaveSetting("TALNOREL_Diary.NP", "Popup", "meLocation10", Me.Left & "," & Me.Top)
         End Select
         End If
 

@@ -128,7 +128,7 @@ Public Class frmFavorite
         Splitter1.BackColor = BaseMiddleColor2
         CheckBox1.BackColor = Color.Transparent
 
-        PicMaxKensu = GetSetting("TALNOREL_Diary.NP", "Photo", "PicMaxKensu", CStr(99))
+        PicMaxKensu = GetSetting("TALNOREL_Diary.NP", "Photo", "PicMaxKensu", "99")
         ' PicMaxKensu defaults to 99, so PicPath runs 0 to 98.
         ReDim PicPath(0 To PicMaxKensu - 1)
 
@@ -886,8 +886,8 @@ Public Class frmFavorite
             Case "get"
                 Width = GetSetting("TALNOREL_Diary.NP", "Favorite", "meWidth", CStr(Width))
                 Height = GetSetting("TALNOREL_Diary.NP", "Favorite", "meHeight", CStr(Height))
-                meTop = GetSetting("TALNOREL_Diary.NP", "Favorite", "meTop", CStr(-1))
-                meLeft = GetSetting("TALNOREL_Diary.NP", "Favorite", "meLeft", CStr(-1))
+                meTop = GetSetting("TALNOREL_Diary.NP", "Favorite", "meTop", "-1")
+                meLeft = GetSetting("TALNOREL_Diary.NP", "Favorite", "meLeft", "-1")
             Case "set"
 
                 SaveSetting("TALNOREL_Diary.NP", "Favorite", "meWidth", CStr(Width))
@@ -911,7 +911,7 @@ Public Class frmFavorite
                 xmlFvDoc.LoadXml(str)
                 xmlFvDoc.Save(favoriteXmlFile)
             Catch ex As XmlException
-                MsgBox("お気に入りXMlの初期化の際にエラーが発生しました。" + vbCrLf + ex.ToString, CType(MsgBoxStyle.Critical, MsgBoxStyle), "徒然Diary.NX")
+                MsgBox("お気に入りXMlの初期化の際にエラーが発生しました。" + vbCrLf + ex.ToString, MsgBoxStyle.Critical, "徒然Diary.NX")
                 Exit Sub
             End Try
         End If
@@ -923,7 +923,7 @@ Public Class frmFavorite
             End Using
             xmlFvRoot = xmlFvDoc.DocumentElement
         Catch ex As Exception
-            MsgBox("お気に入りXMLファィルが壊れているようです。" + vbCrLf + vbCrLf + ex.ToString, CType(MsgBoxStyle.Exclamation, MsgBoxStyle), "徒然Diary.NX")
+            MsgBox("お気に入りXMLファィルが壊れているようです。" + vbCrLf + vbCrLf + ex.ToString, MsgBoxStyle.Exclamation, "徒然Diary.NX")
             Exit Sub
         End Try
     End Sub

@@ -61,7 +61,7 @@ Module Module1
         tabName(5) = GetSetting("TALNOREL_Diary.NP", "StartUp", "tabName5", "7")
         tabName(6) = GetSetting("TALNOREL_Diary.NP", "StartUp", "tabName6", "8")
 
-        tab2PageSu = CInt(GetSetting("TALNOREL_Diary.NP", "StartUp", "tab2PageSu", CStr(5)))
+        tab2PageSu = CInt(GetSetting("TALNOREL_Diary.NP", "StartUp", "tab2PageSu", "5"))
         ' This replaces the declared array with whatever the stored list splits into, so its
         ' length follows the setting rather than the declaration.
         pageOrder = GetSetting("TALNOREL_Diary.NP", "StartUp", "pageOrder", "1,2,3,4,5,6,7,8").Split(","c)
@@ -89,7 +89,7 @@ Module Module1
         ' MainBgColor read here.
         Call registrySub()
 
-        PicMaxKensu = CInt(GetSetting("TALNOREL_Diary.NP", "Photo", "PicMaxKensu", CStr(99)))
+        PicMaxKensu = CInt(GetSetting("TALNOREL_Diary.NP", "Photo", "PicMaxKensu", "99"))
 
         CBC = New BaseColorComp(MainBgColor, "render") 'PenRender時
         BaseColor = CBC.BaseColorPro

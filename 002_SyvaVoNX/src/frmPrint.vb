@@ -576,7 +576,7 @@ tsPageSet.MouseLeave, tsExit.MouseLeave, tsHelp.MouseLeave
                             '色変換Mapの作成（テクスチャの色⇒変換後の色に対応）
                             Dim remapTable(0) As ColorMap
                             remapTable(0) = New ColorMap()
-                            remapTable(0).OldColor = ColorTranslator.FromHtml(CStr(0))
+                            remapTable(0).OldColor = ColorTranslator.FromHtml("0")
                             remapTable(0).NewColor = Color.White
 
                             Dim imgAtt As New ImageAttributes()
@@ -1034,7 +1034,7 @@ tsPageSet.MouseLeave, tsExit.MouseLeave, tsHelp.MouseLeave
         ' Item tooltips are turned off while the pointer is over a button, so the balloon shows
         ' that button's text. MouseMove turns them back on and clears the balloon text.
         ToolStrip1.ShowItemToolTips = False
-        ToolTip1.AutoPopDelay = CInt(5000)
+        ToolTip1.AutoPopDelay = 5000
         ToolTip1.IsBalloon = True
         ToolTip1.SetToolTip(ToolStrip1, CStr(sender.tooltiptext))
 

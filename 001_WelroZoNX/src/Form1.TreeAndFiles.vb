@@ -465,7 +465,7 @@ Partial Public Class Form1
             inFile.Close()
         End If
         If AreaCtr = -1 Then
-            AreaCtr = CInt(GetSetting("WelroZo.NP", "Startup", "AreaCtr", CStr(0)))
+            AreaCtr = CInt(GetSetting("WelroZo.NP", "Startup", "AreaCtr", "0"))
             If AreaCtr = 0 Then AreaCtr = 10
         End If
         For i = 0 To RichTextBox1.GetUpperBound(0)

@@ -397,7 +397,7 @@ Partial Public Class FrmPopup
             Me.LoadSw = True
         End If
     End Sub
-    Public Sub Panel11_Paint(ByVal sender As Object, ByVal e As PaintEventArgs) Handles Panel1.Paint
+    Public Sub Panel1_Paint(ByVal sender As Object, ByVal e As PaintEventArgs) Handles Panel1.Paint
         If Me.LoadSw Then
             ' Draws the grid behind the body text. RichTextBox1_VScroll invalidates Panel1, so the
             ' grid follows the scroll position.

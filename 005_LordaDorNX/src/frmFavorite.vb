@@ -1242,7 +1242,7 @@ Public Class frmFavorite
         Call New HtmlLinkClicked().HtmlLinkClicked(e.LinkText)
     End Sub
 
-    Private Sub PictureBox5_MouseMove(sender As Object, e As MouseEventArgs) Handles VideoBox.MouseMove
+    Private Sub VideoBox_MouseMove(sender As Object, e As MouseEventArgs) Handles VideoBox.MouseMove
         ContextMenuStrip2CreateAndDispSub(ContextMenuStrip2, FavDate)
     End Sub
 

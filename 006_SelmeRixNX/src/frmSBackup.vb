@@ -85,7 +85,7 @@ Public Class frmSBackup
         obj.ControlGradation(Me, e.Graphics, BaseMiddleColor, BaseLightColor, SystemColors.Control, 3)
         obj = Nothing
     End Sub
-    Public Sub StatuStrip1_Paint(sender As Object, e As PaintEventArgs) Handles StatusStrip1.Paint
+    Public Sub StatusStrip1_Paint(sender As Object, e As PaintEventArgs) Handles StatusStrip1.Paint
         Dim obj As New Gradation
         obj.ControlGradation(StatusStrip1, e.Graphics, BaseMiddleColor, BaseLightColor, SystemColors.Control, 3)
     End Sub

@@ -17,7 +17,7 @@ Public Class frmSRestore
         ShowDialog()
     End Sub
 
-    Private Sub Form12_Load(eventSender As Object, eventArgs As EventArgs) Handles MyBase.Load
+    Private Sub frmSRestore_Load(eventSender As Object, eventArgs As EventArgs) Handles MyBase.Load
         '初期設定---------------------------------------------------
         fmSRestore = Me
         registrySub()
@@ -46,7 +46,7 @@ Public Class frmSRestore
         Dim objc As New Gradation
         objc.ControlGradation(Me, e.Graphics, BaseMiddleColor, BaseLightColor, SystemColors.Control, 3)
     End Sub
-    Public Sub StatuStrip1_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles StatusStrip1.Paint
+    Public Sub StatusStrip1_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles StatusStrip1.Paint
         Dim objc As New Gradation
         objc.ControlGradation(StatusStrip1, e.Graphics, BaseMiddleColor, BaseLightColor, SystemColors.Control, 3)
     End Sub

@@ -381,8 +381,8 @@ tsPageSet.MouseLeave, tsExit.MouseLeave, tsHelp.MouseLeave
                 SetteiSub()
                 tsPageSet.Checked = False
             Case "tsHelp"
-                Dim Help As Form = New frmHelp
-                CType(Help, frmHelp).cmdLinkAddress = "Print.htm#0013"
+                Dim Help As New frmHelp
+                Help.cmdLinkAddress = "Print.htm#0013"
                 Help.Show(Me)
                 Exit Sub
         End Select

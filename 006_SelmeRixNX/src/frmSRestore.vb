@@ -140,8 +140,7 @@ Public Class frmSRestore
                 RestoreGoSub()
             Case "tsHelp"
                 '----------------------------------------
-                Dim fm As Form = New frmHelp
-                Dim objHelp As frmHelp = CType(fm, frmHelp)
+                Dim objHelp As New frmHelp
                 objHelp.cmdLinkAddress = "Benri.htm#0082"
                 objHelp.Show(Me)
         End Select

@@ -231,7 +231,7 @@ Public Class frmSBackup
     '       バックアップ処理
     '----------------------------------------------
     Private Sub BackupGoSub()
-        Dim boo As Boolean = False
+        Dim folderMissing As Boolean = False
 
         ControlEnabledSub(False)
         tsLabel1.Text = ""
@@ -248,14 +248,14 @@ Public Class frmSBackup
             'バックアップ先のフォルダ名があるか確認
             If BkupFolder = "" Then
                 MsgBox("フォルダ名が指定されていません", MsgBoxStyle.Critical, "徒然Diary.NX")
-                boo = True
+                folderMissing = True
             ElseIf Not System.IO.Directory.Exists(BkupFolder) Then
                 MsgBox("指定したフォルダが存在しません", MsgBoxStyle.Critical, "徒然Diary.NX")
-                boo = True
+                folderMissing = True
             End If
 
             'バックアップに必要な容量を確認
-            If boo = False Then
+            If folderMissing = False Then
                 ' BackupReady also builds subFolder, so it must run before goBackupSub.
                 If BackupReady() = True Then
                     'バックアップを実行

@@ -116,7 +116,7 @@ Public Class SendMessageAPI
         ReturnValue = SendMessage(hwnd, msg, wParam, ParaFormat)
     End Sub
 
-    Public ReadOnly Property RetunValuePro As String
+    Public ReadOnly Property ReturnValuePro As String
         Get
             Return CStr(ReturnValue)
         End Get

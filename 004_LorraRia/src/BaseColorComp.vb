@@ -52,11 +52,9 @@ Public Class BaseColorComp
         ' With DarkMode set, fixed greys are used and the passed colour is ignored.
         Dim DarkMode As Boolean = CBool(GetSetting("TALNOREL_Diary.NP", "StartUp", "DarkMode", "False"))
         If DarkMode = False Then
-            Dim RGBcol As System.Drawing.Color
-            RGBcol = grColor
-            Dim sB As Integer = RGBcol.B
-            Dim sG As Integer = RGBcol.G
-            Dim sR As Integer = RGBcol.R
+            Dim sB As Integer = grColor.B
+            Dim sG As Integer = grColor.G
+            Dim sR As Integer = grColor.R
 
             BaseColor = Color.FromArgb(255, sR, sG, sB)
             ' Each shade moves a fixed share toward white: 30%, 60% and 85%. For example, with sR

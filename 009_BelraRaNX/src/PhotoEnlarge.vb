@@ -101,8 +101,8 @@ Public Class PhotoEnlarge
 
         Dim mSFName() As String                     '保存ファイル名（ファイル名のみ）
         Dim mPicImage() As Image                    '写真原寸大ファイル格納用変数
-        Dim mPicImage2() As Image                   '写真原寸大ファイル格納用変数
-        Dim mfname() As String                      'ファイル名（写真タイトル付）格納用変数
+        Dim mPicThumbs() As Image                   'サムネール格納用変数
+        Dim mPicComment() As String                 '写真コメント格納用変数
 
         Dim PhotoImage1 As New LorraRia.PictureReadAndDisp2
 
@@ -122,22 +122,22 @@ Public Class PhotoEnlarge
         ' The arrays are sized to the configured maximum (99 by default) before the read.
         ReDim mSFName(mPicMaxKensu - 1)
         ReDim mPicImage(mPicMaxKensu - 1)
-        ReDim mPicImage2(mPicMaxKensu - 1)
-        ReDim mfname(mPicMaxKensu - 1)
+        ReDim mPicThumbs(mPicMaxKensu - 1)
+        ReDim mPicComment(mPicMaxKensu - 1)
 
         '写真を読み込んで表示
-        PhotoImage1.PictureReadAndDisp2(mPicLength, mSFName, mPicImage, mPicImage2, mfname,
+        PhotoImage1.PictureReadAndDisp2(mPicLength, mSFName, mPicImage, mPicThumbs, mPicComment,
                                      Hizuke.ToString("yyyyMMdd"), mFolder, mFolder_thumb)
 
         ' Only the first mPicLength entries are kept. When that is 0, an upper bound of -1 leaves
         ' the arrays empty, and the viewer is still opened.
         ReDim Preserve mSFName(mPicLength - 1)
         ReDim Preserve mPicImage(mPicLength - 1)
-        ReDim Preserve mPicImage2(mPicLength - 1)
-        ReDim Preserve mfname(mPicLength - 1)
+        ReDim Preserve mPicThumbs(mPicLength - 1)
+        ReDim Preserve mPicComment(mPicLength - 1)
 
         Try
-            Dim objForm As New Form1(mSFName, mPicImage, mfname, Index, Hizuke)
+            Dim objForm As New Form1(mSFName, mPicImage, mPicComment, Index, Hizuke)
             objForm.Dispose()
 
         Catch ex As Exception

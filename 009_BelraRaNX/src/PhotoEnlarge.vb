@@ -117,7 +117,7 @@ Public Class PhotoEnlarge
 
 
         '写真の最大表示件数
-        mPicMaxKensu = CInt(GetSetting("TALNOREL_Diary.NP", "Photo", "PicMaxKensu", CStr(99)))
+        mPicMaxKensu = CInt(GetSetting("TALNOREL_Diary.NP", "Photo", "PicMaxKensu", "99"))
 
         ' The arrays are sized to the configured maximum (99 by default) before the read.
         ReDim mSFName(mPicMaxKensu - 1)

@@ -61,7 +61,7 @@ Module Module1
     ''' <summary>
     ''' This reads MainBgColor, so RegistryGetSub1 must run first.
     ''' </summary>
-    Sub CommonInitializeSub(ByRef Mee As Form)
+    Sub CommonInitializeSub(ByRef frm As Form)
         'ベースカラー取得
         Dim objBaseColor As New LorraRia.BaseColorComp(MainBgColor, "render")
         BaseColor = objBaseColor.BaseColorPro

@@ -725,7 +725,7 @@ Public Class frmLinkRepair
     '**************************************** 
     Private Sub lookBtn_Click(sender As Object, e As EventArgs) Handles lookBtn.Click
 
-        Dim xini As Object = GetSetting(appName:="TALNOREL_Diary.NP", Section:="FileLinkRepair", Key:="fileLinkIniFolderPath", Default:=System.Environment.SpecialFolder.MyComputer)
+        Dim iniFolderPath As Object = GetSetting(appName:="TALNOREL_Diary.NP", Section:="FileLinkRepair", Key:="fileLinkIniFolderPath", Default:=System.Environment.SpecialFolder.MyComputer)
 
         ' A folder dialog serves bulk repair and folder entries, while file entries get a file
         ' dialog. Only the folder choice is remembered for next time.
@@ -734,7 +734,7 @@ Public Class frmLinkRepair
                 '[参照]ダイヤログ表示の際にジャンプするフォルダ位置設定
                 fbd1.RootFolder = System.Environment.SpecialFolder.MyComputer
                 '[参照]ダイヤログの初期ディレクトリ設定
-                fbd1.SelectedPath = xini
+                fbd1.SelectedPath = iniFolderPath
                 '「新しいフォルダ」ボタンを非表示
                 fbd1.ShowNewFolderButton = False
                 'ダイアログに表示するメッセージを指定

@@ -78,13 +78,13 @@ Public Class ExifInfo
 
     End Sub
     'MainImage,ThumbImageへ
-    Public Sub UpdateExifInfo1(ByRef SrcImage As Image, ByVal PropatyID As Integer, ByVal txt As String)
+    Public Sub UpdateExifInfo1(ByRef SrcImage As Image, ByVal PropertyID As Integer, ByVal txt As String)
         Try
             Dim OriginalExifErase As Boolean = False
 
             If Not (SrcImage.PropertyItems Is Nothing) Then
                 If SrcImage.PropertyItems.Length > 0 Then
-                    Dim ArrayPosition As Integer = Array.IndexOf(SrcImage.PropertyIdList, PropatyID)
+                    Dim ArrayPosition As Integer = Array.IndexOf(SrcImage.PropertyIdList, PropertyID)
                     If ArrayPosition >= 0 Then
                         Dim Pit As PropertyItem = SrcImage.PropertyItems(ArrayPosition)
 
@@ -107,7 +107,7 @@ Public Class ExifInfo
                 Using PhotoForExif As New Bitmap("PhotoForExif.jpg")
                 If Not (PhotoForExif.PropertyItems Is Nothing) Then
                     If PhotoForExif.PropertyItems.Length > 0 Then
-                        Dim ArrayPosition As Integer = Array.IndexOf(PhotoForExif.PropertyIdList, PropatyID)
+                        Dim ArrayPosition As Integer = Array.IndexOf(PhotoForExif.PropertyIdList, PropertyID)
                         If ArrayPosition >= 0 Then
                             Dim Pit As PropertyItem = PhotoForExif.PropertyItems(ArrayPosition)
 

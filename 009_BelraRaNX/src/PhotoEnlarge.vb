@@ -104,7 +104,7 @@ Public Class PhotoEnlarge
         Dim mPicThumbs() As Image                   'サムネール格納用変数
         Dim mPicComment() As String                 '写真コメント格納用変数
 
-        Dim PhotoImage1 As New LorraRia.PictureReadAndDisp2
+        Dim picReader As New LorraRia.PictureReadAndDisp2
 
         Dim mPicLength As Integer                   '表示している写真数
 
@@ -126,7 +126,7 @@ Public Class PhotoEnlarge
         ReDim mPicComment(mPicMaxKensu - 1)
 
         '写真を読み込んで表示
-        PhotoImage1.PictureReadAndDisp2(mPicLength, mSFName, mPicImage, mPicThumbs, mPicComment,
+        picReader.PictureReadAndDisp2(mPicLength, mSFName, mPicImage, mPicThumbs, mPicComment,
                                      Hizuke.ToString("yyyyMMdd"), mFolder, mFolder_thumb)
 
         ' Only the first mPicLength entries are kept. When that is 0, an upper bound of -1 leaves

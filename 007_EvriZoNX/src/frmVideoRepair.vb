@@ -210,12 +210,12 @@ Public Class frmVideoRepair
 
         ' Every subfolder is scanned, and only .xml files are read. One XmlDocument is reused, so
         ' each Load replaces the previous file's content.
-        For Each Folders As String In Directory.GetFiles(VideoInfoFolderPath, "*", SearchOption.AllDirectories)
-            If Path.GetExtension(Folders).ToLower = ".xml" Then
+        For Each foundFile As String In Directory.GetFiles(VideoInfoFolderPath, "*", SearchOption.AllDirectories)
+            If Path.GetExtension(foundFile).ToLower = ".xml" Then
                 Try
                     ' The records are read as Shift_JIS. Save later writes them in the encoding
                     ' named by the document's XML declaration.
-                    Using sr As StreamReader = New StreamReader(Folders, System.Text.Encoding.GetEncoding("SHIFT_JIS"))
+                    Using sr As StreamReader = New StreamReader(foundFile, System.Text.Encoding.GetEncoding("SHIFT_JIS"))
                         xmlVideoDoc.Load(sr)
                     End Using
                     xmlVideoRoot = xmlVideoDoc.DocumentElement
@@ -228,7 +228,7 @@ Public Class frmVideoRepair
                             DataGridView1.RowCount = dCtr + 1
                             DataGridView1.Item(0, dCtr).Value = dCtr + 1
 
-                            Dim ymdStr As String = Path.GetFileNameWithoutExtension(Folders)
+                            Dim ymdStr As String = Path.GetFileNameWithoutExtension(foundFile)
 
                             ' The file name must begin with eight digits laid out as year, month
                             ' and day. A shorter or non-date name throws and is reported as a
@@ -244,7 +244,7 @@ Public Class frmVideoRepair
                         End If
                     Next ctr
                 Catch ex As Exception
-                    MsgBox("動画用XMLファイル（" & Folders & "）が壊れています" & vbCrLf & vbCrLf & ex.ToString, MsgBoxStyle.MsgBoxSetForeground Or
+                    MsgBox("動画用XMLファイル（" & foundFile & "）が壊れています" & vbCrLf & vbCrLf & ex.ToString, MsgBoxStyle.MsgBoxSetForeground Or
                             MsgBoxStyle.Critical, "徒然Diary.NX")
                 End Try
             End If

@@ -224,8 +224,7 @@ Public Class frmIconImageAdd
                 ' handlers have used MotoPicBox and MotoIndex.
                 Dim dataObj As New System.Windows.Forms.DataObject(DataFormats.Bitmap, CType(sender, PictureBox).Image)
                 'ドラッグ＆ドロップを開始する
-                CType(MotoPicBox, PictureBox).DoDragDrop(CType(dataObj, System.Windows.Forms.DataObject),
-                                                        DragDropEffects.All)
+                MotoPicBox.DoDragDrop(dataObj, DragDropEffects.All)
 
                 OperationFlag = ""
                 MotoIndex = -1

@@ -21,7 +21,7 @@ Public Class frmPhotoKeyWordAdd
     Private OperationFlag As String              'D&D元がDIARYか顔文字かを判別する
     Private MotoIndex As Integer                 'ソースのIndex
 
-    Private MotoPnl As System.Windows.Forms.Label   'D&Dされた写真/顔文字
+    Private MotoLabel As System.Windows.Forms.Label   'D&Dされた写真/顔文字
     Private Dropping As Boolean
     Private SelKeyWord As Label
     Private SelIdx As Integer
@@ -451,7 +451,7 @@ Public Class frmPhotoKeyWordAdd
                 ' "SORT" marks a reorder of labels inside this panel. An empty flag means text
                 ' dragged in from elsewhere, which goes through the input dialog.
                 OperationFlag = "SORT"
-                MotoPnl = CType(sender, Label)
+                MotoLabel = CType(sender, Label)
                 MotoIndex = FlowLayoutPanel1.Controls.GetChildIndex(CType(sender, Label))
                 Dropping = True
             End If
@@ -463,7 +463,7 @@ Public Class frmPhotoKeyWordAdd
                 ' DoDragDrop does not return until the drop or cancel. The DragEnter and DragDrop
                 ' handlers run meanwhile and see OperationFlag = "SORT" and the MotoIndex captured
                 ' above. Resetting afterwards makes any later drop count as text from outside.
-                AreWeThereYet = MotoPnl.DoDragDrop(data, DragDropEffects.All)
+                AreWeThereYet = MotoLabel.DoDragDrop(data, DragDropEffects.All)
                 OperationFlag = ""
                 MotoIndex = -1
                 Dropping = False
@@ -478,9 +478,9 @@ Public Class frmPhotoKeyWordAdd
         '* 機能　: ドラッグ動作（該当項目にカーソルが入ったイベント）
         '* 返り値  : 
         '* ******************************************************************************************
-        Dim AreYou As Integer
+        Dim SakiIndex As Integer
 
-        AreYou = FlowLayoutPanel1.Controls.GetChildIndex(CType(sender, Label))
+        SakiIndex = FlowLayoutPanel1.Controls.GetChildIndex(CType(sender, Label))
 
         '顔文字・写真・PC文字
         Select Case OperationFlag
@@ -492,7 +492,7 @@ Public Class frmPhotoKeyWordAdd
                     ' itself, or on the label right after it, would leave the order unchanged.
                     ' With the source at 2, a target at 3 gives SetChildIndex(source, 2), which
                     ' changes nothing.
-                    If AreYou = MotoIndex OrElse AreYou - 1 = MotoIndex Then
+                    If SakiIndex = MotoIndex OrElse SakiIndex - 1 = MotoIndex Then
                         e.Effect = DragDropEffects.None
                         tsLabel1.Text = "ここには移動できません"
                         tsLabel1.ForeColor = IIf(DarkMode, Color.Pink, Color.Red)
@@ -584,9 +584,9 @@ Public Class frmPhotoKeyWordAdd
                     ' Removing the source from a lower index shifts every later label down by one,
                     ' so the target slot is SakiIndex - 1. With A,B,C,D, dragging A (0) onto D (3)
                     ' calls SetChildIndex(A, 2) and gives B,C,A,D, so A lands just before D.
-                    FlowLayoutPanel1.Controls.SetChildIndex(MotoPnl, SakiIndex - 1)
+                    FlowLayoutPanel1.Controls.SetChildIndex(MotoLabel, SakiIndex - 1)
                 Else
-                    FlowLayoutPanel1.Controls.SetChildIndex(MotoPnl, SakiIndex)
+                    FlowLayoutPanel1.Controls.SetChildIndex(MotoLabel, SakiIndex)
                 End If
 
                 tsSave.Enabled = True
@@ -618,7 +618,7 @@ Public Class frmPhotoKeyWordAdd
 
                 FlowLayoutPanel1.SuspendLayout()
                 ' Count is one past the last index. Passing it places the dragged label last.
-                FlowLayoutPanel1.Controls.SetChildIndex(MotoPnl, FlowLayoutPanel1.Controls.Count)
+                FlowLayoutPanel1.Controls.SetChildIndex(MotoLabel, FlowLayoutPanel1.Controls.Count)
                 tsSave.Enabled = True
                 FlowLayoutPanel1.ResumeLayout()
             Case ""

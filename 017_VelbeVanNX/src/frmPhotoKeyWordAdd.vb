@@ -434,7 +434,6 @@ Public Class frmPhotoKeyWordAdd
         '* ******************************************************************************************
         Dim DragIt As Boolean
         Dim data As DataObject
-        Dim AreWeThereYet As DragDropEffects
 
         DragIt = False
         If (e.Button And Windows.Forms.MouseButtons.Left) = Windows.Forms.MouseButtons.Left Then
@@ -463,7 +462,7 @@ Public Class frmPhotoKeyWordAdd
                 ' DoDragDrop does not return until the drop or cancel. The DragEnter and DragDrop
                 ' handlers run meanwhile and see OperationFlag = "SORT" and the MotoIndex captured
                 ' above. Resetting afterwards makes any later drop count as text from outside.
-                AreWeThereYet = MotoLabel.DoDragDrop(data, DragDropEffects.All)
+                MotoLabel.DoDragDrop(data, DragDropEffects.All)
                 OperationFlag = ""
                 MotoIndex = -1
                 Dropping = False
@@ -597,7 +596,7 @@ Public Class frmPhotoKeyWordAdd
                 Dropping = False
 
                 'D&D後フォーカス設定
-                CType(Me, Form).Select()
+                Me.Select()
 
         End Select
 
@@ -627,7 +626,7 @@ Public Class frmPhotoKeyWordAdd
                 Dropping = False
 
                 'D&D後フォーカス設定
-                CType(Me, Form).Select()
+                Me.Select()
 
         End Select
         tsLabel1.Text = "登録数:" & CStr(FlowLayoutPanel1.Controls.Count) & "件"

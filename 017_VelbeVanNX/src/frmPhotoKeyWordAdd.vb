@@ -325,9 +325,7 @@ Public Class frmPhotoKeyWordAdd
             Try
                 ' The file is read as Shift_JIS to match how PhotoKeyWordDataSaveSub writes it.
                 Using sr As New System.IO.StreamReader(PhotoKeywordXmlFile, System.Text.Encoding.GetEncoding("SHIFT_JIS"))
-                xmlPhotoKeywordDoc.Load(sr)
-                '閉じる
-                sr.Close()
+                    xmlPhotoKeywordDoc.Load(sr)
                 End Using
             Catch ex As Exception
                 ErrorMsg = ex.ToString

@@ -93,7 +93,7 @@ Module Module1
 
         SA.ParaFormat.cbSize = Len(SA.ParaFormat)
         SA.ParaFormat.dwMask = &HA020
-        Call SA.SendMessageAPI(RTB.Handle.ToInt32, &H43D&, 0) '選択範囲の書式取得
+        Call SA.SendMessageAPI(RTB.Handle.ToInt32, EM_GETPARAFORMAT, 0) '選択範囲の書式取得
 
         Return SA.ParaFormat.wNumbering
 

@@ -88,8 +88,7 @@ Public Class frmIwaiHosei
     '****************************************************
     Public Sub Form1_Paint(sender As Object, e As PaintEventArgs) Handles Me.Paint
         Dim grad As New Gradation
-        Dim objSender As Object = Me
-        grad.ControlGradation(objSender, e.Graphics, BaseMiddleColor, SystemColors.Control, SystemColors.Control, 3)
+        grad.ControlGradation(Me, e.Graphics, BaseMiddleColor, SystemColors.Control, SystemColors.Control, 3)
     End Sub
 
     Private Sub Panel1_Paint(sender As Object, e As PaintEventArgs) Handles Panel1.Paint

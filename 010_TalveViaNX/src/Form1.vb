@@ -308,7 +308,7 @@ Public Class Form1
 
     End Sub
 
-    Private Sub TabControl1_Click(sender As Object, e As EventArgs) Handles TabControl1.SelectedIndexChanged
+    Private Sub TabControl1_SelectedIndexChanged(sender As Object, e As EventArgs) Handles TabControl1.SelectedIndexChanged
         If LoadSw = True AndAlso TabControl1.SelectedIndex <> CurTabIndex Then
             ' On an error the selection is put back to CurTabIndex, so the input area stays on the
             ' wallet whose data it holds.

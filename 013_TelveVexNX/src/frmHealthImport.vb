@@ -471,20 +471,20 @@ Public Class frmHealthImport
                         ' cleared.
                         Dim wAmTime As String = RDData(1)                   ' 朝の血圧測定時刻
                         Dim wAmHighBp As String = RDData(2)                 ' 朝の最高血圧
-                        Dim wAmLoudBp As String = RDData(3)                 ' 朝の最低血圧
+                        Dim wAmLowBp As String = RDData(3)                  ' 朝の最低血圧
                         Dim wPmTime As String = RDData(11)                  ' 昼の血圧測定時刻
                         Dim wPmHighBp As String = RDData(12)                ' 昼の最高血圧
-                        Dim wPmLoudBp As String = RDData(13)                ' 昼の最低血圧
+                        Dim wPmLowBp As String = RDData(13)                 ' 昼の最低血圧
                         Dim wNightTime As String = RDData(14)               ' 夜の血圧測定時刻
                         Dim wNightHighBp As String = RDData(15)             ' 夜の最高血圧
-                        Dim wNightLoudBp As String = RDData(16)             ' 夜の最低血圧
-                        Dim wWaking As String = RDData(4)                   ' 脈拍数
+                        Dim wNightLowBp As String = RDData(16)              ' 夜の最低血圧
+                        Dim wPulse As String = RDData(4)                    ' 脈拍数
                         Dim wWeight As String = RDData(5)                   ' 体重
                         Dim wBodyFat As String = RDData(6)                  ' 体脂肪率
-                        Dim wStature As String = RDData(7)                  ' 身長
-                        Dim wBMI As String = RDData(8)                      ' BMI
-                        Dim wBMR As String = RDData(9)                      ' 基礎代謝
-                        Dim wTemperature As String = RDData(10)             ' 体温
+                        Dim wTaion As String = RDData(7)                    ' 体温
+                        Dim wHanyo1 As String = RDData(8)                   ' 汎用項目1
+                        Dim wHanyo2 As String = RDData(9)                   ' 汎用項目2
+                        Dim wHanyo3 As String = RDData(10)                  ' 汎用項目3
 
                         ' The medicine and condition fields are never mapped, so they are written
                         ' back exactly as they were read.
@@ -509,33 +509,33 @@ Public Class frmHealthImport
                                         Case 2
                                             wAmHighBp = wValue
                                         Case 3
-                                            wAmLoudBp = wValue
+                                            wAmLowBp = wValue
                                         Case 4
                                             wPmTime = CovertToJikoku(wValue)
                                         Case 5
                                             wPmHighBp = wValue
                                         Case 6
-                                            wPmLoudBp = wValue
+                                            wPmLowBp = wValue
                                         Case 7
                                             wNightTime = CovertToJikoku(wValue)
                                         Case 8
                                             wNightHighBp = wValue
                                         Case 9
-                                            wNightLoudBp = wValue
+                                            wNightLowBp = wValue
                                         Case 10
-                                            wWaking = wValue
+                                            wPulse = wValue
                                         Case 11
                                             wWeight = wValue
                                         Case 12
                                             wBodyFat = wValue
                                         Case 13
-                                            wStature = wValue
+                                            wTaion = wValue
                                         Case 14
-                                            wBMI = wValue
+                                            wHanyo1 = wValue
                                         Case 15
-                                            wBMR = wValue
+                                            wHanyo2 = wValue
                                         Case 16
-                                            wTemperature = wValue
+                                            wHanyo3 = wValue
                                     End Select
                                 End If
                             End If
@@ -546,8 +546,8 @@ Public Class frmHealthImport
                         Try
                             healthWriteBufferClearSub()
                             healthDataWriteSub(CDate(DateValue), wAmTime, wPmTime, wNightTime, wAmHighBp, wPmHighBp, wNightHighBp,
-                                            wAmLoudBp, wPmLoudBp, wNightLoudBp, wWaking, wWeight, wBodyFat,
-                                            wStature, wBMI, wBMR, wTemperature, wDrug1, wDrug2, wDrug3, wDrug4, wDrug5, wHealthCondition)
+                                            wAmLowBp, wPmLowBp, wNightLowBp, wPulse, wWeight, wBodyFat,
+                                            wTaion, wHanyo1, wHanyo2, wHanyo3, wDrug1, wDrug2, wDrug3, wDrug4, wDrug5, wHealthCondition)
                         Catch ex As Exception
                             MsgBox(DateValue & "分の記録の保存に失敗しました。以降の保存処理をスキップします。" & vbCrLf & vbCrLf & ex.ToString, MsgBoxStyle.Exclamation, "徒然Diary.NX")
                             Return False

@@ -344,7 +344,7 @@ Public Class frmWeatherInput
     ''' Any key press in the comment box marks the day as changed, even one that does not alter the
     ''' text.
     ''' </summary>
-    Private Sub text17_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles TextBox1.KeyPress
+    Private Sub TextBox1_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles TextBox1.KeyPress
         tsSave.Enabled = True
     End Sub
 

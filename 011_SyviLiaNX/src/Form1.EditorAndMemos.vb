@@ -308,12 +308,12 @@ Partial Public Class Form1
             ' every five seconds.
             autoSaveTimer -= 5000 '5秒おきに動く
             If autoSaveTimer >= 60000 Then
-                ' For autoSaveTimer 125000, clock is 125, hour is 2 and minute is 5, shown as
-                ' 2分5秒. Despite its name, hour holds whole minutes.
+                ' For autoSaveTimer 125000, clock is 125, minutes is 2 and seconds is 5, shown as
+                ' 2分5秒.
                 Dim clock As Short = CShort(autoSaveTimer / 1000)
-                Dim hour As Short = CShort(Int(clock / 60))
-                Dim minute As Short = clock - hour * 60
-                ssLabel2.Text = "自動保存まで" & CStr(hour) & "分" & CStr(minute) & "秒"
+                Dim minutes As Short = CShort(Int(clock / 60))
+                Dim seconds As Short = clock - minutes * 60
+                ssLabel2.Text = "自動保存まで" & CStr(minutes) & "分" & CStr(seconds) & "秒"
             ElseIf autoSaveTimer > 0 Then
                 ' Below one minute only seconds are shown, so 55000 shows 55秒.
                 ssLabel2.Text = "自動保存まで" & CStr(autoSaveTimer / 1000) & "秒"

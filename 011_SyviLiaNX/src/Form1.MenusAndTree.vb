@@ -601,8 +601,8 @@ Partial Public Class Form1
             TreeView1.SelectedNode = Nothing
 
             If e.Data.GetDataPresent("System.Windows.Forms.TreeNode", False) Then
-                Dim point__1 As Point = CType(sender, TreeView).PointToClient(New Point(e.X, e.Y))
-                Dim dropNode As TreeNode = CType(sender, TreeView).GetNodeAt(point__1.X, point__1.Y)
+                Dim clientPoint As Point = CType(sender, TreeView).PointToClient(New Point(e.X, e.Y))
+                Dim dropNode As TreeNode = CType(sender, TreeView).GetNodeAt(clientPoint.X, clientPoint.Y)
                 Dim dragNode As TreeNode = CType(e.Data.GetData("System.Windows.Forms.TreeNode"), TreeNode)
 
                 ' The target must be a folder and not the dragged node's current parent, so a drop
@@ -650,8 +650,8 @@ Partial Public Class Form1
 
         If SourceControl Is sender Then
 
-            Dim point__1 As Point = CType(sender, TreeView).PointToClient(New Point(e.X, e.Y))
-            Dim dropNode As TreeNode = CType(sender, TreeView).GetNodeAt(point__1)
+            Dim clientPoint As Point = CType(sender, TreeView).PointToClient(New Point(e.X, e.Y))
+            Dim dropNode As TreeNode = CType(sender, TreeView).GetNodeAt(clientPoint)
             Dim dragNode As TreeNode = CType(e.Data.GetData("System.Windows.Forms.TreeNode"), TreeNode)
 
             Dim orgPath As String

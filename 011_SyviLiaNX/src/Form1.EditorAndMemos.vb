@@ -217,8 +217,8 @@ Partial Public Class Form1
             Try
                 Using fs As New FileStream(fileDLG.FileName, FileMode.Open, FileAccess.Read)
                     Dim img As Image = Image.FromStream(New MemoryStream(New BinaryReader(fs).ReadBytes(CInt(fs.Length))), True, True)
-                    Dim o1 As New frmPhotoRtbPaste(Me, "Memo", img)
-                    o1.Show(Me)
+                    Dim pasteForm As New frmPhotoRtbPaste(Me, "Memo", img)
+                    pasteForm.Show(Me)
                 End Using
             Catch ex As Exception
                 MsgBox("写真の取り込みに失敗しました", MsgBoxStyle.Information, "徒然Diary.NX")
@@ -228,8 +228,8 @@ Partial Public Class Form1
     End Sub
     Private Sub csPhotoPaste2_Click(sender As Object, e As EventArgs) Handles csPhotoPaste2.Click
         '貼り付け（クリップボード）
-        Dim ooo As New frmPhotoRtbPaste(Me, "Memo", PhotoImage)
-        ooo.Show(Me)
+        Dim pasteForm As New frmPhotoRtbPaste(Me, "Memo", PhotoImage)
+        pasteForm.Show(Me)
     End Sub
     Private Sub cmAll_Select_Click(sender As Object, e As System.EventArgs) Handles cmAll_Select.Click
         'すべて選択

@@ -116,8 +116,8 @@ Module Module1
                 ' en-US keeps "." as the decimal mark whatever the user's culture is.
                 Dim nmb As System.Globalization.NumberFormatInfo = New System.Globalization.CultureInfo("en-US", False).NumberFormat
                 nmb.NumberDecimalDigits = 1
-                Dim Kion66 As Single = CSng(Seisu + Syosu * 0.1)
-                KionHensyuSub = Kion66.ToString("N", nmb)
+                Dim kion As Single = CSng(Seisu + Syosu * 0.1)
+                KionHensyuSub = kion.ToString("N", nmb)
             End If
         End If
 

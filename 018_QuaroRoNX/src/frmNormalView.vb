@@ -10,10 +10,10 @@ Public Class frmNormalView
 #Region "<変数宣言>"
     Private LoadSw As Boolean = False
     ''' <summary>
-    ''' BrinkSw toggles 0/1 for the button blink. picKensu is the photo count of the shown date.
+    ''' BlinkSw toggles 0/1 for the button blink. picKensu is the photo count of the shown date.
     ''' </summary>
     Private autoSlideSw As Integer '0:非自動、1：自動Up中、2:自動down中
-    Private BrinkSw As Integer
+    Private BlinkSw As Integer
     Private curDate As Date = Nothing
     Private GroupBox1() As System.Windows.Forms.GroupBox
     Private PictureBox1() As System.Windows.Forms.PictureBox
@@ -518,7 +518,7 @@ Public Class frmNormalView
         Timer1.Start()
         Timer2.Interval = 500
         Timer2.Start()
-        BrinkSw = 0
+        BlinkSw = 0
         ssLabel3.Text = IIf(UpDown = "Up", "上方向", "下方向") & "に自動スライド中です"
     End Sub
 
@@ -537,7 +537,7 @@ Public Class frmNormalView
         tsTool.Enabled = True
         TrackBar1.Enabled = True
         autoSlideSw = 0
-        BrinkSw = 0
+        BlinkSw = 0
         ssLabel3.Text = ""
         ' StopFlag 1 means the slide ran out of dates. A manual stop passes 0 and shows no
         ' message.
@@ -597,12 +597,12 @@ Public Class frmNormalView
 
     Private Sub timer2_Tick(sender As Object, e As EventArgs) Handles Timer2.Tick
         ' This toggles every 500 ms and blinks the running direction's button.
-        BrinkSw = CInt(IIf(BrinkSw = 0, 1, 0))
+        BlinkSw = CInt(IIf(BlinkSw = 0, 1, 0))
         Select Case autoSlideSw
             Case 1
-                tsAutoUp.BackColor = CType(IIf(BrinkSw = 0, Color.Transparent, BaseLightColor), Color)
+                tsAutoUp.BackColor = CType(IIf(BlinkSw = 0, Color.Transparent, BaseLightColor), Color)
             Case 2
-                tsAutoDown.BackColor = CType(IIf(BrinkSw = 0, Color.Transparent, BaseLightColor), Color)
+                tsAutoDown.BackColor = CType(IIf(BlinkSw = 0, Color.Transparent, BaseLightColor), Color)
         End Select
     End Sub
 #End Region

@@ -441,29 +441,29 @@ Module Module1
         Dim mClss As New SendMessageAPI
         '空の行を１行にしてから行間の指定をしないと反映されない
 
-        mClss.SendMessageAPI(RTBox.Handle.ToInt32, 177, 0, -1)               '全選択（EM_SETSEL）
+        mClss.SendMessageAPI(RTBox.Handle.ToInt32, SendMessageAPI.EM_SETSEL, 0, -1)   '全選択（EM_SETSEL）
         ' cbSize has to hold the structure size on every send, or the rich edit control rejects
         ' the format.
         mClss.ParaFormat.cbSize = Len(mClss.ParaFormat)
-        mClss.ParaFormat.dwMask = 128                                        'PFM_SPACEAFTER
+        mClss.ParaFormat.dwMask = SendMessageAPI.PFM_SPACEAFTER
         mClss.ParaFormat.dySpaceAfter = 0
-        mClss.SendMessageAPI(RTBox.Handle.ToInt32, 1095, 0)                  'EM_SETPARAFORMAT
+        mClss.SendMessageAPI(RTBox.Handle.ToInt32, SendMessageAPI.EM_SETPARAFORMAT, 0)
 
         ' The selection is cleared while the structure is refilled, then set to the whole text
         ' again before the second EM_SETPARAFORMAT. The line-spacing rule therefore also reaches
         ' every paragraph.
-        mClss.SendMessageAPI(RTBox.Handle.ToInt32, 177, -1, -1)              '①行間設定
+        mClss.SendMessageAPI(RTBox.Handle.ToInt32, SendMessageAPI.EM_SETSEL, -1, -1)  '①行間設定
         mClss.ParaFormat.cbSize = Len(mClss.ParaFormat)
-        mClss.ParaFormat.dwMask = 256                                        'PFM_LINESPACING
+        mClss.ParaFormat.dwMask = SendMessageAPI.PFM_LINESPACING
         ' Rule 5 means the spacing is dyLineSpacing divided by 20, counted in lines. So 20 gives
         ' exactly one line (20 / 20 = 1).
         mClss.ParaFormat.bLineSpacingRule = 5
         mClss.ParaFormat.dyLineSpacing = 20
-        mClss.SendMessageAPI(RTBox.Handle.ToInt32, 177, 0, -1)
-        mClss.SendMessageAPI(RTBox.Handle.ToInt32, 1095, 0)
+        mClss.SendMessageAPI(RTBox.Handle.ToInt32, SendMessageAPI.EM_SETSEL, 0, -1)
+        mClss.SendMessageAPI(RTBox.Handle.ToInt32, SendMessageAPI.EM_SETPARAFORMAT, 0)
 
         ' Nothing is left selected, so the caller does not inherit the select-all.
-        mClss.SendMessageAPI(RTBox.Handle.ToInt32, 177, -1, -1)
+        mClss.SendMessageAPI(RTBox.Handle.ToInt32, SendMessageAPI.EM_SETSEL, -1, -1)
     End Sub
 
     ''' <summary>天気スプラッシュテキスト配列作成</summary>

@@ -17,31 +17,31 @@ Module Module4
         Dim SendMessageAPI As New LorraRia.SendMessageAPI
         'RichTextBoxの挿入カーソルの位置の段落が、dualfont属性を持てるようにする
         SendMessageAPI.ParaFormat.cbSize = Len(SendMessageAPI.ParaFormat)
-        ' &H80 equals the PARAFORMAT2 space-after mask bit, so only dySpaceAfter is applied.
-        SendMessageAPI.ParaFormat.dwMask = IMF_DUALFONT
+        ' Only the space-after mask bit is set, so only dySpaceAfter is applied.
+        SendMessageAPI.ParaFormat.dwMask = LorraRia.SendMessageAPI.PFM_SPACEAFTER
         'RichTextBoxの挿入カーソルの位置の段落のdualfont属性をONにする
         SendMessageAPI.ParaFormat.dySpaceAfter = 0
-        ' &HB1 with 0, -1 selects all text so &H447 formats every paragraph; the final -1, -1
+        ' EM_SETSEL with 0, -1 selects all text so EM_SETPARAFORMAT formats every paragraph; the final -1, -1
         ' removes the selection.
-        SendMessageAPI.SendMessageAPI(RTB.Handle.ToInt32, &HB1, 0, -1)
-        SendMessageAPI.SendMessageAPI(RTB.Handle.ToInt32, &H447, 0)
+        SendMessageAPI.SendMessageAPI(RTB.Handle.ToInt32, LorraRia.SendMessageAPI.EM_SETSEL, 0, -1)
+        SendMessageAPI.SendMessageAPI(RTB.Handle.ToInt32, LorraRia.SendMessageAPI.EM_SETPARAFORMAT, 0)
         ''他の段落にも設定する場合は適宜設定する
-        SendMessageAPI.SendMessageAPI(RTB.Handle.ToInt32, &HB1, -1, -1)
+        SendMessageAPI.SendMessageAPI(RTB.Handle.ToInt32, LorraRia.SendMessageAPI.EM_SETSEL, -1, -1)
     End Sub
     Public Sub RTBLineSpaceSetSub(ByRef RTB As RichTextBox, ByVal LineSpacing As Integer)
         Dim SendMessageAPI As New LorraRia.SendMessageAPI
         'byテキストボックスの段落が行間設定を受け付けるようにする
         SendMessageAPI.ParaFormat.cbSize = Len(SendMessageAPI.ParaFormat)
-        ' &H100 is the line-spacing mask bit, so only the spacing fields are applied.
-        SendMessageAPI.ParaFormat.dwMask = &H100
+        ' Only the line-spacing mask bit is set, so only the spacing fields are applied.
+        SendMessageAPI.ParaFormat.dwMask = LorraRia.SendMessageAPI.PFM_LINESPACING
         'byテキストボックス
         SendMessageAPI.ParaFormat.bLineSpacingRule = 5
         SendMessageAPI.ParaFormat.dyLineSpacing = LineSpacing
-        SendMessageAPI.SendMessageAPI(RTB.Handle.ToInt32, &HB1, 0, -1)
+        SendMessageAPI.SendMessageAPI(RTB.Handle.ToInt32, LorraRia.SendMessageAPI.EM_SETSEL, 0, -1)
         'byテキストボックス
-        SendMessageAPI.SendMessageAPI(RTB.Handle.ToInt32, &H447, 0)
+        SendMessageAPI.SendMessageAPI(RTB.Handle.ToInt32, LorraRia.SendMessageAPI.EM_SETPARAFORMAT, 0)
         'byテキストボックス
-        SendMessageAPI.SendMessageAPI(RTB.Handle.ToInt32, &HB1, -1, -1)
+        SendMessageAPI.SendMessageAPI(RTB.Handle.ToInt32, LorraRia.SendMessageAPI.EM_SETSEL, -1, -1)
     End Sub
 End Module
 End Namespace

@@ -569,8 +569,8 @@ Public Class frmSearch
         PgCtr = 0
         curPage = 0
 
-        Dim nations As String = ""
-        Dim ctr_f As Integer = 0
+        Dim errDate As String = ""
+        Dim errCtr As Integer = 0
 
 
         Dim IndexDate As String = startDate
@@ -864,8 +864,8 @@ Public Class frmSearch
                         Panel1.Refresh()
                     End If
                 Catch ex As Exception
-                    ctr_f += 1
-                    If nations = "" Then nations = IndexDate
+                    errCtr += 1
+                    If errDate = "" Then errDate = IndexDate
                     Trace.WriteLine("読み込み不可能  " + IndexDate)
                 End Try
             End If
@@ -906,8 +906,8 @@ Public Class frmSearch
         tsLabel4.Text = tmpstr
         tsLabel2.Text = ""
 
-        If ctr_f > 0 Then
-            tsLabel1.Text = nations & "など、" & ctr_f & "日分が読み込めませんでした"
+        If errCtr > 0 Then
+            tsLabel1.Text = errDate & "など、" & errCtr & "日分が読み込めませんでした"
         End If
 
         selTextSw = True

@@ -228,8 +228,7 @@ Partial Public Class frmNoteView
         ' days. A click three days after startDate passes 3.
         Dim date1 As New System.DateTime(CDate(startDate).Year, CDate(startDate).Month, CDate(startDate).Day)
         Dim date2 As New System.DateTime(currDate.Year, currDate.Month, currDate.Day)
-        Dim span As System.TimeSpan = New TimeSpan
-        span = date2 - date1
+        Dim span As System.TimeSpan = date2 - date1
 
         NoteViewHeightLargeSub(span.Days)
 

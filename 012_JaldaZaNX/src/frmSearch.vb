@@ -718,7 +718,7 @@ Public Class frmSearch
                         ReDim Preserve DateArray(DateCtr)
                         ' DateArray lists the matched dates in search order and is handed to the
                         ' popup viewer.
-                        DateArray(DateCtr) = CDate(CDate(IndexDate).ToString("yyyy/MM/dd"))
+                        DateArray(DateCtr) = CDate(IndexDate)
 
 
                         ' A page is cut when the text already exceeds 10000 characters, before the

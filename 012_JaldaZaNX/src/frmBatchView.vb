@@ -269,8 +269,8 @@ Public Class frmBatchView
 
         Dim IY As Integer
         Dim IM As Integer
-        Dim dblMin As Integer
-        Dim dblMax As Integer
+        Dim FirstYear As Integer
+        Dim LastYear As Integer
 
         tsYYYYMM.Items.Clear()
         IY = CInt(curYYMM.Substring(0, 4))
@@ -279,10 +279,10 @@ Public Class frmBatchView
         ' The list is rebuilt around the shown year, for example 2024 gives 2014/01..2034/12,
         ' which is 252 entries. The entries use the same "yyyy/MM" form as curYYMM so that setting
         ' Text selects one.
-        dblMin = IY - 10
-        dblMax = IY + 10
+        FirstYear = IY - 10
+        LastYear = IY + 10
 
-        For IY = dblMin To dblMax
+        For IY = FirstYear To LastYear
             For IM = 1 To 12
                 tsYYYYMM.Items.Add(IY & "/" & IM.ToString("00"))
             Next

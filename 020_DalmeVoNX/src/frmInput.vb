@@ -99,9 +99,9 @@ Public Class frmInput
     Private Sub TextBox1_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs)
         ' The slot index is the last character of the control's name, so these names must end in a
         ' single digit from 0 to 4 that matches their array position.
-        Dim Int As Integer = CInt(Strings.Right(CType(sender, TextBox).Name, 1))    '末尾一文字
-        clearBtn(Int).Enabled = CBool(IIf(CType(sender, TextBox).Text = "", False, True))
-        ColorBtn(Int).Enabled = clearBtn(Int).Enabled
+        Dim Slot As Integer = CInt(Strings.Right(CType(sender, TextBox).Name, 1))    '末尾一文字
+        clearBtn(Slot).Enabled = CBool(IIf(CType(sender, TextBox).Text = "", False, True))
+        ColorBtn(Slot).Enabled = clearBtn(Slot).Enabled
         tsSave.Enabled = True
         Label3.Text = ""
     End Sub
@@ -111,8 +111,8 @@ Public Class frmInput
 #Region "消去ボタン"
 
     Private Sub clearBtn_Click(ByVal sender As Object, ByVal e As System.EventArgs)
-        Dim Int As Integer = CInt(Strings.Right(sender.name, 1))    '末尾一文字
-        TextBox1(Int).Text = ""
+        Dim Slot As Integer = CInt(Strings.Right(sender.name, 1))    '末尾一文字
+        TextBox1(Slot).Text = ""
     End Sub
 
 #End Region
@@ -120,10 +120,10 @@ Public Class frmInput
 #Region "色ボタン"
 
     Private Sub ColorBtn_Click(ByVal sender As Object, ByVal e As System.EventArgs)
-        Dim Int As Integer = CInt(Strings.Right(sender.name, 1))    '末尾一文字
+        Dim Slot As Integer = CInt(Strings.Right(sender.name, 1))    '末尾一文字
         Dim colorDlg As New ColorDialogClass(Color.Black)
         If colorDlg.ResultPro = CInt(DialogResult.OK) Then
-            TextBox1(Int).ForeColor = colorDlg.newColorPro
+            TextBox1(Slot).ForeColor = colorDlg.newColorPro
             tsSave.Enabled = True
         End If
     End Sub

@@ -454,18 +454,18 @@ Public Class frmMain
         TextArray(UpperBound) = vals.GetValue(2)
         ColorArray(UpperBound) = vals.GetValue(3)
 
-        Dim try1 As String = String.Join(",", TextArray)
-        Dim try2 As String = ""
+        Dim TextList As String = String.Join(",", TextArray)
+        Dim ColorList As String = ""
         For i As Integer = 0 To ColorArray.GetUpperBound(0)
             ' In dark mode a white entry colour is stored as black. Every other colour is stored
             ' unchanged.
             Dim argb As Integer = ColorTranslator.ToWin32(
                 CType(IIf(DarkMode AndAlso ColorTranslator.FromWin32(CInt(ColorArray(i))) = Color.White, Color.Black, ColorTranslator.FromWin32(CInt(ColorArray(i)))), Color))
-            try2 = CStr(IIf(try2 = "", argb, try2 & "," & argb))
+            ColorList = CStr(IIf(ColorList = "", argb, ColorList & "," & argb))
         Next
         ' Stored record is the texts joined by commas, a tab, then the colours joined by commas,
         ' in the same order, e.g. "A,B" & vbTab & "255,0".
-        Dim StrData As String = try1 & vbTab & try2
+        Dim StrData As String = TextList & vbTab & ColorList
         xmlDocWriteSub(MMDDSave, StrData)
         ' Order matters: the target date is written first, while TextArray and ColorArray still
         ' hold its entries. Removing from the source date then reloads those arrays for the source

@@ -44,22 +44,22 @@ Partial Public Class frmBrightDark
     End Sub
 
     'トラックバー5[明るさ]トラックバー
-    Private Sub TrackBar4_Scroll(sender As Object, e As EventArgs)
-        TB4DispSub()
+    Private Sub TrackBar3_Scroll(sender As Object, e As EventArgs)
+        TB3DispSub()
     End Sub
 
-    Private Sub TrackBar4_ValueChanged(sender As Object, e As EventArgs)
+    Private Sub TrackBar3_ValueChanged(sender As Object, e As EventArgs)
         ' ValueChanged rebuilds the preview only once LoadSw is True.
         If LoadSw = True Then 'If文追加
-            TB4DispSub()
+            TB3DispSub()
         End If
     End Sub
 
-    Private Sub TB4DispSub()
+    Private Sub TB3DispSub()
         ' TrackBar3 is the slider for this handler pair; its handlers are detached while the
         ' preview is rebuilt and reattached afterwards.
-        RemoveHandler TrackBar3.Scroll, AddressOf TrackBar4_Scroll
-        RemoveHandler TrackBar3.ValueChanged, AddressOf TrackBar4_ValueChanged
+        RemoveHandler TrackBar3.Scroll, AddressOf TrackBar3_Scroll
+        RemoveHandler TrackBar3.ValueChanged, AddressOf TrackBar3_ValueChanged
         Label3.Text = TrackBar3.Value
         ' The division and multiplication cancel, so the slider value is passed on as is; 37 gives
         ' 37.
@@ -67,8 +67,8 @@ Partial Public Class frmBrightDark
         PictureBox2.Image = WkImage
         HistCountAndDrawSub(WkImage)
         OkBtn3.Enabled = True
-        AddHandler TrackBar3.Scroll, AddressOf TrackBar4_Scroll
-        AddHandler TrackBar3.ValueChanged, AddressOf TrackBar4_ValueChanged
+        AddHandler TrackBar3.Scroll, AddressOf TrackBar3_Scroll
+        AddHandler TrackBar3.ValueChanged, AddressOf TrackBar3_ValueChanged
     End Sub
 
     'トラックバー5[明るさ]OKボタン
@@ -107,23 +107,23 @@ Partial Public Class frmBrightDark
     End Sub
 
     'トラックバー6[色合い]トラックバー
-    Private Sub TrackBar7_8_9_Scroll(sender As Object, e As EventArgs)
-        TB7DispSub()
+    Private Sub TrackBar4_5_6_Scroll(sender As Object, e As EventArgs)
+        TB4DispSub()
     End Sub
 
-    Private Sub TrackBar7_8_9_ValueChanged(sender As Object, e As EventArgs)
+    Private Sub TrackBar4_5_6_ValueChanged(sender As Object, e As EventArgs)
         If LoadSw = True Then 'If文追加
-            TB7DispSub()
+            TB4DispSub()
         End If
     End Sub
 
-    Private Sub TB7DispSub()
-        RemoveHandler TrackBar4.Scroll, AddressOf TrackBar7_8_9_Scroll
-        RemoveHandler TrackBar4.ValueChanged, AddressOf TrackBar7_8_9_ValueChanged
-        RemoveHandler TrackBar5.Scroll, AddressOf TrackBar7_8_9_Scroll
-        RemoveHandler TrackBar5.ValueChanged, AddressOf TrackBar7_8_9_ValueChanged
-        RemoveHandler TrackBar6.Scroll, AddressOf TrackBar7_8_9_Scroll
-        RemoveHandler TrackBar6.ValueChanged, AddressOf TrackBar7_8_9_ValueChanged
+    Private Sub TB4DispSub()
+        RemoveHandler TrackBar4.Scroll, AddressOf TrackBar4_5_6_Scroll
+        RemoveHandler TrackBar4.ValueChanged, AddressOf TrackBar4_5_6_ValueChanged
+        RemoveHandler TrackBar5.Scroll, AddressOf TrackBar4_5_6_Scroll
+        RemoveHandler TrackBar5.ValueChanged, AddressOf TrackBar4_5_6_ValueChanged
+        RemoveHandler TrackBar6.Scroll, AddressOf TrackBar4_5_6_Scroll
+        RemoveHandler TrackBar6.ValueChanged, AddressOf TrackBar4_5_6_ValueChanged
         Label4.Text = TrackBar4.Value
         Label5.Text = TrackBar5.Value
         Label6.Text = TrackBar6.Value
@@ -134,12 +134,12 @@ Partial Public Class frmBrightDark
         PictureBox2.Image = WkImage
         HistCountAndDrawSub(WkImage)
         OkBtn4.Enabled = True
-        AddHandler TrackBar4.Scroll, AddressOf TrackBar7_8_9_Scroll
-        AddHandler TrackBar4.ValueChanged, AddressOf TrackBar7_8_9_ValueChanged
-        AddHandler TrackBar5.Scroll, AddressOf TrackBar7_8_9_Scroll
-        AddHandler TrackBar5.ValueChanged, AddressOf TrackBar7_8_9_ValueChanged
-        AddHandler TrackBar6.Scroll, AddressOf TrackBar7_8_9_Scroll
-        AddHandler TrackBar6.ValueChanged, AddressOf TrackBar7_8_9_ValueChanged
+        AddHandler TrackBar4.Scroll, AddressOf TrackBar4_5_6_Scroll
+        AddHandler TrackBar4.ValueChanged, AddressOf TrackBar4_5_6_ValueChanged
+        AddHandler TrackBar5.Scroll, AddressOf TrackBar4_5_6_Scroll
+        AddHandler TrackBar5.ValueChanged, AddressOf TrackBar4_5_6_ValueChanged
+        AddHandler TrackBar6.Scroll, AddressOf TrackBar4_5_6_Scroll
+        AddHandler TrackBar6.ValueChanged, AddressOf TrackBar4_5_6_ValueChanged
     End Sub
 
     'トラックバー6[色合い]OKボタン
@@ -178,19 +178,19 @@ Partial Public Class frmBrightDark
     End Sub
 
     'トラックバー7[グレースケール]トラックバー
-    Private Sub TrackBar10_Scroll(sender As Object, e As EventArgs)
-        TB10DispSub()
+    Private Sub TrackBar7_Scroll(sender As Object, e As EventArgs)
+        TB7DispSub()
     End Sub
 
-    Private Sub TrackBar10_ValueChanged(sender As Object, e As EventArgs)
+    Private Sub TrackBar7_ValueChanged(sender As Object, e As EventArgs)
         If LoadSw = True Then 'If文追加
-            TB10DispSub()
+            TB7DispSub()
         End If
     End Sub
 
-    Private Sub TB10DispSub()
-        RemoveHandler TrackBar7.Scroll, AddressOf TrackBar10_Scroll
-        RemoveHandler TrackBar7.ValueChanged, AddressOf TrackBar10_ValueChanged
+    Private Sub TB7DispSub()
+        RemoveHandler TrackBar7.Scroll, AddressOf TrackBar7_Scroll
+        RemoveHandler TrackBar7.ValueChanged, AddressOf TrackBar7_ValueChanged
         Label7.Text = TrackBar7.Value
         ' The factor is symmetric around a slider value of 100: 100 gives 0.5, and 0 or 200 give
         ' 1.0.
@@ -198,8 +198,8 @@ Partial Public Class frmBrightDark
         PictureBox2.Image = WkImage
         HistCountAndDrawSub(WkImage)
         OkBtn5.Enabled = True
-        AddHandler TrackBar7.Scroll, AddressOf TrackBar10_Scroll
-        AddHandler TrackBar7.ValueChanged, AddressOf TrackBar10_ValueChanged
+        AddHandler TrackBar7.Scroll, AddressOf TrackBar7_Scroll
+        AddHandler TrackBar7.ValueChanged, AddressOf TrackBar7_ValueChanged
     End Sub
 
     'トラックバー7[グレースケール]OKボタン
@@ -238,27 +238,27 @@ Partial Public Class frmBrightDark
     End Sub
 
     'トラックバー8[セピア調]トラックバー
-    Private Sub TrackBar11_Scroll(sender As Object, e As EventArgs)
-        TB11DispSub()
+    Private Sub TrackBar8_Scroll(sender As Object, e As EventArgs)
+        TB8DispSub()
     End Sub
 
-    Private Sub TrackBar11_ValueChanged(sender As Object, e As EventArgs)
+    Private Sub TrackBar8_ValueChanged(sender As Object, e As EventArgs)
         If LoadSw = True Then 'If文追加
-            TB11DispSub()
+            TB8DispSub()
         End If
     End Sub
 
-    Private Sub TB11DispSub()
-        RemoveHandler TrackBar8.Scroll, AddressOf TrackBar11_Scroll
-        RemoveHandler TrackBar8.ValueChanged, AddressOf TrackBar11_ValueChanged
+    Private Sub TB8DispSub()
+        RemoveHandler TrackBar8.Scroll, AddressOf TrackBar8_Scroll
+        RemoveHandler TrackBar8.ValueChanged, AddressOf TrackBar8_ValueChanged
         Label8.Text = TrackBar8.Value
         ' Same mapping as the grayscale slider: 100 gives 0.5, 0 or 200 give 1.0.
         WkImage = CreateSepiatoneImage(CurImage, (Math.Abs(TrackBar8.Value - 100) / 2.0F + 50.0F) / 100.0F)
         PictureBox2.Image = WkImage
         HistCountAndDrawSub(WkImage)
         OkBtn6.Enabled = True
-        AddHandler TrackBar8.Scroll, AddressOf TrackBar11_Scroll
-        AddHandler TrackBar8.ValueChanged, AddressOf TrackBar11_ValueChanged
+        AddHandler TrackBar8.Scroll, AddressOf TrackBar8_Scroll
+        AddHandler TrackBar8.ValueChanged, AddressOf TrackBar8_ValueChanged
     End Sub
 
     'トラックバー8[セピア調]OKボタン

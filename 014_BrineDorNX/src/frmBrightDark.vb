@@ -204,29 +204,26 @@ Partial Public Class frmBrightDark
         AddHandler TrackBar1.Scroll, AddressOf TrackBar1_Scroll
         AddHandler TrackBar1.ValueChanged, AddressOf TrackBar1_ValueChanged
 
-        ' The handler names do not follow the trackbar numbers: TrackBar2 uses the TrackBar3_
-        ' handlers, TrackBar3 the TrackBar4_ ones, TrackBar4 to 6 share TrackBar7_8_9, TrackBar7
-        ' uses TrackBar10 and TrackBar8 uses TrackBar11.
-        AddHandler TrackBar2.Scroll, AddressOf TrackBar3_Scroll
-        AddHandler TrackBar2.ValueChanged, AddressOf TrackBar3_ValueChanged
+        AddHandler TrackBar2.Scroll, AddressOf TrackBar2_Scroll
+        AddHandler TrackBar2.ValueChanged, AddressOf TrackBar2_ValueChanged
 
-        AddHandler TrackBar3.Scroll, AddressOf TrackBar4_Scroll
-        AddHandler TrackBar3.ValueChanged, AddressOf TrackBar4_ValueChanged
+        AddHandler TrackBar3.Scroll, AddressOf TrackBar3_Scroll
+        AddHandler TrackBar3.ValueChanged, AddressOf TrackBar3_ValueChanged
 
-        AddHandler TrackBar4.Scroll, AddressOf TrackBar7_8_9_Scroll
-        AddHandler TrackBar4.ValueChanged, AddressOf TrackBar7_8_9_ValueChanged
+        AddHandler TrackBar4.Scroll, AddressOf TrackBar4_5_6_Scroll
+        AddHandler TrackBar4.ValueChanged, AddressOf TrackBar4_5_6_ValueChanged
 
-        AddHandler TrackBar5.Scroll, AddressOf TrackBar7_8_9_Scroll
-        AddHandler TrackBar5.ValueChanged, AddressOf TrackBar7_8_9_ValueChanged
+        AddHandler TrackBar5.Scroll, AddressOf TrackBar4_5_6_Scroll
+        AddHandler TrackBar5.ValueChanged, AddressOf TrackBar4_5_6_ValueChanged
 
-        AddHandler TrackBar6.Scroll, AddressOf TrackBar7_8_9_Scroll
-        AddHandler TrackBar6.ValueChanged, AddressOf TrackBar7_8_9_ValueChanged
+        AddHandler TrackBar6.Scroll, AddressOf TrackBar4_5_6_Scroll
+        AddHandler TrackBar6.ValueChanged, AddressOf TrackBar4_5_6_ValueChanged
 
-        AddHandler TrackBar7.Scroll, AddressOf TrackBar10_Scroll
-        AddHandler TrackBar7.ValueChanged, AddressOf TrackBar10_ValueChanged
+        AddHandler TrackBar7.Scroll, AddressOf TrackBar7_Scroll
+        AddHandler TrackBar7.ValueChanged, AddressOf TrackBar7_ValueChanged
 
-        AddHandler TrackBar8.Scroll, AddressOf TrackBar11_Scroll
-        AddHandler TrackBar8.ValueChanged, AddressOf TrackBar11_ValueChanged
+        AddHandler TrackBar8.Scroll, AddressOf TrackBar8_Scroll
+        AddHandler TrackBar8.ValueChanged, AddressOf TrackBar8_ValueChanged
 
         PanelPicBoxSetAndDrawSub(OrgImage, Panel4, PictureBox1)
         PanelPicBoxSetAndDrawSub(WkImage, Panel5, PictureBox2)
@@ -684,19 +681,19 @@ Partial Public Class frmBrightDark
 
     End Sub
 
-    Private Sub TrackBar3_Scroll(sender As Object, e As EventArgs)
-        TB3DispSub()
+    Private Sub TrackBar2_Scroll(sender As Object, e As EventArgs)
+        TB2DispSub()
     End Sub
 
-    Private Sub TrackBar3_ValueChanged(sender As Object, e As EventArgs)
+    Private Sub TrackBar2_ValueChanged(sender As Object, e As EventArgs)
         If LoadSw = True Then
-            TB3DispSub()
+            TB2DispSub()
         End If
     End Sub
 
-    Private Sub TB3DispSub()
-        RemoveHandler TrackBar2.Scroll, AddressOf TrackBar3_Scroll
-        RemoveHandler TrackBar2.ValueChanged, AddressOf TrackBar3_ValueChanged
+    Private Sub TB2DispSub()
+        RemoveHandler TrackBar2.Scroll, AddressOf TrackBar2_Scroll
+        RemoveHandler TrackBar2.ValueChanged, AddressOf TrackBar2_ValueChanged
 
         Label2.Text = TrackBar2.Value
 
@@ -709,8 +706,8 @@ Partial Public Class frmBrightDark
         OkBtn2.Enabled = True
 
 
-        AddHandler TrackBar2.Scroll, AddressOf TrackBar3_Scroll
-        AddHandler TrackBar2.ValueChanged, AddressOf TrackBar3_ValueChanged
+        AddHandler TrackBar2.Scroll, AddressOf TrackBar2_Scroll
+        AddHandler TrackBar2.ValueChanged, AddressOf TrackBar2_ValueChanged
     End Sub
 
 #Region "画像の調整"

@@ -432,11 +432,11 @@ Partial Public Class frmBrightDark
 
             Case Is = "TsHelp"
 
-                Dim Form8 As New frmHelp()
+                Dim FormHelp As New frmHelp()
                 ' The help page is opened as an owned, non-modal window, so it stays usable beside
                 ' this dialog.
-                Form8.cmdLinkAddress = "Photo.htm#0033"
-                Form8.Show(Me)
+                FormHelp.cmdLinkAddress = "Photo.htm#0033"
+                FormHelp.Show(Me)
 
         End Select
     End Sub

@@ -61,9 +61,7 @@ Partial Public Class frmBrightDark
         RemoveHandler TrackBar3.Scroll, AddressOf TrackBar3_Scroll
         RemoveHandler TrackBar3.ValueChanged, AddressOf TrackBar3_ValueChanged
         Label3.Text = TrackBar3.Value
-        ' The division and multiplication cancel, so the slider value is passed on as is; 37 gives
-        ' 37.
-        WkImage = AdjustBrightness(CurImage, CInt(TrackBar3.Value / 100 * 100))
+        WkImage = AdjustBrightness(CurImage, TrackBar3.Value)
         PictureBox2.Image = WkImage
         HistCountAndDrawSub(WkImage)
         OkBtn3.Enabled = True

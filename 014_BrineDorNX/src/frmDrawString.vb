@@ -415,8 +415,8 @@ Public Class frmDrawString
         myBrush.Dispose()
         myGraphics.Dispose()
         '画面表示更新'
-        PictureBox4.Image = CType(myBitmap, Image)
-        curImage = CType(myBitmap, Image)
+        PictureBox4.Image = myBitmap
+        curImage = myBitmap
         SsLabel1.Text = "[Esc]取り消す"
     End Sub
 

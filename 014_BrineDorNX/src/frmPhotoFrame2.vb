@@ -37,7 +37,7 @@ Public Class frmPhotoFrame2
         pathSave = pathLink
         CurIdxSave = CurIdxLink
         CommonRegistryGetSub()     '各種フォームの位置、サイズをレジストリより取得
-        CommonInitializeSub(CType(Me, Form)) 'フォーム初期化、各種フォーム位置をセット
+        CommonInitializeSub(Me) 'フォーム初期化、各種フォーム位置をセット
         ' New blocks here until the pop-up closes, so the caller reads SelectedIdxLink right after
         ' construction.
         ShowDialog()
@@ -55,7 +55,7 @@ Public Class frmPhotoFrame2
 
         DarkMode = GetSetting("TALNOREL_Diary.NP", "StartUp", "DarkMode", "False")
         With New DarkMode
-            .ControlDarkMode(DarkMode, CType(Me, Object), BaseMiddleColor, BaseMiddleColor2, BaseLightColor)
+            .ControlDarkMode(DarkMode, Me, BaseMiddleColor, BaseMiddleColor2, BaseLightColor)
         End With
 
         ThumbsLeft = PicBox_0.Left

@@ -462,7 +462,7 @@ Public Class frmDrawString
                 ' stored state's default bounds are kept.
                 Dim wState As Integer = CInt(GetSetting("TALNOREL_Diary.NP", "PhotoDrawString", "wState", CStr(WindowState)))
                 WindowState = CType(wState, FormWindowState)
-                If wState = 0 Then
+                If wState = FormWindowState.Normal Then
                     Left = CInt(GetSetting("TALNOREL_Diary.NP", "PhotoDrawString", "meLeft", CStr(Left)))
                     Top = CInt(GetSetting("TALNOREL_Diary.NP", "PhotoDrawString", "meTop", CStr(Top)))
                     Width = CInt(GetSetting("TALNOREL_Diary.NP", "PhotoDrawString", "meWidth", CStr(Width)))

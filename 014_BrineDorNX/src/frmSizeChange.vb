@@ -411,7 +411,7 @@ Public Class frmSizeChange
                     ws1 = CInt(GetSetting("TALNOREL_Diary.NP", "PhotoSizeChange", "wState", CStr(CInt(Me.WindowState))))
                     Me.WindowState = CType(ws1, System.Windows.Forms.FormWindowState)
                     ' Position and size are restored only for the Normal state (0).
-                    If ws1 = 0 Then
+                    If ws1 = FormWindowState.Normal Then
                         Me.Left = CInt(GetSetting("TALNOREL_Diary.NP", "PhotoSizeChange", "meLeft", CStr(Me.Left)))
                         Me.Top = CInt(GetSetting("TALNOREL_Diary.NP", "PhotoSizeChange", "meTop", CStr(Me.Top)))
                         Me.Width = CInt(GetSetting("TALNOREL_Diary.NP", "PhotoSizeChange", "meWidth", CStr(Me.Width)))

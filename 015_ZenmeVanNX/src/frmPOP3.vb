@@ -531,7 +531,7 @@ Public Class frmPOP3
     Private Sub POP3DataMergeSub(ByRef wCt1 As Integer)
 
         Dim StrWrkF1 As String
-        Dim stdbz As Boolean
+        Dim diaryExists As Boolean
 
         Me.Cursor = Cursors.WaitCursor
 
@@ -553,8 +553,8 @@ Public Class frmPOP3
 
                 Using rtfbx As New RichTextBox
 
-                    stdbz = DiaryDataCheck(DataGridView1.Item(1, wCt).Value)
-                    If stdbz Then
+                    diaryExists = DiaryDataCheck(DataGridView1.Item(1, wCt).Value)
+                    If diaryExists Then
                         Try
                             With New DiaryReadWrite
                                 .diaryLoad(rtfbx, rtfFile, datFile)
@@ -633,9 +633,9 @@ Public Class frmPOP3
 
     Private Sub HelpBtn_MouseClick(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles HelpBtn.MouseClick
 
-        Dim _as As New TRZR_Help.NX.frmHelp
-        _as.cmdLinkAddress = "Input.htm#0205"
-        _as.Show(Me)
+        Dim Hlp As New TRZR_Help.NX.frmHelp
+        Hlp.cmdLinkAddress = "Input.htm#0205"
+        Hlp.Show(Me)
 
     End Sub
 

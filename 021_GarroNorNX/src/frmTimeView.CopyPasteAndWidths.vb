@@ -63,7 +63,7 @@ Partial Public Class frmTimeView
     End Sub
 #End Region
 
-    Private Sub DataGridView4_CelltPaint(ByVal sender As Object, _
+    Private Sub DataGridView4_5_CellPainting(ByVal sender As Object, _
                     ByVal e As System.Windows.Forms.DataGridViewCellPaintingEventArgs) _
                 Handles DataGridView4.CellPainting, _
                         DataGridView5.CellPainting

@@ -100,16 +100,16 @@ Module Module1
         timeViewLineHeight = CInt(GetSetting("TALNOREL_Diary.NP", "MySchedule", "TimeViewLineHeight", CStr(15)))
         timeviewCols = CInt(GetSetting("TALNOREL_Diary.NP", "MySchedule", "timeviewCols", CStr(7)))
         timeviewIniTime = CInt(GetSetting("TALNOREL_Diary.NP", "MySchedule", "timeviewIniTime", CStr(6)))
-        classIdColor(0) = ColorTranslator.FromHtml(GetSetting("TALNOREL_Diary.NP", "MySchedule", "ClassColor0", CStr("#FFCCCC"))) '赤R=255 G=128 B=128
-        classIdColor(1) = ColorTranslator.FromHtml(GetSetting("TALNOREL_Diary.NP", "MySchedule", "ClassColor1", CStr("#CCFFCC"))) '緑R=128 G=255 B=128
-        classIdColor(2) = ColorTranslator.FromHtml(GetSetting("TALNOREL_Diary.NP", "MySchedule", "ClassColor2", CStr("#CCCCFF"))) '青R=128 G=128 B=255
-        classIdColor(3) = ColorTranslator.FromHtml(GetSetting("TALNOREL_Diary.NP", "MySchedule", "ClassColor3", CStr("#FFFF99"))) '黄 R=255 G=255 B=128
-        classIdColor(4) = ColorTranslator.FromHtml(GetSetting("TALNOREL_Diary.NP", "MySchedule", "ClassColor4", CStr("#FFCC99"))) '橙 R=255 G=204 B=128
-        classIdColor(5) = ColorTranslator.FromHtml(GetSetting("TALNOREL_Diary.NP", "MySchedule", "ClassColor5", CStr("#99FF99"))) '青緑R=128 G=255 B=204
+        classIdColor(0) = ColorTranslator.FromHtml(GetSetting("TALNOREL_Diary.NP", "MySchedule", "ClassColor0", "#FFCCCC")) '赤R=255 G=128 B=128
+        classIdColor(1) = ColorTranslator.FromHtml(GetSetting("TALNOREL_Diary.NP", "MySchedule", "ClassColor1", "#CCFFCC")) '緑R=128 G=255 B=128
+        classIdColor(2) = ColorTranslator.FromHtml(GetSetting("TALNOREL_Diary.NP", "MySchedule", "ClassColor2", "#CCCCFF")) '青R=128 G=128 B=255
+        classIdColor(3) = ColorTranslator.FromHtml(GetSetting("TALNOREL_Diary.NP", "MySchedule", "ClassColor3", "#FFFF99")) '黄 R=255 G=255 B=128
+        classIdColor(4) = ColorTranslator.FromHtml(GetSetting("TALNOREL_Diary.NP", "MySchedule", "ClassColor4", "#FFCC99")) '橙 R=255 G=204 B=128
+        classIdColor(5) = ColorTranslator.FromHtml(GetSetting("TALNOREL_Diary.NP", "MySchedule", "ClassColor5", "#99FF99")) '青緑R=128 G=255 B=204
         ' Border colours are derived from the fill colours, so this must run after all six fills
         ' have been read.
         ClassBorderColorCompSub()
-        fontName = GetSetting("TALNOREL_Diary.NP", "MySchedule", "fontName", CStr("Meiryo UI"))
+        fontName = GetSetting("TALNOREL_Diary.NP", "MySchedule", "fontName", "Meiryo UI")
         fontSize = CInt(GetSetting("TALNOREL_Diary.NP", "MySchedule", "fontSize", CStr(9)))
     End Sub
     ''' <summary>

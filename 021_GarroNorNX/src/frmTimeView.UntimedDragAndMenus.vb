@@ -412,7 +412,7 @@ Partial Public Class frmTimeView
             Case "DataGridView1"
                 ' The last character of the item name gives the class, so csColor1 to csColor6
                 ' give 1 to 6, a name ending in 7 stands for class 0, and 8 or 9 changes nothing.
-                Dim idxClass As Integer = CInt(Microsoft.VisualBasic.Right(e.ClickedItem.Name.ToString, 1))                     '選択したClass(何色)
+                Dim idxClass As Integer = CInt(Microsoft.VisualBasic.Right(e.ClickedItem.Name, 1))                     '選択したClass(何色)
                 If idxClass <= 7 Then
                     idxClass = CInt(IIf((idxClass = 7), 0, idxClass))
                     ' Start and end times are passed back unchanged so a colour change does not
@@ -427,7 +427,7 @@ Partial Public Class frmTimeView
                     Call Disp7Sub1(1)
                 End If
             Case Else
-                Dim idxClass As Integer = CInt(Microsoft.VisualBasic.Int(Microsoft.VisualBasic.Right(e.ClickedItem.Name.ToString, 1)))          '選択したClass(何色)
+                Dim idxClass As Integer = CInt(Microsoft.VisualBasic.Right(e.ClickedItem.Name, 1))          '選択したClass(何色)
                 If idxClass <= 7 Then
                     idxClass = CInt(IIf(idxClass = 7, 0, idxClass))
                     Dim sTitleWork As String = sTitleTbl(csRowIdx)

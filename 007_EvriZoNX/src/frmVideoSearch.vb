@@ -108,7 +108,7 @@ Public Class frmVideoSearch
         End Try
     End Sub
 
-    Private Sub StatuStrip1_Paint(sender As Object, e As PaintEventArgs) Handles StatusStrip1.Paint
+    Private Sub StatusStrip1_Paint(sender As Object, e As PaintEventArgs) Handles StatusStrip1.Paint
         Dim grdx As New LorraRia.Gradation
         grdx.ControlGradation(StatusStrip1, e.Graphics, BaseMiddleColor, BaseLightColor, SystemColors.Control, 3)
 

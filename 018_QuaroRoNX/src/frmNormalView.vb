@@ -147,7 +147,7 @@ Public Class frmNormalView
 
         GridDrawSub(RichTextBox1)
     End Sub
-    Public Sub StatuStrip1_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles StatusStrip1.Paint
+    Public Sub StatusStrip1_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles StatusStrip1.Paint
         Dim r As New Gradation
         r.ControlGradation(StatusStrip1, e.Graphics, BaseMiddleColor, BaseLightColor, SystemColors.Control, 3)
     End Sub

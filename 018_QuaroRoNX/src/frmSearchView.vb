@@ -81,7 +81,7 @@ Public Class frmSearchView
         End If
     End Sub
 
-    Private Sub StatuStrip1_Paint(sender As Object, e As PaintEventArgs) Handles StatusStrip1.Paint
+    Private Sub StatusStrip1_Paint(sender As Object, e As PaintEventArgs) Handles StatusStrip1.Paint
         Dim Grad As New Gradation
         Grad.ControlGradation(StatusStrip1, e.Graphics, BaseMiddleColor, BaseLightColor, SystemColors.Control, 3)
     End Sub

@@ -64,7 +64,7 @@ Public Class Part003Tests
                     If f.Visible Then f.Close()
                 End Try
             End Sub)
-        CType(diary.MainMenuStrip.Items("ToolMenuItem"), ToolStripMenuItem).DropDownItems("PhotoAddMenuItem003").PerformClick()
+        CType(diary.MainMenuStrip.Items("ToolMenuItem"), ToolStripMenuItem).DropDownItems("PhotoAddMenuItem").PerformClick()
         RemoveHandler Application.Idle, h
         diary.Close()
         If err IsNot Nothing Then Throw New Exception(err.Message, err)

@@ -71,7 +71,7 @@ Public Class Part005Tests
 
     ''' <summary>Opens the popup on d from the diary and waits until it has grown to its size.</summary>
     Private Function OpenPopup(d As Date) As FrmPopup
-        ViewMenu(d, "PopupMenuItem005")
+        ViewMenu(d, "PopupMenuItem")
         Dim p As FrmPopup = Application.OpenForms.OfType(Of FrmPopup).Single()
         WaitFor(Function() Find(Of ToolStrip)(p, "ToolStrip1").Visible)
         Return p
@@ -135,7 +135,7 @@ Public Class Part005Tests
                                          If f.Visible Then f.Close()
                                      End Try
                                  End Sub)
-        ViewMenu(d, "FavoriteMenuItem005")
+        ViewMenu(d, "FavoriteMenuItem")
         If failure IsNot Nothing Then Throw New Exception(failure.Message, failure)
     End Sub
 
@@ -185,13 +185,13 @@ Public Class Part005Tests
         Assert.Equal(Day1, p.PopupDate)
         Assert.False(Find(Of ToolStrip)(p, "ToolStrip1").Items("tsBack").Enabled)
         ' Opened again, the popup moves to the diary's day.
-        ViewMenu(Day10, "PopupMenuItem005")
+        ViewMenu(Day10, "PopupMenuItem")
         Assert.Same(p, Application.OpenForms.OfType(Of FrmPopup).Single())
         Assert.Equal(Day10, p.PopupDate)
         p.Close()
         Assert.Equal(p.Width & "," & p.Height, GetSetting("TALNOREL_Diary.NP", "Popup", "meBound7"))
         ' Closed with Esc while it still grows, it keeps the place it had.
-        ViewMenu(Day5, "PopupMenuItem005")
+        ViewMenu(Day5, "PopupMenuItem")
         Dim growing As FrmPopup = Application.OpenForms.OfType(Of FrmPopup).Single()
         Raise(growing, "frmPopup_KeyDown", growing, New KeyEventArgs(Keys.Escape))
         Assert.Equal(p.Width & "," & p.Height, GetSetting("TALNOREL_Diary.NP", "Popup", "meBound7"))
@@ -346,7 +346,7 @@ Public Class Part005Tests
     Public Sub ABrokenFavoritesFile_IsReported_AndTheWindowCloses()
         File.WriteAllText(Root & "favoriteXmlFile.xml", "<お気に入りRoot><Title ID=""A"">", SJis)
         AnswerMessageBox(DialogResult.OK)
-        ViewMenu(Day5, "FavoriteMenuItem005")
+        ViewMenu(Day5, "FavoriteMenuItem")
         If failure IsNot Nothing Then Throw failure
         Assert.Empty(Application.OpenForms.OfType(Of frmFavorite))
         Assert.Equal("<お気に入りRoot><Title ID=""A"">", File.ReadAllText(Root & "favoriteXmlFile.xml", SJis))

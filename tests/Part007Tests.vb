@@ -91,7 +91,7 @@ Public Class Part007Tests
         If err IsNot Nothing Then Throw New Exception(err.Message, err)
     End Sub
 
-    Private Shared ReadOnly VideoButton As Action(Of TRZR_Diary.NX.Form1) = Sub(d) d.ToolStrip3.Items("VideoButton007").PerformClick()
+    Private Shared ReadOnly VideoButton As Action(Of TRZR_Diary.NX.Form1) = Sub(d) d.ToolStrip3.Items("VideoListButton").PerformClick()
     Private Shared Function ToolMenu(name As String) As Action(Of TRZR_Diary.NX.Form1)
         Return Sub(d) CType(d.ToolMenuItem.DropDownItems(name), ToolStripMenuItem).PerformClick()
     End Function
@@ -287,7 +287,7 @@ Public Class Part007Tests
     <Fact>
     Public Sub Search_AndOr_OverTitlesAndComments_KeepsTheHistory()
         TwoDays()
-        FromDiary(Of frmVideoSearch)(ToolMenu("VideoSearchMenuItem007"),
+        FromDiary(Of frmVideoSearch)(ToolMenu("VideoSearchMenuItem"),
             Sub(f)
                 f.CheckBox1.Checked = True
                 Assert.Equal("2件がヒットしました", Search(f, "family relay", True))
@@ -309,7 +309,7 @@ Public Class Part007Tests
     <Fact>
     Public Sub Search_NarrowsByDate_AndIgnoresKanaTypeAndWidth()
         TwoDays()
-        FromDiary(Of frmVideoSearch)(ToolMenu("VideoSearchMenuItem007"),
+        FromDiary(Of frmVideoSearch)(ToolMenu("VideoSearchMenuItem"),
             Sub(f)
                 f.CheckBox1.Checked = False
                 f.DateTimePicker1.Value = Day
@@ -341,7 +341,7 @@ Public Class Part007Tests
         WriteDay("20240501", oldA, "A", "", Video("here.mp4"), "Here", "")
         WriteDay("20240503", oldB, "B", "", elsewhere, "C", "")
         Dim newDir As String = Path.Combine(Vids, "new")
-        FromDiary(Of frmVideoRepair)(ToolMenu("VideoRepairMenuItem007"),
+        FromDiary(Of frmVideoRepair)(ToolMenu("VideoRepairMenuItem"),
             Sub(f)
                 ' Only the links whose file is missing are listed.
                 Assert.Equal({"a.mp4", "b.mp4", "c.mp4"}, Rows(f).OrderBy(Function(s) s))
@@ -367,7 +367,7 @@ Public Class Part007Tests
     Public Sub RepairOne_TakesAFileOfTheSameNameOnly()
         WriteDay("20240503", Path.Combine(Vids, "gone", "a.mp4"), "A", "")
         Dim moved As String = Video(Path.Combine("moved", "a.mp4"))
-        FromDiary(Of frmVideoRepair)(ToolMenu("VideoRepairMenuItem007"),
+        FromDiary(Of frmVideoRepair)(ToolMenu("VideoRepairMenuItem"),
             Sub(f)
                 f.RadioButton2.Checked = True
                 ClickRow(f, "a.mp4")
@@ -387,7 +387,7 @@ Public Class Part007Tests
         WriteDay("20240501", Path.Combine(Vids, "gone", "a.mp4"), "A", "")
         Dim b As String = Video("b.mp4")
         WriteDay("20240503", Path.Combine(Vids, "gone", "c.mp4"), "C", "", b, "B", "")
-        FromDiary(Of frmVideoRepair)(ToolMenu("VideoRepairMenuItem007"),
+        FromDiary(Of frmVideoRepair)(ToolMenu("VideoRepairMenuItem"),
             Sub(f)
                 f.RadioButton3.Checked = True
                 ClickRow(f, "c.mp4")

@@ -63,7 +63,7 @@ Public Class Part009Tests
                     f.Close()
                 End Try
             End Sub)
-        view.DropDownItems("PhotoMenuItem009").PerformClick()
+        view.DropDownItems("PhotoViewerMenuItem").PerformClick()
         diary.Close()
         If err IsNot Nothing Then Throw New Exception(err.Message, err)
     End Sub

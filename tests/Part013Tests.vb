@@ -39,7 +39,7 @@ Public Class Part013Tests
     Public Sub WeatherOfTheDayIsEnteredBesideItsButtonAndReadBack()
         OpenWeather(Sub(w)
                         Dim strip As ToolStrip = diary.Controls.Find("ToolStrip3", True)(0)
-                        Assert.Equal(strip.PointToScreen(strip.Items("WeatherButton013").Bounds.Location).X + 30, w.Left)
+                        Assert.Equal(strip.PointToScreen(strip.Items("WeatherButton").Bounds.Location).X + 30, w.Left)
                         Find(Of ComboBox)(w, "ComboBox1_0").SelectedIndex = 2
                         Find(Of ComboBox)(w, "ComboBox7_1").SelectedIndex = 3
                         ' The cool hours list from the lower limit up, the warm ones from the upper limit down.
@@ -219,13 +219,13 @@ Public Class Part013Tests
 
     Private Sub OpenWeather(act As Action(Of frmWeatherInput))
         OnShown(act, Function(w) Find(Of ComboBox)(w, "ComboBox1_0").Items.Count > 0)
-        CType(diary.Controls.Find("ToolStrip3", True)(0), ToolStrip).Items("WeatherButton013").PerformClick()
+        CType(diary.Controls.Find("ToolStrip3", True)(0), ToolStrip).Items("WeatherButton").PerformClick()
         Rethrow()
     End Sub
 
     Private Sub OpenHealth(act As Action(Of frmHealthInput))
         OnShown(act)
-        CType(diary.MainMenuStrip.Items("ToolMenuItem"), ToolStripMenuItem).DropDownItems("HealthMenuItem013").PerformClick()
+        CType(diary.MainMenuStrip.Items("ToolMenuItem"), ToolStripMenuItem).DropDownItems("HealthInputMenuItem").PerformClick()
         Rethrow()
     End Sub
 

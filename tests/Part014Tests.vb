@@ -127,7 +127,7 @@ Public Class Part014Tests
                 f.PhotoEditSub(3)
                 f.TsSave.PerformClick()
             End Sub)
-        ClickMenu(d, "PhotoListMenuItem014")
+        ClickMenu(d, "PhotoListMenuItem")
         d.Close()
 
         Assert.False(File.Exists(Path.Combine(DayDir, "c.jpg")))
@@ -143,7 +143,7 @@ Public Class Part014Tests
         Dim opened As Boolean = False
         OnShown(Of frmPhotoList)(Sub(f) opened = True)
         Dim d = Diary()
-        ClickMenu(d, "PhotoListMenuItem014")
+        ClickMenu(d, "PhotoListMenuItem")
         Application.DoEvents()
         d.Close()
         Assert.False(opened)
@@ -160,7 +160,7 @@ Public Class Part014Tests
                 Dim cms = f.ContextMenuStrip1
                 Raise(f, "ContextMenuStrip1_ItemClicked", cms, New ToolStripItemClickedEventArgs(cms.Items("csPhotoPrint")))
             End Sub)
-        ClickMenu(d, "PhotoListMenuItem014")
+        ClickMenu(d, "PhotoListMenuItem")
         d.Close()
         Assert.Equal("40|海" & vbTab & "空|20240609", got)
     End Sub
@@ -310,11 +310,11 @@ Public Class Part014Tests
                 f.DeleteBtn.PerformClick()
                 ClickItem(f, "TsSave")
             End Sub)
-        CType(d.Controls.Find("ToolStrip3", True)(0), ToolStrip).Items("tsPhotoFrame014").PerformClick()
+        CType(d.Controls.Find("ToolStrip3", True)(0), ToolStrip).Items("tsPhotoFrame").PerformClick()
         d.Close()
         Assert.False(File.Exists(Path.Combine(FrameDir, "ImageData", "0.png")))
         Assert.True(File.Exists(Path.Combine(FrameDir, "ImageData", "1.png")))
-        Assert.Equal(1, d.PhotoFrameIdx014)
+        Assert.Equal(1, d.PhotoFrameIdx)
     End Sub
 
     <Fact>
@@ -322,8 +322,8 @@ Public Class Part014Tests
         FrameSlots(0, 1)
         Dim d = Diary()
         OnShown(Of frmPhotoFrame2)(Sub(f) Raise(f, "PicBox_MouseClick", CType(Member(f, "PicBox"), PictureBox())(1), New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0)))
-        ClickMenu(d, "PhotoFrameSelMenuItem014")
-        Assert.Equal(1, d.PhotoFrameIdx014)
+        ClickMenu(d, "PhotoFrameSelMenuItem")
+        Assert.Equal(1, d.PhotoFrameIdx)
 
         OnShown(Of frmPfDrawString)(
             Sub(f)
@@ -332,7 +332,7 @@ Public Class Part014Tests
                 f.OkBtn.PerformClick()
                 ClickItem(f, "TsSave")
             End Sub)
-        ClickMenu(d, "PhotoFrameStrMenuItem014")
+        ClickMenu(d, "PhotoFrameStrMenuItem")
         d.Close()
         Dim layer = Path.Combine(FrameDir, "StringData", "1.png")
         Using img As New Bitmap(layer)

@@ -215,13 +215,13 @@ Public Class Part016Tests
 
     ' Opens the search window from the diary's Tools menu, runs act on it and closes it.
     Private Sub Search(act As Action(Of frmLinkSearch))
-        FromMenu(Of frmLinkSearch)("LinkSearchMenuItem016", Function(s) CBool(Member(s, "LoadSw")), act)
+        FromMenu(Of frmLinkSearch)("LinkSearchMenuItem", Function(s) CBool(Member(s, "LoadSw")), act)
     End Sub
 
     ' Opens the repair window from the diary's Tools menu (its question answered Yes), runs act on it
     ' and closes it.
     Private Sub Repair(act As Action(Of frmLinkRepair))
-        FromMenu(Of frmLinkRepair)("LinkRepairMenuItem016", Function(r) CBool(Member(r, "loadSw")), act)
+        FromMenu(Of frmLinkRepair)("LinkRepairMenuItem", Function(r) CBool(Member(r, "loadSw")), act)
     End Sub
 
     ' Every message box is answered Yes (OK for one with no choice).

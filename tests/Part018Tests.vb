@@ -112,7 +112,7 @@ Public Class Part018Tests
                                    Next
                                End Sub
         boxes.Start()
-        Dim item = If(GetType(T) Is GetType(frmNormalView), "NormalViewMenuItem018", "SearchViewMenuItem018")
+        Dim item = If(GetType(T) Is GetType(frmNormalView), "NormalViewMenuItem", "SearchViewMenuItem")
         ' Both windows take events from their controls once their own Shown has set LoadSw.
         WhenShown(Of T)(Sub(f)
                             WaitFor(Function() CBool(Member(f, "LoadSw")))

@@ -299,7 +299,7 @@ Public Class Part019Tests
                                                       Click(w, item)
                                                       w.Close()
                                                   End Sub)
-        CType(diary.Controls.Find("ToolStrip3", True)(0), ToolStrip).Items("WeatherButton013").PerformClick()
+        CType(diary.Controls.Find("ToolStrip3", True)(0), ToolStrip).Items("WeatherButton").PerformClick()
         diary.Close()
         Rethrow()
     End Sub

@@ -64,7 +64,7 @@ Public Class Part022Tests
                                     f.Close()
                                 End Try
                             End Sub)
-        CType(diary.MainMenuStrip.Items("ViewMenuItem"), ToolStripMenuItem).DropDownItems("HealthMenuItem022").PerformClick()
+        CType(diary.MainMenuStrip.Items("ViewMenuItem"), ToolStripMenuItem).DropDownItems("HealthViewMenuItem").PerformClick()
         diary.Close()
         If err IsNot Nothing Then Throw New Exception(err.Message, err)
     End Sub
@@ -351,7 +351,7 @@ Public Class Part022Tests
                          End Sub, Function(m) m.GetType().Namespace = "System.Windows.Forms")
         Dim diary As New TRZR_Diary.NX.Form1
         diary.Show()
-        CType(diary.MainMenuStrip.Items("ViewMenuItem"), ToolStripMenuItem).DropDownItems("HealthMenuItem022").PerformClick()
+        CType(diary.MainMenuStrip.Items("ViewMenuItem"), ToolStripMenuItem).DropDownItems("HealthViewMenuItem").PerformClick()
         diary.Close()
         Assert.Equal("徒然Diary.NX", told)
         Assert.Empty(Application.OpenForms.OfType(Of frmMain))

@@ -6,13 +6,13 @@ Namespace TRZR_Diary.NX
 ' thumbnails in IMAGE\Thumbs\yyyyMMdd\, and their order and comments into the day's INI
 ' IMAGE\yyyyMMdd\yyyyMMdd.txt, where LorraRia.PictureReadAndDisp2 and the photo tools read them.
 Partial Class Form1
-    Private WithEvents PhotoAddMenuItem003 As New ToolStripMenuItem("写真の取り込み(&I)...") With {.Name = "PhotoAddMenuItem003"}
+    Private WithEvents PhotoAddMenuItem As New ToolStripMenuItem("写真の取り込み(&I)...") With {.Name = "PhotoAddMenuItem"}
 
-    Private Sub Form1_Load003(sender As Object, e As EventArgs) Handles MyBase.Load
-        ToolMenuItem.DropDownItems.Add(PhotoAddMenuItem003)
+    Private Sub Form1_LoadPhotoAdd(sender As Object, e As EventArgs) Handles MyBase.Load
+        ToolMenuItem.DropDownItems.Add(PhotoAddMenuItem)
     End Sub
 
-    Private Sub PhotoAddMenuItem003_Click(sender As Object, e As EventArgs) Handles PhotoAddMenuItem003.Click
+    Private Sub PhotoAddMenuItem_Click(sender As Object, e As EventArgs) Handles PhotoAddMenuItem.Click
         Dim hizuke As String = CurDate.ToString("yyyyMMdd")
         Dim picFolder As String = TALNOREL_Path & "IMAGE\" & hizuke & "\"
         Dim thumbsFolder As String = TALNOREL_Path & "IMAGE\Thumbs\" & hizuke & "\"

@@ -2,7 +2,7 @@ Namespace TRZR_Diary.NX
 ' 006: back up the data root, restore a backup over it and export the diary's settings, from the File
 ' menu. Each window shows itself modally from its constructor.
 Partial Class Form1
-    Private Sub Form1_006_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub Form1_LoadBackup(sender As Object, e As EventArgs) Handles MyBase.Load
         Dim i As Integer = FileMenuItem.DropDownItems.IndexOf(ExitMenuItem)
         For Each item As ToolStripItem In {
                 New ToolStripMenuItem("日記データのバックアップ(&B)...", Nothing, Sub() Call New SelmeRix.NX.frmSBackup().Dispose()) With {.Name = "SBackupMenuItem"},

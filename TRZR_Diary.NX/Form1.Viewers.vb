@@ -4,11 +4,11 @@ Namespace TRZR_Diary.NX
 Partial Class Form1
     Friend WithEvents tsSearch As ToolStripButton
 
-    Private Sub Form1_012_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub Form1_LoadViewers(sender As Object, e As EventArgs) Handles MyBase.Load
         Dim items As New List(Of ToolStripItem)
         For Each v In {"ノートビューア", "テーブルビューア", "バッチビューア", "マルチビューア", "お天気ビューア"}
-            Dim m As New ToolStripMenuItem(v) With {.Name = "View012_" & items.Count}
-            AddHandler m.Click, AddressOf View012_Click
+            Dim m As New ToolStripMenuItem(v) With {.Name = "ViewerMenuItem" & items.Count}
+            AddHandler m.Click, AddressOf ViewerMenuItems_Click
             items.Add(m)
         Next
         ViewMenuItem.DropDownItems.AddRange(items.ToArray())
@@ -19,14 +19,14 @@ Partial Class Form1
         ToolStrip3.Items.Add(tsSearch)
     End Sub
 
-    Private Sub View012_Click(sender As Object, e As EventArgs)
+    Private Sub ViewerMenuItems_Click(sender As Object, e As EventArgs)
         Dim today As String = CurDate.ToString("yyyy/MM/dd")
         Select Case CType(sender, ToolStripItem).Name
-            Case "View012_0" : Call New JaldaZa.NX.frmNoteView(today, 0).Dispose()
-            Case "View012_1" : Call New JaldaZa.NX.frmTableView(today, 0).Dispose()
-            Case "View012_2" : Call New JaldaZa.NX.frmBatchView(CurDate.ToString("yyyy/MM")).Dispose()
-            Case "View012_3" : Call New JaldaZa.NX.frmMultiview(today, 0).Dispose()
-            Case "View012_4" : Call New JaldaZa.NX.frmWeatherView(CurDate).Dispose()
+            Case "ViewerMenuItem0" : Call New JaldaZa.NX.frmNoteView(today, 0).Dispose()
+            Case "ViewerMenuItem1" : Call New JaldaZa.NX.frmTableView(today, 0).Dispose()
+            Case "ViewerMenuItem2" : Call New JaldaZa.NX.frmBatchView(CurDate.ToString("yyyy/MM")).Dispose()
+            Case "ViewerMenuItem3" : Call New JaldaZa.NX.frmMultiview(today, 0).Dispose()
+            Case "ViewerMenuItem4" : Call New JaldaZa.NX.frmWeatherView(CurDate).Dispose()
         End Select
     End Sub
 

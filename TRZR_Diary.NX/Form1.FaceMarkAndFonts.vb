@@ -6,7 +6,7 @@ Partial Class Form1
     Friend WithEvents tsPhotoPaste As New ToolStripButton("写真貼付") With {.Name = "tsPhotoPaste", .ToolTipText = "写真の貼り付け"}
     Private WithEvents PhotoPasteClipMenuItem As New ToolStripMenuItem("写真の貼り付け（クリップボード）") With {.Name = "PhotoPasteClipMenuItem"}
 
-    Private Sub Form1_017_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub Form1_LoadFaceMarkAndFonts(sender As Object, e As EventArgs) Handles MyBase.Load
         ToolStrip3.Items.AddRange({tsFaceMarkAdd, tsPhotoPaste})
         ToolMenuItem.DropDownItems.AddRange({
             New ToolStripMenuItem("顔文字パネル(&F)", Nothing, AddressOf tsFaceMarkAdd_Click, "FaceMarkMenuItem"),
@@ -51,7 +51,7 @@ Partial Class Form1
         Call New VelbeVan.NX.frmPhotoRtbPaste(Me, "Main", Clipboard.GetImage()).Show(Me)
     End Sub
 
-    Private Sub ToolMenuItem_017_DropDownOpening(sender As Object, e As EventArgs) Handles ToolMenuItem.DropDownOpening
+    Private Sub ToolMenuItem_DropDownOpening(sender As Object, e As EventArgs) Handles ToolMenuItem.DropDownOpening
         PhotoPasteClipMenuItem.Enabled = Clipboard.ContainsImage()
     End Sub
 End Class

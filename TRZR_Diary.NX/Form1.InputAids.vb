@@ -8,7 +8,7 @@ Partial Class Form1
     Friend WithEvents tsLinkUpdate As New ToolStripButton("外部リンク") With {.Name = "tsLinkUpdate"}
     Friend WithEvents tsWeather As New ToolStripButton("お天気・気温") With {.Name = "tsWeather"}
 
-    Private Sub Form1_Load008(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub Form1_LoadInputAids(sender As Object, e As EventArgs) Handles MyBase.Load
         ToolStrip3.Items.AddRange({tsIconImageAdd, tsStrTemplate, tsLinkUpdate, tsWeather})
     End Sub
 

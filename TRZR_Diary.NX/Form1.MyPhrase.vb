@@ -5,7 +5,7 @@ Partial Class Form1
     ' saved as the first to open (a sheet folder's full path would open that sheet instead).
     Friend WithEvents MyPhraseMenuItem As ToolStripMenuItem
 
-    Private Sub Form1_Load001(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub Form1_LoadMyPhrase(sender As Object, e As EventArgs) Handles MyBase.Load
         MyPhraseMenuItem = New ToolStripMenuItem With {.Name = "MyPhraseMenuItem", .Text = "徒然マイフレーズ(&P)"}
         ToolMenuItem.DropDownItems.Add(MyPhraseMenuItem)
     End Sub

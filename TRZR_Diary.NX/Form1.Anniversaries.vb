@@ -2,7 +2,7 @@ Namespace TRZR_Diary.NX
 
 Partial Class Form1
     ' 020 記念日・年中行事の登録
-    Private Sub Form1_Load_020(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub Form1_LoadAnniversaries(sender As Object, e As EventArgs) Handles MyBase.Load
         Dim item As New ToolStripMenuItem("記念日・年中行事の登録")
         AddHandler item.Click, Sub() KinenbiOpenSub()
         ToolMenuItem.DropDownItems.Add(item)

@@ -4,7 +4,7 @@ Partial Class Form1
     ' 010 cash book: its constructor shows the window itself, on the day given.
     Friend WithEvents MoneyMenuItem As ToolStripMenuItem
 
-    Private Sub Form1_Load010(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub Form1_LoadCashBook(sender As Object, e As EventArgs) Handles MyBase.Load
         MoneyMenuItem = New ToolStripMenuItem With {.Name = "MoneyMenuItem", .Text = "徒然マネー(&M)"}
         ToolMenuItem.DropDownItems.Add(MoneyMenuItem)
     End Sub

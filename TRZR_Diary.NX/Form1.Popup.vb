@@ -1,12 +1,12 @@
 Namespace TRZR_Diary.NX
 ' 005: the day popup (FrmPopup kind 7) and the favourites window, opened from the View menu.
 Partial Class Form1
-    Private FmPopup005 As LordaDor.NX.FrmPopup
+    Private FmPopup As LordaDor.NX.FrmPopup
 
-    Private Sub Form1_Load005(sender As Object, e As EventArgs) Handles MyBase.Load
-        Dim popup As New ToolStripMenuItem("ポップアップビューア") With {.Name = "PopupMenuItem005"}
+    Private Sub Form1_LoadPopup(sender As Object, e As EventArgs) Handles MyBase.Load
+        Dim popup As New ToolStripMenuItem("ポップアップビューア") With {.Name = "PopupMenuItem"}
         AddHandler popup.Click, Sub() PopupOpenSub()
-        Dim favorite As New ToolStripMenuItem("お気に入り") With {.Name = "FavoriteMenuItem005"}
+        Dim favorite As New ToolStripMenuItem("お気に入り") With {.Name = "FavoriteMenuItem"}
         AddHandler favorite.Click, Sub() FavoriteOpenSub()
         ViewMenuItem.DropDownItems.AddRange({popup, favorite})
     End Sub
@@ -16,21 +16,21 @@ Partial Class Form1
     ''' diary. An open popup is moved to the window's day (FrmPopup.ReShow).
     ''' </summary>
     Public Sub PopupOpenSub()
-        If FmPopup005 Is Nothing OrElse FmPopup005.IsDisposed Then
-            FmPopup005 = New LordaDor.NX.FrmPopup With {.argKubun = 7, .argPage = 9}
-            FmPopup005.argDate = CurDate.ToString("yyyy/MM/dd")
-            FmPopup005.argDateArray = DiaryDays005()
-            FmPopup005.Show(Me)
+        If FmPopup Is Nothing OrElse FmPopup.IsDisposed Then
+            FmPopup = New LordaDor.NX.FrmPopup With {.argKubun = 7, .argPage = 9}
+            FmPopup.argDate = CurDate.ToString("yyyy/MM/dd")
+            FmPopup.argDateArray = DiaryDays()
+            FmPopup.Show(Me)
         Else
-            FmPopup005.argDate = CurDate.ToString("yyyy/MM/dd")
-            FmPopup005.argDateArray = DiaryDays005()
-            FmPopup005.ReShow()
-            FmPopup005.BringToFront()
+            FmPopup.argDate = CurDate.ToString("yyyy/MM/dd")
+            FmPopup.argDateArray = DiaryDays()
+            FmPopup.ReShow()
+            FmPopup.BringToFront()
         End If
     End Sub
 
     ''' <summary>The days that have a diary file (root\yyyyMM\yyyyMMdd.rtf|.dat), with the window's day, in order.</summary>
-    Private Function DiaryDays005() As Date()
+    Private Function DiaryDays() As Date()
         Dim days As New SortedSet(Of Date) From {CurDate}
         For Each folder As String In IO.Directory.GetDirectories(TALNOREL_Path, "??????")
             For Each f As String In IO.Directory.GetFiles(folder, "????????.*")

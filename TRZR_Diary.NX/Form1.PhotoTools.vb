@@ -9,19 +9,19 @@ Namespace TRZR_Diary.NX
 ' XmlData\PFrameXmFile.xml): its photos are updated from a ToolStrip3 button (a balloon pointing at it);
 ' the photo it shows and that photo's text layer are chosen from the Tool menu.
 Partial Class Form1
-    Private WithEvents PhotoListMenuItem014 As New ToolStripMenuItem("記念写真の編集(&L)...") With {.Name = "PhotoListMenuItem014"}
-    Private WithEvents tsPhotoFrame014 As New ToolStripButton("フォトフレーム") With {.Name = "tsPhotoFrame014", .ToolTipText = "フォトフレームの写真の更新"}
-    Private WithEvents PhotoFrameSelMenuItem014 As New ToolStripMenuItem("フォトフレームの写真の切り替え(&W)...") With {.Name = "PhotoFrameSelMenuItem014"}
-    Private WithEvents PhotoFrameStrMenuItem014 As New ToolStripMenuItem("フォトフレームの文字入れ(&R)...") With {.Name = "PhotoFrameStrMenuItem014"}
+    Private WithEvents PhotoListMenuItem As New ToolStripMenuItem("記念写真の編集(&L)...") With {.Name = "PhotoListMenuItem"}
+    Private WithEvents tsPhotoFrame As New ToolStripButton("フォトフレーム") With {.Name = "tsPhotoFrame", .ToolTipText = "フォトフレームの写真の更新"}
+    Private WithEvents PhotoFrameSelMenuItem As New ToolStripMenuItem("フォトフレームの写真の切り替え(&W)...") With {.Name = "PhotoFrameSelMenuItem"}
+    Private WithEvents PhotoFrameStrMenuItem As New ToolStripMenuItem("フォトフレームの文字入れ(&R)...") With {.Name = "PhotoFrameStrMenuItem"}
     ''' <summary>The photo frame's slot (0-9) that the frame shows.</summary>
-    Friend PhotoFrameIdx014 As Integer
+    Friend PhotoFrameIdx As Integer
 
-    Private Sub Form1_Load014(sender As Object, e As EventArgs) Handles MyBase.Load
-        ToolMenuItem.DropDownItems.AddRange({PhotoListMenuItem014, PhotoFrameSelMenuItem014, PhotoFrameStrMenuItem014})
-        ToolStrip3.Items.Add(tsPhotoFrame014)
+    Private Sub Form1_LoadPhotoTools(sender As Object, e As EventArgs) Handles MyBase.Load
+        ToolMenuItem.DropDownItems.AddRange({PhotoListMenuItem, PhotoFrameSelMenuItem, PhotoFrameStrMenuItem})
+        ToolStrip3.Items.Add(tsPhotoFrame)
     End Sub
 
-    Private Sub PhotoListMenuItem014_Click(sender As Object, e As EventArgs) Handles PhotoListMenuItem014.Click
+    Private Sub PhotoListMenuItem_Click(sender As Object, e As EventArgs) Handles PhotoListMenuItem.Click
         Dim hizuke As String = CurDate.ToString("yyyyMMdd")
         Dim picFolder As String = TALNOREL_Path & "IMAGE\" & hizuke & "\"
         Dim thumbsFolder As String = TALNOREL_Path & "IMAGE\Thumbs\" & hizuke & "\"
@@ -76,7 +76,7 @@ Partial Class Form1
     End Sub
 
     ''' <summary>The photo frame's folders (made on first use) and its ten slots' photo paths ("" = empty).</summary>
-    Private Function PhotoFramePaths014() As String()
+    Private Function PhotoFramePaths() As String()
         Dim dataFolder As String = TALNOREL_Path & "PhotoFrameFolder"
         Directory.CreateDirectory(dataFolder & "\ImageData")
         Directory.CreateDirectory(dataFolder & "\StringData")
@@ -93,23 +93,23 @@ Partial Class Form1
         Return paths
     End Function
 
-    Private Sub tsPhotoFrame014_Click(sender As Object, e As EventArgs) Handles tsPhotoFrame014.Click
+    Private Sub tsPhotoFrame_Click(sender As Object, e As EventArgs) Handles tsPhotoFrame.Click
         Dim dataFolder As String = TALNOREL_Path & "PhotoFrameFolder"
-        Using frm As New BrineDor.NX.frmPhotoFrame With {.PathLink = PhotoFramePaths014(), .CurGroupLink = 0,
-                .TStrip3LocLink = ToolStrip3.PointToScreen(tsPhotoFrame014.Bounds.Location), .heightLink = tsPhotoFrame014.Height,
+        Using frm As New BrineDor.NX.frmPhotoFrame With {.PathLink = PhotoFramePaths(), .CurGroupLink = 0,
+                .TStrip3LocLink = ToolStrip3.PointToScreen(tsPhotoFrame.Bounds.Location), .heightLink = tsPhotoFrame.Height,
                 .DataFolderLink = dataFolder, .PhotoFolderLink = dataFolder & "\ImageData", .StringFolderLink = dataFolder & "\StringData",
                 .PFrameXmlLink = dataFolder & "\XmlData\PFrameXmFile.xml"}
             frm.ShowDialog(Me)
             ' The frame keeps its photo unless that slot was emptied; then it shows the first photo there is.
-            If frm.UpdateLink AndAlso frm.PathArrayLink(PhotoFrameIdx014) = "" Then
-                PhotoFrameIdx014 = Math.Max(0, Array.FindIndex(frm.PathArrayLink, Function(p) p <> ""))
+            If frm.UpdateLink AndAlso frm.PathArrayLink(PhotoFrameIdx) = "" Then
+                PhotoFrameIdx = Math.Max(0, Array.FindIndex(frm.PathArrayLink, Function(p) p <> ""))
             End If
         End Using
     End Sub
 
-    Private Sub PhotoFrameSelMenuItem014_Click(sender As Object, e As EventArgs) Handles PhotoFrameSelMenuItem014.Click
-        Using frm As New BrineDor.NX.frmPhotoFrame2(PhotoFramePaths014(), PhotoFrameIdx014)
-            If frm.SelectedIdxLink >= 0 Then PhotoFrameIdx014 = frm.SelectedIdxLink
+    Private Sub PhotoFrameSelMenuItem_Click(sender As Object, e As EventArgs) Handles PhotoFrameSelMenuItem.Click
+        Using frm As New BrineDor.NX.frmPhotoFrame2(PhotoFramePaths(), PhotoFrameIdx)
+            If frm.SelectedIdxLink >= 0 Then PhotoFrameIdx = frm.SelectedIdxLink
         End Using
     End Sub
 
@@ -117,13 +117,13 @@ Partial Class Form1
     ''' The text layer of the photo the frame shows: drawn over the photo fitted into a 400 x 300 frame
     ''' (or where its PFrameData record puts it), kept as StringData\&lt;slot&gt;.png, removed when deleted.
     ''' </summary>
-    Private Sub PhotoFrameStrMenuItem014_Click(sender As Object, e As EventArgs) Handles PhotoFrameStrMenuItem014.Click
-        Dim photoPath As String = PhotoFramePaths014()(PhotoFrameIdx014)
+    Private Sub PhotoFrameStrMenuItem_Click(sender As Object, e As EventArgs) Handles PhotoFrameStrMenuItem.Click
+        Dim photoPath As String = PhotoFramePaths()(PhotoFrameIdx)
         If photoPath = "" Then
             MsgBox("フォトフレームに写真がありません", MsgBoxStyle.Information, "徒然Diary.NX")
             Exit Sub
         End If
-        Dim layerPath As String = TALNOREL_Path & "PhotoFrameFolder\StringData\" & PhotoFrameIdx014 & ".png"
+        Dim layerPath As String = TALNOREL_Path & "PhotoFrameFolder\StringData\" & PhotoFrameIdx & ".png"
         Dim photo As Image, layer As Image = Nothing
         photo = Image.FromStream(New MemoryStream(File.ReadAllBytes(photoPath)), True, True)
         If File.Exists(layerPath) Then
@@ -137,7 +137,7 @@ Partial Class Form1
         Using sr As New StreamReader(TALNOREL_Path & "PhotoFrameFolder\XmlData\PFrameXmFile.xml", System.Text.Encoding.GetEncoding("shift_jis"))
             doc.Load(sr)
         End Using
-        Dim rec As XmlElement = CType(doc.SelectSingleNode("//PFrameData[@name='" & PhotoFrameIdx014 & "']"), XmlElement)
+        Dim rec As XmlElement = CType(doc.SelectSingleNode("//PFrameData[@name='" & PhotoFrameIdx & "']"), XmlElement)
         If rec IsNot Nothing Then box = New Rectangle(CInt(rec("Left").InnerText), CInt(rec("Top").InnerText), CInt(rec("Width").InnerText), CInt(rec("Height").InnerText))
 
         Using frm As New BrineDor.NX.frmPfDrawString With {.SrcImageLink = photo, .SrcStringImageLink = layer,

@@ -26,7 +26,6 @@ Public Class DiaryReadWrite
         RTB1.SaveFile(cryptWorkFile)
 
         fLen = FileLen(cryptWorkFile)
-        System.IO.File.Delete(fName)    ' すでに存在していれば削除する
 
         ' ファイルの中身を符号化する
         If fLen > 0 Then
@@ -50,6 +49,7 @@ Public Class DiaryReadWrite
             'ファイルの中身が0文字でも拡張子.datのファイルを作成する
             fNo = FreeFile()
             Dim text1 As String
+            System.IO.File.Delete(fName)    ' すでに存在していれば削除する
             FileOpen(fNo, fName, OpenMode.Binary)
             text1 = vbCrLf
             FilePut(fNo, text1)

@@ -460,7 +460,7 @@ Public Class Part012Tests
                 ClickCell(f, grid, 1, 30)
                 Dim p = Popup()
                 ' Left would show November, whose 30 rows lack the popup's row.
-                f.GetType().GetMethod("frmBatchView_KeyDown", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(f, {f, New KeyEventArgs(Keys.Left)})
+                Raise(f, "frmBatchView_KeyDown", f, New KeyEventArgs(Keys.Left))
                 Assert.Equal(31, grid.RowCount)
                 p.Close()
                 Assert.True(Field(Of ToolStrip)(f, "ToolStrip2").Enabled)

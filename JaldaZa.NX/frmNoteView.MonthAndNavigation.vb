@@ -293,7 +293,7 @@ Partial Public Class frmNoteView
         End Try
         PhotoSizeFit = Nothing
         ThisImage.Dispose()
-        If oldImage IsNot Nothing AndAlso oldImage IsNot PictureBox3.Image Then oldImage.Dispose()
+        If oldImage IsNot Nothing Then oldImage.Dispose()
 
         Label4.Top = PictureBox3.Bottom + 4
         Label4.Text = Replace(splLabel4(1), vbTab, " ")

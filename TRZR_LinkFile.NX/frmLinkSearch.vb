@@ -277,9 +277,7 @@ Public Class frmLinkSearch
                 ' KeyPreview lets the form see Shift+Enter before the focused control does.
                 ' SuppressKeyPress stops the Enter from reaching that control.
                 If (e.Modifiers And Keys.Shift) = Keys.Shift Then
-                    SearchSub()
-                    DataGridView1.Enabled = True
-                    ToolTip1.SetToolTip(DataGridView1, "クリックするとそのファイルが開きます")
+                    SearchBtn_Click(SearchBtn, EventArgs.Empty)
                     e.SuppressKeyPress = True
                 End If
 

@@ -401,7 +401,6 @@ Public Class frmLinkSearch
                                 SearchFlag += 1
                             End If
                         End While
-                        objST.Close()
                         End Using
                     Catch ex As Exception
 

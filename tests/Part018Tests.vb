@@ -430,7 +430,7 @@ Public Class Part018Tests
                                              Search(f, "snow")
                                              ' Raised by the label, through every handler its searches added.
                                              Dim lbl = CType(Member(f, "LblDate"), LinkLabel())(0)
-                                             GetType(LinkLabel).GetMethod("OnLinkClicked", Flags).Invoke(lbl, {New LinkLabelLinkClickedEventArgs(Nothing)})
+                                             Raise(lbl, "OnLinkClicked", New LinkLabelLinkClickedEventArgs(Nothing))
                                              Dim p = Application.OpenForms.OfType(Of LordaDor.NX.FrmPopup).Single()
                                              Assert.Equal("2023/12/30", p.PopupDate.ToString("yyyy/MM/dd"))
                                              p.Close()

@@ -232,7 +232,7 @@ Public Class Part014Tests
         Dim frm As New frmDrawString(Solid(200, 100, Color.White), "")
         Dim img = CType(frm.imageLink, Bitmap)
         ' Only the confirmed "A" at the top left is drawn; the cancelled "XYZ" at (100, 50) is not.
-        Assert.Equal(0, Enumerable.Range(90, 110).SelectMany(Function(x) Enumerable.Range(45, 55).Select(Function(y) img.GetPixel(x, y).ToArgb())).Count(Function(c) c <> Color.White.ToArgb()))
+        Assert.DoesNotContain(Enumerable.Range(90, 110).SelectMany(Function(x) Enumerable.Range(45, 55).Select(Function(y) img.GetPixel(x, y).ToArgb())), Function(c) c <> Color.White.ToArgb())
         frm.Dispose()
     End Sub
 

@@ -187,9 +187,8 @@ Public Class KokuminSyukujitsu
                 Syukujitsu = "山の日"
             End If
             If Syukujitsu_MonthDayChar = "08/09" Then
-                ' The 振替休日 table further down has no case for 山の日 or for 24 February, so
-                ' substitute days for those come only from hard-coded dates such as this one and
-                ' 2025/02/24.
+                ' The 振替休日 table further down has no case for 山の日, so its substitute days
+                ' come only from hard-coded dates such as this one.
                 Syukujitsu = "振替休日"
             End If
         Else
@@ -246,7 +245,8 @@ Public Class KokuminSyukujitsu
             If CDbl(Syukujitsu_Year) >= 2020 AndAlso Syukujitsu_MonthDayChar = "02/23" Then
                 Syukujitsu = "天皇誕生日"
             End If
-            If CDbl(Syukujitsu_Year) = 2025 AndAlso Syukujitsu_MonthDayChar = "02/24" Then
+            If CDbl(Syukujitsu_Year) >= 2020 AndAlso Syukujitsu_MonthDayChar = "02/24" AndAlso
+               CDate(Syukujitsu_Year & "/02/23").DayOfWeek = DayOfWeek.Sunday Then
                 Syukujitsu = "振替休日"
             End If
             If CDbl(Syukujitsu_Year) <= 2018 AndAlso Syukujitsu_MonthDayChar = "12/23" Then
@@ -450,7 +450,8 @@ Public Class KokuminSyukujitsu
 
                         '天皇誕生日
                         Case "12/24"
-                            If CDate(Syukujitsu_Year & "/12/23").DayOfWeek = DayOfWeek.Sunday Then
+                            If CDbl(Syukujitsu_Year) <= 2018 AndAlso
+                               CDate(Syukujitsu_Year & "/12/23").DayOfWeek = DayOfWeek.Sunday Then
                                 Syukujitsu = "振替休日"
                             End If
                     End Select

@@ -126,6 +126,8 @@ Public Class LorraRiaTests
     Public Sub Holidays_SubstituteAndSandwichedDays()
         ' 2024/09/22 秋分 and 2024/08/11 山の日 fall on Sundays; 2015/09/22 lies between 敬老の日 and 秋分の日.
         Assert.Equal({"振替休日", "国民の休日"}, Holidays("2024/09/23", "2015/09/22"))
+        ' 天皇誕生日 moved from 23 December (to 2018) to 23 February (from 2020), both Sundays here.
+        Assert.Equal({"振替休日", "振替休日", "振替休日", ""}, Holidays("2020/02/24", "2031/02/24", "2018/12/24", "2029/12/24"))
     End Sub
 
     <Fact>

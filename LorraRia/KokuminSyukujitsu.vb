@@ -146,7 +146,7 @@ Public Class KokuminSyukujitsu
             End If
         ElseIf Syukujitsu_Month = 7 Then
             ' Never reached in 2020 or 2021, which are handled by the fixed dates above. From 2003
-            ' it is the third Monday (days 15–21); before that the fixed 20 July.
+            ' it is the third Monday (days 15–21); from 1996, when it began, the fixed 20 July.
             If CDbl(Syukujitsu_Year) >= 2003 Then
                 Select Case CInt(((Syukujitsu_Day - 1) \ 7) + 1) '第？週目
                     Case 3
@@ -154,7 +154,7 @@ Public Class KokuminSyukujitsu
                             Syukujitsu = "海の日" : Exit Sub     '月曜日
                         End If
                 End Select
-            ElseIf Syukujitsu_Day = 20 Then
+            ElseIf CDbl(Syukujitsu_Year) >= 1996 AndAlso Syukujitsu_Day = 20 Then
                 Syukujitsu = "海の日" : Exit Sub
             End If
         End If
@@ -187,13 +187,13 @@ Public Class KokuminSyukujitsu
                 Syukujitsu = "山の日"
             End If
             If Syukujitsu_MonthDayChar = "08/09" Then
-                ' The 振替休日 table further down has no case for 山の日, so its substitute days
-                ' come only from hard-coded dates such as this one.
+                ' 11 August is no Sunday in 2021, so the 振替休日 table's 12 August case further
+                ' down does not apply to this moved date; its substitute is hard-coded here.
                 Syukujitsu = "振替休日"
             End If
         Else
-            ' Applies to every year other than 2020 and 2021, with no lower year bound.
-            If Syukujitsu_MonthDayChar = "08/11" Then
+            ' Applies to every year other than 2020 and 2021 from 2016, when 山の日 began.
+            If CDbl(Syukujitsu_Year) >= 2016 AndAlso Syukujitsu_MonthDayChar = "08/11" Then
                 Syukujitsu = "山の日"
             End If
         End If
@@ -396,7 +396,8 @@ Public Class KokuminSyukujitsu
 
                 ' Reached only when the date is no named holiday, so a holiday itself is never
                 ' reported as 振替休日. Each case is the day after a holiday and applies only when
-                ' that holiday fell on a Sunday. Monday holidays need no case.
+                ' that holiday fell on a Sunday. Monday holidays need a case only for the fixed
+                ' dates they had before 2000 or 2003.
                 If Syukujitsu = "" Then
                     '振替休日
                     Select Case Syukujitsu_MonthDayChar
@@ -406,6 +407,13 @@ Public Class KokuminSyukujitsu
                             ' CDate, so this relies on the year/month/day text form being
                             ' accepted.
                             If CDate(Syukujitsu_Year & "/01/01").DayOfWeek = DayOfWeek.Sunday Then
+                                Syukujitsu = "振替休日"
+                            End If
+
+                        '成人の日(～1999年)
+                        Case "01/16"
+                            If CDbl(Syukujitsu_Year) < 2000 AndAlso
+                               CDate(Syukujitsu_Year & "/01/15").DayOfWeek = DayOfWeek.Sunday Then
                                 Syukujitsu = "振替休日"
                             End If
 
@@ -423,17 +431,46 @@ Public Class KokuminSyukujitsu
 
                         'こどもの日
                         Case "05/06"
-                            ' 4 and 5 May are holidays too, so a Sunday on any of 3, 4 or 5 May
-                            ' moves the substitute to 6 May. For example, when 3 May is a Sunday,
-                            ' 4 and 5 May are already holidays, so 6 May is the first free day.
-                            If CDate(Syukujitsu_Year & "/05/03").DayOfWeek = DayOfWeek.Sunday Then
+                            ' From 2007 4 and 5 May are holidays too, so a Sunday on any of 3, 4
+                            ' or 5 May moves the substitute to 6 May. For example, when 3 May is a
+                            ' Sunday, 4 and 5 May are already holidays, so 6 May is the first free
+                            ' day. Before 2007 the substitute was only ever the next day.
+                            If CDbl(Syukujitsu_Year) >= 2007 AndAlso CDate(Syukujitsu_Year & "/05/03").DayOfWeek = DayOfWeek.Sunday Then
                                 Syukujitsu = "振替休日"
                             End If
-                            If CDate(Syukujitsu_Year & "/05/04").DayOfWeek = DayOfWeek.Sunday Then
+                            If CDbl(Syukujitsu_Year) >= 2007 AndAlso CDate(Syukujitsu_Year & "/05/04").DayOfWeek = DayOfWeek.Sunday Then
                                 Syukujitsu = "振替休日"
                             End If
                             If CDate(Syukujitsu_Year & "/05/05").DayOfWeek = DayOfWeek.Sunday Then
                                 Syukujitsu = "振替休日" 'こどもの日
+                            End If
+
+                        '海の日(1996～2002年)
+                        Case "07/21"
+                            If CDbl(Syukujitsu_Year) >= 1996 AndAlso CDbl(Syukujitsu_Year) < 2003 AndAlso
+                               CDate(Syukujitsu_Year & "/07/20").DayOfWeek = DayOfWeek.Sunday Then
+                                Syukujitsu = "振替休日"
+                            End If
+
+                        '山の日
+                        Case "08/12"
+                            If CDbl(Syukujitsu_Year) >= 2016 AndAlso
+                               CDate(Syukujitsu_Year & "/08/11").DayOfWeek = DayOfWeek.Sunday Then
+                                Syukujitsu = "振替休日"
+                            End If
+
+                        '敬老の日(～2002年)
+                        Case "09/16"
+                            If CDbl(Syukujitsu_Year) < 2003 AndAlso
+                               CDate(Syukujitsu_Year & "/09/15").DayOfWeek = DayOfWeek.Sunday Then
+                                Syukujitsu = "振替休日"
+                            End If
+
+                        '体育の日(～1999年)
+                        Case "10/11"
+                            If CDbl(Syukujitsu_Year) < 2000 AndAlso
+                               CDate(Syukujitsu_Year & "/10/10").DayOfWeek = DayOfWeek.Sunday Then
+                                Syukujitsu = "振替休日"
                             End If
 
                         '文化の日

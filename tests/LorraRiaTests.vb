@@ -128,6 +128,10 @@ Public Class LorraRiaTests
         Assert.Equal({"振替休日", "国民の休日"}, Holidays("2024/09/23", "2015/09/22"))
         ' 天皇誕生日 moved from 23 December (to 2018) to 23 February (from 2020), both Sundays here.
         Assert.Equal({"振替休日", "振替休日", "振替休日", ""}, Holidays("2020/02/24", "2031/02/24", "2018/12/24", "2029/12/24"))
+        ' The day after a Sunday 山の日 (2024) and after the fixed dates the Monday holidays had before 2000/2003;
+        ' 6 May after a Sunday 4 May only from 2007; no 山の日 before 2016, no 海の日 before 1996.
+        Assert.Equal({"振替休日", "振替休日", "振替休日", "振替休日", "振替休日", "", "振替休日", "", ""},
+                     Holidays("2024/08/12", "1995/01/16", "1997/07/21", "2002/09/16", "1999/10/11", "2003/05/06", "2009/05/06", "2015/08/11", "1995/07/20"))
     End Sub
 
     <Fact>

@@ -166,9 +166,9 @@ Public Class FrmWeatherPop
                 wTenki(4) = cWeatherFileRec.Kaze5
                 wTenki(5) = cWeatherFileRec.Kaze6
                 For i = 0 To 5
-                    ' windCtr is the last index, not a count. The first matching id wins; a code
-                    ' with no match leaves the label blank.
-                    For ix = 0 To windCtr
+                    ' windCtr is a count, so the last index is windCtr - 1. The first matching id
+                    ' wins; a code with no match leaves the label blank.
+                    For ix = 0 To windCtr - 1
                         If wTenki(i) = windIdTbl(ix) Then
                             Label1(i).Text = windTextTbl(ix)
                             Exit For

@@ -180,6 +180,8 @@ Public Class Part019Tests
     <Fact>
     Public Sub DateLabelOpensTheDaysWeatherPopupWhichStepsThroughTheDays()
         WriteDiary()
+        ' A wind id the wind table no longer holds leaves its label blank.
+        WriteDay(Day.AddDays(2), "", {"", "", "", "", "", ""}, {9}, "", "", "")
         FromWeatherInput(Of frmGraph)(Day.AddDays(1), "tsGraph", Sub(gr)
                                       WhenShown(Of FrmWeatherPop)(Sub(p)
                                                                       Assert.StartsWith("2025/01/15", p.GroupBox1.Text)
@@ -191,6 +193,7 @@ Public Class Part019Tests
                                                                       Assert.Equal({"1.0", "7.0", ""}, {p.Label3.Text, p.Label4.Text, p.Label1_0.Text})
                                                                       Click(p, "tsNext")
                                                                       Assert.Equal("", p.Label4.Text)
+                                                                      Assert.Equal("", p.Label1_0.Text)
                                                                       Click(p, "TsHome")
                                                                       Assert.Equal("8.4", p.Label4.Text)
                                                                       CountDiaryPopups()

@@ -1,6 +1,7 @@
 Imports System.IO
 Imports System.Text
 Imports System.Runtime.InteropServices
+Imports System.Security.Cryptography
 Imports LorraRia
 Namespace ZenmeVan.NX
 
@@ -71,6 +72,11 @@ Public Class frmPOP3
         HostName = GetSetting("TALNOREL_Diary.NP", "POP3", "HostName", "")
         UserName = GetSetting("TALNOREL_Diary.NP", "POP3", "UserName", "")
         Password = GetSetting("TALNOREL_Diary.NP", "POP3", "Password", "")
+        Try
+            Password = Encoding.UTF8.GetString(ProtectedData.Unprotect(Convert.FromBase64String(Password), Nothing, DataProtectionScope.CurrentUser))
+        Catch ex As Exception
+            ' A password saved before it was protected stays as it was read.
+        End Try
         PortNo = GetSetting("TALNOREL_Diary.NP", "POP3", "PortNo", "995")
         mDeleteFlag = CBool(GetSetting("TALNOREL_Diary.NP", "POP3", "mDeleteFlag", False))
         SubjectFlag = CBool(GetSetting("TALNOREL_Diary.NP", "POP3", "SubjectFlag", False))
@@ -155,7 +161,7 @@ Public Class frmPOP3
         '設定保存
         SaveSetting("TALNOREL_Diary.NP", "POP3", "HostName", HostName)
         SaveSetting("TALNOREL_Diary.NP", "POP3", "UserName", UserName)
-        SaveSetting("TALNOREL_Diary.NP", "POP3", "Password", Password)
+        SaveSetting("TALNOREL_Diary.NP", "POP3", "Password", Convert.ToBase64String(ProtectedData.Protect(Encoding.UTF8.GetBytes(Password), Nothing, DataProtectionScope.CurrentUser)))
         SaveSetting("TALNOREL_Diary.NP", "POP3", "PortNo", PortNo)
         SaveSetting("TALNOREL_Diary.NP", "POP3", "mDeleteFlag", mDeleteFlag.ToString)
         SaveSetting("TALNOREL_Diary.NP", "POP3", "SubjectFlag", SubjectFlag.ToString)

@@ -122,6 +122,14 @@ Public Class Part015Tests
         ClickTool(diary, "tsPOP3")
         Assert.StartsWith("Walk in the park" & vbLf & "We walked in the park.", DayText("20261211"))
         Assert.StartsWith("今日の日記" & vbLf & "桜が咲きました。", DayText("20261213"))
+        ' The password is stored protected, and the window reads it back.
+        Assert.NotEqual("diarytest", GetSetting("TALNOREL_Diary.NP", "POP3", "Password", ""))
+        diary = NewDiary()
+        Steps(Sub(f)
+                  Assert.Equal("diarytest", Ctl(f, "TextBox3").Text)
+                  Click("closeBtn")(f)
+              End Sub)
+        ClickTool(diary, "tsPOP3")
     End Sub
 
     <Fact>

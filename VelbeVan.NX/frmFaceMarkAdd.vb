@@ -389,8 +389,9 @@ Public Class frmFaceMarkAdd
                     '
                     FlowLayoutPanel1.Controls.Remove(SelFaceMark.Parent)
                     ' The edited entry replaces the old panel at its recorded index and keeps its
-                    ' enabled or disabled state.
-                    FlowPanelAppendSub(frm1.rFaceMark, frm1.rFaceYomi, frm1.rFaceColor, SelIdx, IIf(BkColorSave = Color.LightGray, "False", "True"))
+                    ' enabled or disabled state. The dialog returns the colour shown; when that is
+                    ' still the label's, the stored colour (the Tag's third field) is kept.
+                    FlowPanelAppendSub(frm1.rFaceMark, frm1.rFaceYomi, IIf(frm1.rFaceColor.ToArgb = SelFaceMark.ForeColor.ToArgb, ColorTranslator.FromWin32(SelFaceMark.Parent.Tag.ToString.Split(vbTab)(2)), frm1.rFaceColor), SelIdx, IIf(BkColorSave = Color.LightGray, "False", "True"))
                     frm1.Dispose()
                 End If
                 '

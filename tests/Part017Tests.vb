@@ -266,6 +266,37 @@ Public Class Part017Tests
         d.Close()
     End Sub
 
+    <Fact>
+    Public Sub FaceMarkEditedInDarkModeKeepsItsStoredColour()
+        SaveSetting("TALNOREL_Diary.NP", "StartUp", "DarkMode", "True")
+        Try
+            Dim d As Form1 = Diary()
+            File.WriteAllText(root & "faceXmlFile.xml", "<?xml version=""1.0"" encoding=""shift_jis""?><顔文字Root>" &
+                "<faceData><顔文字>(^_^)</顔文字><読み>にこにこ</読み><表示>True</表示><Color>0</Color></faceData></顔文字Root>", SJis)
+            d.tsFaceMarkAdd.PerformClick()
+            Application.DoEvents()
+            Dim panel As frmFaceMarkAdd = Application.OpenForms.OfType(Of frmFaceMarkAdd)().Single()
+            ' Black is shown white in dark mode; only the reading is edited.
+            WhenShown(Of frmFaceMarkInput)(Sub(i)
+                                               i.TextBox2.Text = "にっこり"
+                                               i.SaveBtn.PerformClick()
+                                           End Sub)
+            ' Mono's Show(control, point) leaves SourceControl unset, which Windows sets to the control.
+            Dim mark As Control = panel.FlowLayoutPanel1.Controls(0).Controls(1)
+            GetType(ContextMenuStrip).GetMethod("SetSourceControl", Hidden).Invoke(panel.ContextMenuStrip1, {mark})
+            panel.ContextMenuStrip1.Show(mark, Point.Empty)
+            ClickItem(panel.ContextMenuStrip1, "FaceMarkMainte")
+            ClickItem(panel.ToolStrip1, "tsSave")
+            Rethrow()
+            Dim doc As New XmlDocument
+            doc.Load(root & "faceXmlFile.xml")
+            Assert.Equal("(^_^)|にっこり|True|0", String.Join("|", doc.SelectSingleNode("//faceData").ChildNodes.Cast(Of XmlNode).Select(Function(c) c.InnerText)))
+            d.Close()
+        Finally
+            SaveSetting("TALNOREL_Diary.NP", "StartUp", "DarkMode", "False")
+        End Try
+    End Sub
+
     Private Shared Function AllControls(c As Control) As IEnumerable(Of Control)
         Return c.Controls.Cast(Of Control).SelectMany(Function(k) {k}.Concat(AllControls(k)))
     End Function

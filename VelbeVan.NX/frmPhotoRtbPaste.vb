@@ -306,11 +306,11 @@ Public Class frmPhotoRtbPaste
         ' A copy is turned: libgdiplus crashes turning a decoded photo once it has been drawn, and
         ' the photo kept in orgImgData stays as it came for TsOriginal.
         tmpImgData = New Bitmap(photoImage)
-        ' kakudo stays 90 after TsTo90, so every later redraw, including those after trimming or
-        ' brightness changes, turns the image another quarter turn clockwise. Only Shown and
-        ' TsOriginal reset it to 0.
+        ' TsTo90 sets kakudo to 90 for one quarter turn clockwise. The turned copy becomes
+        ' photoImage, so kakudo goes back to 0 and later redraws (trimming, brightness) keep it.
         If kakudo = 90 Then
             tmpImgData.RotateFlip(RotateFlipType.Rotate90FlipNone)
+            kakudo = 0
         End If
         photoImage = tmpImgData
 

@@ -208,6 +208,11 @@ Public Class Part017Tests
         Assert.Equal({New Size(80, 60), New Size(240, 180)}, {p.PictureBox1.Size, p.PictureBox3.Size})
         ClickItem(p.ToolStrip1, "TsTo90")
         Assert.Equal(New Size(60, 80), p.PictureBox1.Size)
+        ' A brightness step kept afterwards redraws the photo without turning it again.
+        WhenShown(Of BrineDor.NX.frmBrightDark)(Sub(b) ClickItem(b.ToolStrip1, "TsSave"))
+        ClickItem(p.ToolStrip1, "TsBrightDark")
+        Rethrow()
+        Assert.Equal(New Size(60, 80), p.PictureBox1.Size)
         ClickItem(p.ToolStrip1, "TsOriginal")
         Assert.Equal(New Size(80, 60), p.PictureBox1.Size)
         p.SmallButton.PerformClick()

@@ -55,6 +55,8 @@ Partial Public Class Form1
         ' The file opens in whatever program is associated with .txt or .rtf. Nothing is read back
         ' from that copy.
         pr_TextRtf = Process.Start(DataFile)
+        ' Nothing when a running instance of that program takes the file; the copy then stays.
+        If pr_TextRtf Is Nothing Then Exit Sub
         pr_TextRtf.EnableRaisingEvents = True
         ' Exited is raised on the form's thread, so the handler may touch form members.
         pr_TextRtf.SynchronizingObject = Me

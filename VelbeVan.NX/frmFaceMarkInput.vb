@@ -42,7 +42,8 @@ Public Class frmFaceMarkInput
     End Property
     Public ReadOnly Property rFaceColor As Color
         Get
-            Return TextBox1.ForeColor
+            ' In dark mode black is shown white; the colour handed back is black.
+            Return CType(IIf(DarkMode AndAlso TextBox1.ForeColor.ToArgb = Color.White.ToArgb, Color.Black, TextBox1.ForeColor), Color)
         End Get
     End Property
     Public ReadOnly Property rSaveFlag As Boolean
@@ -67,8 +68,7 @@ Public Class frmFaceMarkInput
         TextBox1.Text = FaceMark
         TextBox2.Text = FaceYomi
 
-        ' In dark mode black text is shown as white to stay readable; rFaceColor returns this
-        ' displayed colour, not the one passed in.
+        ' In dark mode black text is shown as white to stay readable; rFaceColor turns it back.
         TextBox1.ForeColor = CType(IIf(DarkMode AndAlso FaceColor = Color.Black, Color.White, FaceColor), Color)
 
         ' Lighter variants in dark mode keep the buttons visible and give the text colour that

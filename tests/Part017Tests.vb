@@ -272,7 +272,7 @@ Public Class Part017Tests
     End Sub
 
     <Fact>
-    Public Sub FaceMarkEditedInDarkModeKeepsItsStoredColour()
+    Public Sub FaceMarksEditedOrAddedInDarkModeKeepTheirStoredColour()
         SaveSetting("TALNOREL_Diary.NP", "StartUp", "DarkMode", "True")
         Try
             Dim d As Form1 = Diary()
@@ -291,11 +291,19 @@ Public Class Part017Tests
             GetType(ContextMenuStrip).GetMethod("SetSourceControl", Hidden).Invoke(panel.ContextMenuStrip1, {mark})
             panel.ContextMenuStrip1.Show(mark, Point.Empty)
             ClickItem(panel.ContextMenuStrip1, "FaceMarkMainte")
+            ' A mark added in dark mode with the colour the dialog offers is stored black too.
+            WhenShown(Of frmFaceMarkInput)(Sub(i)
+                                               i.TextBox1.Text = "(^o^)"
+                                               i.TextBox2.Text = "わーい"
+                                               i.SaveBtn.PerformClick()
+                                           End Sub)
+            panel.ContextMenuStrip1.Show(mark, Point.Empty)
+            ClickItem(panel.ContextMenuStrip1, "FaceMarkAdd")
             ClickItem(panel.ToolStrip1, "tsSave")
             Rethrow()
             Dim doc As New XmlDocument
             doc.Load(root & "faceXmlFile.xml")
-            Assert.Equal("(^_^)|にっこり|True|0", String.Join("|", doc.SelectSingleNode("//faceData").ChildNodes.Cast(Of XmlNode).Select(Function(c) c.InnerText)))
+            Assert.Equal({"(^_^)|にっこり|True|0", "(^o^)|わーい|True|0"}, doc.SelectNodes("//faceData").Cast(Of XmlNode).Select(Function(n) String.Join("|", n.ChildNodes.Cast(Of XmlNode).Select(Function(c) c.InnerText))))
             d.Close()
         Finally
             SaveSetting("TALNOREL_Diary.NP", "StartUp", "DarkMode", "False")

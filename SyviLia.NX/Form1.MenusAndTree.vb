@@ -246,6 +246,8 @@ Partial Public Class Form1
         End Select
 
         pr_TextRtf = Process.Start(DataFile)
+        ' Nothing when a running instance of that program takes the file; the copy then stays.
+        If pr_TextRtf Is Nothing Then Exit Sub
         ' Exited is raised only when EnableRaisingEvents is True. SynchronizingObject makes the
         ' handler run on the form's thread.
         pr_TextRtf.EnableRaisingEvents = True

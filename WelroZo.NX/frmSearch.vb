@@ -399,6 +399,8 @@ Public Class frmSearch
         End Select
         'プロセス起動
         pr_TextRtf = System.Diagnostics.Process.Start(DataFile)
+        ' Nothing when a running instance of that program takes the file; the copy then stays.
+        If pr_TextRtf Is Nothing Then Exit Sub
 
         ' Without EnableRaisingEvents, Exited is never raised and the temp files are never
         ' deleted. SynchronizingObject makes the handler run on the form's thread.

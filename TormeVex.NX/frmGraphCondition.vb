@@ -180,11 +180,11 @@ Public Class frmGraphCondition
     End Sub
 
     Private Sub ComboBox32_SelectedValueChanged(sender As Object, e As EventArgs) Handles ComboBox32.SelectedValueChanged
-        Call SelectedvalueChangedSub1(ComboBox32, ComboBox31, 5)
+        Call SelectedvalueChangedSub1(ComboBox32, ComboBox31, 1)
     End Sub
 
     Private Sub ComboBox31_SelectedValueChanged(sender As Object, e As EventArgs) Handles ComboBox31.SelectedValueChanged
-        Call SelectedvalueChangedSub2(ComboBox32, ComboBox31, 5)
+        Call SelectedvalueChangedSub2(ComboBox32, ComboBox31, 1)
     End Sub
 
     Private Sub ComboBox34_SelectedValueChanged(sender As Object, e As EventArgs) Handles ComboBox34.SelectedValueChanged

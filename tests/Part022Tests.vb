@@ -266,6 +266,9 @@ Public Class Part022Tests
                 FromToolStrip(Of frmGraphCondition)(f, "tsGraph",
                     Sub(d)
                         Ctl(Of ComboBox)(d, "ComboBox12").SelectedItem = "170"
+                        ' A maximum picked equal to its minimum, or a minimum equal to its maximum, moves one place in lists that step by 1.
+                        Ctl(Of ComboBox)(d, "ComboBox31").SelectedItem = "37"
+                        Ctl(Of ComboBox)(d, "ComboBox32").SelectedItem = "37"
                         ClickItem(d, "tsSave")
                         Assert.False(d.Visible)
                     End Sub)
@@ -273,6 +276,7 @@ Public Class Part022Tests
                 Assert.Equal({"170", "144"}, {f.Label1_0.Text, f.Label1_1.Text})
             End Sub)
         Assert.Equal("170", GetSetting("TALNOREL_Diary.NP", "health", "GraphBloodMax"))
+        Assert.Equal({"37", "38"}, {"GraphTaionMin", "GraphTaionMax"}.Select(Function(n) GetSetting("TALNOREL_Diary.NP", "health", n)))
     End Sub
 
     <Fact>

@@ -188,11 +188,11 @@ Public Class frmGraphCondition
     End Sub
 
     Private Sub ComboBox34_SelectedValueChanged(sender As Object, e As EventArgs) Handles ComboBox34.SelectedValueChanged
-        Call SelectedvalueChangedSub1(ComboBox34, ComboBox33, 5)
+        Call SelectedvalueChangedSub1(ComboBox34, ComboBox33, 1)
     End Sub
 
     Private Sub ComboBox33_SelectedValueChanged(sender As Object, e As EventArgs) Handles ComboBox33.SelectedValueChanged
-        Call SelectedvalueChangedSub2(ComboBox34, ComboBox33, 5)
+        Call SelectedvalueChangedSub2(ComboBox34, ComboBox33, 1)
     End Sub
 
     Private Sub ComboBox42_SelectedValueChanged(sender As Object, e As EventArgs) Handles ComboBox42.SelectedValueChanged

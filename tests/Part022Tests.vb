@@ -269,6 +269,7 @@ Public Class Part022Tests
                         ' A maximum picked equal to its minimum, or a minimum equal to its maximum, moves one place in lists that step by 1.
                         Ctl(Of ComboBox)(d, "ComboBox31").SelectedItem = "37"
                         Ctl(Of ComboBox)(d, "ComboBox32").SelectedItem = "37"
+                        Ctl(Of ComboBox)(d, "ComboBox33").SelectedItem = "37"
                         ClickItem(d, "tsSave")
                         Assert.False(d.Visible)
                     End Sub)
@@ -276,7 +277,7 @@ Public Class Part022Tests
                 Assert.Equal({"170", "144"}, {f.Label1_0.Text, f.Label1_1.Text})
             End Sub)
         Assert.Equal("170", GetSetting("TALNOREL_Diary.NP", "health", "GraphBloodMax"))
-        Assert.Equal({"37", "38"}, {"GraphTaionMin", "GraphTaionMax"}.Select(Function(n) GetSetting("TALNOREL_Diary.NP", "health", n)))
+        Assert.Equal({"37", "38", "36", "37"}, {"GraphTaionMin", "GraphTaionMax", "GraphTaionSafeMin", "GraphTaionSafeMax"}.Select(Function(n) GetSetting("TALNOREL_Diary.NP", "health", n)))
     End Sub
 
     <Fact>

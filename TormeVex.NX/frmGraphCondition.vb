@@ -212,11 +212,11 @@ Public Class frmGraphCondition
     End Sub
 
     Private Sub ComboBox51_SelectedValueChanged(sender As Object, e As EventArgs) Handles ComboBox51.SelectedValueChanged, ComboBox61.SelectedValueChanged
-        Call SelectedvalueChangedSub2(ComboBox52, ComboBox51, 5)
+        Call SelectedvalueChangedSub2(ComboBox52, ComboBox51, 1)
     End Sub
 
     Private Sub ComboBox52_SelectedValueChanged(sender As Object, e As EventArgs) Handles ComboBox52.SelectedValueChanged, ComboBox62.SelectedValueChanged
-        Call SelectedvalueChangedSub1(ComboBox52, ComboBox51, 5)
+        Call SelectedvalueChangedSub1(ComboBox52, ComboBox51, 1)
     End Sub
 
     Private Sub ComboBox53_SelectedValueChanged(sender As Object, e As EventArgs) Handles ComboBox53.SelectedValueChanged, ComboBox63.SelectedValueChanged
@@ -228,11 +228,11 @@ Public Class frmGraphCondition
     End Sub
 
     Private Sub ComboBox61_SelectedValueChanged(sender As Object, e As EventArgs) Handles ComboBox61.SelectedValueChanged, ComboBox61.SelectedValueChanged
-        Call SelectedvalueChangedSub2(ComboBox62, ComboBox61, 5)
+        Call SelectedvalueChangedSub2(ComboBox62, ComboBox61, 1)
     End Sub
 
     Private Sub ComboBox62_SelectedValueChanged(sender As Object, e As EventArgs) Handles ComboBox62.SelectedValueChanged, ComboBox62.SelectedValueChanged
-        Call SelectedvalueChangedSub1(ComboBox62, ComboBox61, 5)
+        Call SelectedvalueChangedSub1(ComboBox62, ComboBox61, 1)
     End Sub
 
     Private Sub ComboBox63_SelectedValueChanged(sender As Object, e As EventArgs) Handles ComboBox63.SelectedValueChanged, ComboBox63.SelectedValueChanged

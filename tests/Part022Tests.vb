@@ -270,6 +270,10 @@ Public Class Part022Tests
                         Ctl(Of ComboBox)(d, "ComboBox31").SelectedItem = "37"
                         Ctl(Of ComboBox)(d, "ComboBox32").SelectedItem = "37"
                         Ctl(Of ComboBox)(d, "ComboBox33").SelectedItem = "37"
+                        Ctl(Of ComboBox)(d, "ComboBox52").SelectedItem = "11"
+                        Ctl(Of ComboBox)(d, "ComboBox51").SelectedItem = "15"
+                        Ctl(Of ComboBox)(d, "ComboBox61").SelectedItem = "20"
+                        Ctl(Of ComboBox)(d, "ComboBox62").SelectedItem = "20"
                         ClickItem(d, "tsSave")
                         Assert.False(d.Visible)
                     End Sub)
@@ -277,7 +281,7 @@ Public Class Part022Tests
                 Assert.Equal({"170", "144"}, {f.Label1_0.Text, f.Label1_1.Text})
             End Sub)
         Assert.Equal("170", GetSetting("TALNOREL_Diary.NP", "health", "GraphBloodMax"))
-        Assert.Equal({"37", "38", "36", "37"}, {"GraphTaionMin", "GraphTaionMax", "GraphTaionSafeMin", "GraphTaionSafeMax"}.Select(Function(n) GetSetting("TALNOREL_Diary.NP", "health", n)))
+        Assert.Equal({"37", "38", "36", "37", "10", "11", "20", "21"}, {"GraphTaionMin", "GraphTaionMax", "GraphTaionSafeMin", "GraphTaionSafeMax", "GraphTaisiboMin", "GraphTaisiboMax", "GraphBMIMin", "GraphBMIMax"}.Select(Function(n) GetSetting("TALNOREL_Diary.NP", "health", n)))
     End Sub
 
     <Fact>

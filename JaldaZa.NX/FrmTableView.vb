@@ -257,9 +257,11 @@ Public Class frmTableView
         For i As Integer = 0 To DataGridView1.Rows.Count - 1
             DataGridView1.Rows(i).Height = newHeight
         Next
-        ' Any remembered selected pair is forgotten here, including on a resize.
-        RowIdx = -1
-        ColIdx = -1
+        ' Any remembered selected pair is forgotten here, unless an open popup still shows it.
+        If FmPopup Is Nothing Then
+            RowIdx = -1
+            ColIdx = -1
+        End If
     End Sub
     Public Sub DiaryDispSub(ByVal Index As Integer)
         System.Windows.Forms.Application.DoEvents()

@@ -429,6 +429,8 @@ Public Class Part012Tests
                 Assert.Equal(Color.Honeydew, grid(4, 14).Style.BackColor)
                 ' The viewer stays locked until its popup closes.
                 Assert.False(Field(Of ToolStrip)(f, "ToolStrip1").Enabled)
+                ' A resize keeps the day the popup shows.
+                f.Width += 40
                 p.Close()
                 Assert.True(Field(Of ToolStrip)(f, "ToolStrip1").Enabled)
             End Sub)

@@ -240,10 +240,10 @@ Public Class frmTableView
     End Sub
     Private Sub TabControl1_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TabControl1.SelectedIndexChanged
         If LoadSw Then
-            ' The popup belongs to a cell of the old tab, so it is disposed before the grid is
-            ' refilled for the new tab.
+            ' The popup belongs to a cell of the old tab, so it is closed (FmPopup_FormClosed
+            ' clears the selection and enables the toolbars) before the grid is refilled.
             If FmPopup IsNot Nothing Then
-                FmPopup.Dispose()
+                FmPopup.Close()
                 FmPopup = Nothing
             End If
             DiaryDispSub(0)

@@ -437,6 +437,24 @@ Public Class Part012Tests
     End Sub
 
     <Fact>
+    Public Sub TableView_TabChangedUnderItsPopup_ClosesThePopup()
+        Diary(#12/14/2026#, "topics:This year")
+        Open("テーブルビューア",
+            Sub(f)
+                Pump(1800)
+                Dim grid = Field(Of DataGridView)(f, "DataGridView1")
+                ClickCell(f, grid, 1, 13)
+                Popup()
+                ' F2 shows the second page: the popup of the first one closes and the viewer is unlocked.
+                Raise(f, "frmTablView_KeyDown", f, New KeyEventArgs(Keys.F2))
+                Assert.Empty(Application.OpenForms.OfType(Of LordaDor.NX.FrmPopup))
+                Assert.True(Field(Of ToolStrip)(f, "ToolStrip1").Enabled)
+                ClickCell(f, grid, 1, 13)
+                Popup().Close()
+            End Sub)
+    End Sub
+
+    <Fact>
     Public Sub BatchView_PageClicked_OpensItsPopup_WhoseNextStepsTheRows()
         Diary(#12/3/2026#, "topics:Market" & vbLf & "Bought pears" & vbLf & "=====###%%%1" & vbLf & "Second page note")
         Diary(#12/4/2026#, "First page" & vbLf & "=====###%%%1" & vbLf & "Fourth day page two")

@@ -102,8 +102,9 @@ Public Class frmTableView
                 Exit For
             End If
         Next
+        ' An open popup is closed, so that FmPopup_FormClosed unlocks the viewer for the next close.
         If FmPopup IsNot Nothing Then
-            FmPopup.Dispose()
+            FmPopup.Close()
             FmPopup = Nothing
         End If
     End Sub

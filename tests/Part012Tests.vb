@@ -455,6 +455,23 @@ Public Class Part012Tests
     End Sub
 
     <Fact>
+    Public Sub TableView_EscapeUnderItsPopup_ClosesThePopupFirst()
+        Diary(#12/14/2026#, "topics:This year")
+        Open("テーブルビューア",
+            Sub(f)
+                Pump(1800)
+                ClickCell(f, Field(Of DataGridView)(f, "DataGridView1"), 1, 13)
+                Popup()
+                ' The first Escape closes the popup and the viewer stays; the next one closes the viewer.
+                Raise(f, "frmTablView_KeyDown", f, New KeyEventArgs(Keys.Escape))
+                Assert.Empty(Application.OpenForms.OfType(Of LordaDor.NX.FrmPopup))
+                Assert.True(f.Visible)
+                Raise(f, "frmTablView_KeyDown", f, New KeyEventArgs(Keys.Escape))
+                Assert.False(f.Visible)
+            End Sub)
+    End Sub
+
+    <Fact>
     Public Sub BatchView_PageClicked_OpensItsPopup_WhoseNextStepsTheRows()
         Diary(#12/3/2026#, "topics:Market" & vbLf & "Bought pears" & vbLf & "=====###%%%1" & vbLf & "Second page note")
         Diary(#12/4/2026#, "First page" & vbLf & "=====###%%%1" & vbLf & "Fourth day page two")

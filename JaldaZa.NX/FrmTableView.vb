@@ -285,7 +285,7 @@ Public Class frmTableView
         Me.Cursor = Cursors.Default
         Me.Focus()
     End Sub   '日記表示
-    ''' <summary>Lists the filled date cells; rerun when the timer has filled the last pair.</summary>
+    ''' <summary>Lists the filled date cells; rerun each time the timer has filled a pair.</summary>
     Private Sub CellPosArraySetSub()
         ' Sized for the largest table: 5 months times 31 rows gives 155 points. Ctr1 starts at -1
         ' so that, when no date cell is filled, the ReDim Preserve below leaves a zero-length
@@ -333,9 +333,9 @@ Public Class frmTableView
         ' Stops after the pair with offset 0, the current month, has been filled.
         If Idx >= 0 Then
             Call HensyuSub(Idx, Col)
+            CellPosArraySetSub()
         Else
             Timer1.Stop()
-            CellPosArraySetSub()
         End If
     End Sub
     ''' <summary>

@@ -437,6 +437,29 @@ Public Class Part012Tests
     End Sub
 
     <Fact>
+    Public Sub TableView_DayOfAYearTheTimerHasJustFilled_IsSteppedByItsPopup()
+        Diary(#12/14/2025#, "topics:Last year")
+        SaveSetting("TALNOREL_Diary.NP", "TableView", "tableViewNensu", "3")
+        Open("テーブルビューア",
+            Sub(f)
+                Pump(1800)
+                ' Today fills the first year at once and each next one at a tick of the timer (one is run
+                ' here): a day of the second year is clicked before the third is filled.
+                ClickItem(Field(Of ToolStripButton)(f, "TssToday"))
+                Dim tm = Field(Of Windows.Forms.Timer)(f, "Timer1")
+                tm.Stop()
+                Raise(f, "Timer1_Tick", tm, EventArgs.Empty)
+                Dim grid = Field(Of DataGridView)(f, "DataGridView1")
+                ClickCell(f, grid, 3, 13)
+                Dim p = Popup()
+                ClickItem(Field(Of ToolStripItem)(p, "tsNext"))
+                Assert.Equal(#12/15/2025#, p.PopupDate)
+                Assert.Equal(Color.Honeydew, grid(2, 14).Style.BackColor)
+                p.Close()
+            End Sub)
+    End Sub
+
+    <Fact>
     Public Sub TableView_TabChangedUnderItsPopup_ClosesThePopup()
         Diary(#12/14/2026#, "topics:This year")
         Open("テーブルビューア",

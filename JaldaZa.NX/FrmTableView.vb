@@ -185,6 +185,8 @@ Public Class frmTableView
         '3:NextY  4:BackY
         '5:NextY5 6:BackY5
 
+        ' The keys wait while the popup is open, as the disabled toolbar does.
+        If FmPopup IsNot Nothing Then Exit Sub
         Dim dt As Date = DateSerial(curYYYY, curMM, 1)
         ' dt is always the 1st of the month, so AddMonths and AddYears never clamp the day. For
         ' Today, only its year and month are kept.

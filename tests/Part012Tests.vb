@@ -495,6 +495,27 @@ Public Class Part012Tests
     End Sub
 
     <Fact>
+    Public Sub TableView_MonthKeysWaitWhileItsPopupIsOpen()
+        Diary(#3/30/2026#, "Spring")
+        Picker.Value = #3/30/2026#
+        SaveSetting("TALNOREL_Diary.NP", "TableView", "tableViewNensu", "0")
+        SaveSetting("TALNOREL_Diary.NP", "TableView", "tableViewTukisu", "3")
+        Open("テーブルビューア",
+            Sub(f)
+                Pump(1800)
+                Dim grid = Field(Of DataGridView)(f, "DataGridView1")
+                ClickCell(f, grid, 5, 29)
+                Dim p = Popup()
+                ' Right would show February to April, one day fewer than the popup steps through.
+                Raise(f, "frmTablView_KeyDown", f, New KeyEventArgs(Keys.Right))
+                Assert.Equal("2026/1", grid.Columns(0).HeaderText)
+                ClickItem(Field(Of ToolStripItem)(p, "tsNext"))
+                Assert.Equal(#3/31/2026#, p.PopupDate)
+                p.Close()
+            End Sub)
+    End Sub
+
+    <Fact>
     Public Sub BatchView_PageClicked_OpensItsPopup_WhoseNextStepsTheRows()
         Diary(#12/3/2026#, "topics:Market" & vbLf & "Bought pears" & vbLf & "=====###%%%1" & vbLf & "Second page note")
         Diary(#12/4/2026#, "First page" & vbLf & "=====###%%%1" & vbLf & "Fourth day page two")

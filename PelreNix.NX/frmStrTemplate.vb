@@ -1081,7 +1081,7 @@ tsInsert.MouseLeave, tsCopy.MouseLeave
             RichTextBox1.SelectionRightIndent = 0
             RichTextBox1.Select(0, 0)
             If RichTextBox1.Text.EndsWith(vbLf) Then
-                RichTextBox1.Text.Remove(RichTextBox1.Text.Length - 1, 1)
+                RichTextBox1.Select(RichTextBox1.TextLength - 1, 1) : RichTextBox1.SelectedText = ""
                 RichTextBox1.AppendText(vbLf)
             End If
 

@@ -271,6 +271,13 @@ Public Class Part008Tests
         Assert.Equal({"朝の挨拶", "署名"}, File.ReadAllLines(Root & "StrTemplateFolder/strOrderFile.txt", SJis).OrderBy(Function(s) s, StringComparer.Ordinal))
     End Sub
 
+    <Fact>
+    Public Sub TemplateEndingWithALineFeedOpensWithoutAnotherEmptyLine()
+        Dim t As frmStrTemplate = OpenTemplates("挨拶", "こんにちは" & vbLf)
+        Assert.Equal("こんにちは" & vbLf, t.RichTextBox1.Text)
+        t.Close()
+    End Sub
+
     ' ---- weather balloon ----
 
     Private Function DayWeather(d As Date) As String

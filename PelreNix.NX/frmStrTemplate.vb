@@ -326,7 +326,9 @@ Public Class frmStrTemplate
                 ' Name must be set before the rn.Nodes(curTemplateName) lookup on the next lines,
                 ' because that lookup is by key.
                 e.Node.Name = labelstr
-                curTemplateName = labelstr
+                ' Only the template shown in the editor takes the new name; another one renamed
+                ' leaves the editor and its saves on the one shown.
+                If nodestr = curTemplateName Then curTemplateName = labelstr
                 TreeView1.SelectedNode = rn.Nodes(curTemplateName)
 
                 If IO.File.Exists(oldSheetFile) Then

@@ -278,6 +278,29 @@ Public Class Part008Tests
         t.Close()
     End Sub
 
+    <Fact>
+    Public Sub RenamingAnotherTemplateKeepsItsTextAndTheEditsGoToTheOneShown()
+        File.WriteAllText(Path.Combine(Directory.CreateDirectory(Root & "StrTemplateFolder").FullName, "署名.rtf"), "{\rtf1 x\par}")
+        Dim t As frmStrTemplate = OpenTemplates("挨拶", "こんにちは")
+        Dim node As TreeNode = t.TreeView1.Nodes(0).Nodes("署名")
+        Dim shown As String = t.RichTextBox1.Text
+        ' Renamed from its right-click menu while 挨拶 stays in the editor.
+        Raise(t.TreeView1, "OnNodeMouseClick", New TreeNodeMouseClickEventArgs(node, MouseButtons.Right, 1, 0, 0))
+        t.ContextMenuStrip2.Close()
+        t.csTbHenko.PerformClick()
+        t.TreeView1.Controls.OfType(Of TextBox).Single().Text = "結び"
+        node.EndEdit(False)
+        Assert.Equal(shown, t.RichTextBox1.Text)
+        t.RichTextBox1.Select(0, 0)
+        t.RichTextBox1.SelectedText = "皆さん、"
+        t.Close()
+        Assert.Equal("{\rtf1 x\par}", File.ReadAllText(Root & "StrTemplateFolder/結び.rtf"))
+        Using r As New RichTextBox
+            r.LoadFile(Root & "StrTemplateFolder/挨拶.rtf")
+            Assert.StartsWith("皆さん、こんにちは", r.Text)
+        End Using
+    End Sub
+
     ' ---- weather balloon ----
 
     Private Function DayWeather(d As Date) As String

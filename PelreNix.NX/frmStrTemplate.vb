@@ -456,6 +456,8 @@ Public Class frmStrTemplate
             InsertNode.Name = orgNode.Text
             sNd.Parent.Nodes.Insert(sNd.Index + 1, InsertNode)
             TreeView1.SelectedNode = InsertNode
+            ' Saves the template that was open before the drop, while curTemplateName still names it.
+            Call strTemplateSaveSub()
             curTemplateName = InsertNode.Text
             Call strTemplateReadSub()
             orgNode.Remove()

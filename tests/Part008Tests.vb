@@ -301,6 +301,28 @@ Public Class Part008Tests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub DraggingATemplateSavesTheEditsOfTheOneShownFirst()
+        For Each name As String In {"署名", "結び"}
+            File.WriteAllText(Path.Combine(Directory.CreateDirectory(Root & "StrTemplateFolder").FullName, name & ".rtf"), "{\rtf1 x\par}")
+        Next
+        Dim t As frmStrTemplate = OpenTemplates("挨拶", "こんにちは")
+        t.RichTextBox1.Select(0, 0)
+        t.RichTextBox1.SelectedText = "皆さん、"
+        ' 署名 dropped on 結び, as the tree's drag leaves it: ItemDrag has recorded the tree and the node.
+        Dim nodes As TreeNodeCollection = t.TreeView1.Nodes(0).Nodes
+        t.GetType().GetField("SourceControl", BindingFlags.NonPublic Or BindingFlags.Instance).SetValue(t, t.TreeView1)
+        t.GetType().GetField("orgNode", BindingFlags.NonPublic Or BindingFlags.Instance).SetValue(t, nodes("署名"))
+        Dim p As Point = t.TreeView1.PointToScreen(New Point(nodes("結び").Bounds.X + 2, nodes("結び").Bounds.Y + 2))
+        Raise(t.TreeView1, "OnDragDrop", New DragEventArgs(New DataObject(nodes("署名")), 0, p.X, p.Y, DragDropEffects.Move, DragDropEffects.Move))
+        Assert.Equal("署名", t.TreeView1.SelectedNode.Text)
+        t.Close()
+        Using r As New RichTextBox
+            r.LoadFile(Root & "StrTemplateFolder/挨拶.rtf")
+            Assert.StartsWith("皆さん、こんにちは", r.Text)
+        End Using
+    End Sub
+
     ' ---- weather balloon ----
 
     Private Function DayWeather(d As Date) As String

@@ -242,8 +242,8 @@ Public Class frmWeather
     End Sub
 
     Private Sub Picture1_MouseLeave(sender As Object, e As EventArgs)
-        ' This restores the image captured in controlArrayDefineSub. That capture happens before
-        ' ImageImportSub replaces Image from files.
+        ' This restores the image captured in controlArrayDefineSub, or the one ImageImportSub
+        ' loaded from file in its place.
         CType(sender, PictureBox).Image = CType(sender, PictureBox).InitialImage
     End Sub
 
